@@ -1,0 +1,29 @@
+Imports System.Runtime.InteropServices
+''' <summary>
+''' Binds the Sweda SAT library at a path rooted on the current drive, not the program folder; a
+''' missing file or export throws at the first call, with DllNotFoundException or
+''' EntryPointNotFoundException.
+''' </summary>
+Public Class SwedaSAT
+
+    ''' <summary>
+    ''' Strings are marshalled as ANSI in the system code page, so characters outside it are
+    ''' replaced; results are IntPtr, which callers must convert.
+    ''' </summary>
+    Public Declare Ansi Function LoadLibrary Lib "kernel32" Alias "LoadLibraryA" (ByVal lpLibFileName As String) As Long
+
+    'Envia os dados de venda para o equipamento SAT. 
+    <DllImport("\DLL_IMPRESSORAS_FISCAIS\SAT_SWEDA\SATDLL.dll", EntryPoint:="EnviarDadosVenda")>
+    Public Shared Function EnviarDadosVenda(ByVal numeroSessao As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal codigoDeAtivacao As String, <MarshalAs(UnmanagedType.LPStr)> ByVal dadosVenda As String) As IntPtr
+    End Function
+
+    'Envia a solicitação de cancelamento de venda do último cupom para o equipamento SAT
+    <DllImport("\DLL_IMPRESSORAS_FISCAIS\SAT_SWEDA\SATDLL.dll", EntryPoint:="CancelarUltimaVenda")>
+    Public Shared Function CancelarUltimaVenda(ByVal numeroSessao As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal codigoDeAtivacao As String, <MarshalAs(UnmanagedType.LPStr)> ByVal chave As String, <MarshalAs(UnmanagedType.LPStr)> ByVal dadosCancelamento As String) As IntPtr
+    End Function
+
+    'Retorna condição de operação do equipamento SAT
+    <DllImport("\DLL_IMPRESSORAS_FISCAIS\SAT_SWEDA\SATDLL.dll", EntryPoint:="ConsultarStatusOperacional")>
+    Public Shared Function ConsultarStatusOperacional(ByVal numeroSessao As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal codigoDeAtivacao As String) As IntPtr
+    End Function
+End Class

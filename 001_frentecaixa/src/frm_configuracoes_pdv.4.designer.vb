@@ -1,0 +1,4 @@
+Partial Class frm_configuracoes_pdv
+    Inherits System.Windows.Forms.Form
+
+End Class

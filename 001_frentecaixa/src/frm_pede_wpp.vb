@@ -1,0 +1,42 @@
+Public Class frm_pede_wpp
+    ''' <summary>
+    ''' Stays empty unless a complete number was entered.
+    ''' </summary>
+    Public numWpp As String = ""
+
+    Public Sub New()
+
+        ' This call is required by the designer.
+        InitializeComponent()
+
+        ' Add any initialization after the InitializeComponent() call.
+        textWpp.Focus()
+    End Sub
+
+    Private Sub btOK_Click(sender As Object, e As EventArgs) Handles btOK.Click
+        validaFechar()
+    End Sub
+
+    Private Sub textCPFCNPJ_KeyPress(sender As Object, e As KeyPressEventArgs)
+        If e.KeyChar = Chr(13) Then
+            validaFechar()
+        End If
+    End Sub
+
+    Private Sub validaFechar()
+        ' The mask's last digit is optional, so 10 or 11 digits complete it; partial input leaves
+        ' numWpp empty.
+        If textWpp.MaskCompleted Then
+            numWpp = configSistema.ExtractNumbers(textWpp.Text)
+        Else
+            numWpp = ""
+        End If
+        Me.Close()
+    End Sub
+
+    Private Sub textWpp_KeyPress(sender As Object, e As KeyPressEventArgs) Handles textWpp.KeyPress
+        If e.KeyChar = Chr(13) Then
+            validaFechar()
+        End If
+    End Sub
+End Class

@@ -1,0 +1,23 @@
+namespace IntegracaoNFCe
+{
+    using System = global::System;
+
+    [System.CodeDom.Compiler.GeneratedCode("NJsonSchema", "13.18.2.0 (NJsonSchema v10.8.0.0 (Newtonsoft.Json v11.0.0.0))")]
+    public class ICMSSN101Class 
+    {
+        [Newtonsoft.Json.JsonProperty("orig", Required = Newtonsoft.Json.Required.Default, NullValueHandling = Newtonsoft.Json.NullValueHandling.Ignore)]
+        public string Orig { get; set; }
+    
+        [Newtonsoft.Json.JsonProperty("csosn", Required = Newtonsoft.Json.Required.Default, NullValueHandling = Newtonsoft.Json.NullValueHandling.Ignore)]
+        public string Csosn { get; set; }
+    
+        [Newtonsoft.Json.JsonProperty("pCredSN", Required = Newtonsoft.Json.Required.Default, NullValueHandling = Newtonsoft.Json.NullValueHandling.Ignore)]
+        public string PCredSN { get; set; }
+    
+        [Newtonsoft.Json.JsonProperty("vCredICMSSN", Required = Newtonsoft.Json.Required.Default, NullValueHandling = Newtonsoft.Json.NullValueHandling.Ignore)]
+        public string VCredICMSSN { get; set; }
+    
+    
+    }
+
+}
