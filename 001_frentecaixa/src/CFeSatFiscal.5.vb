@@ -51,7 +51,7 @@ Partial Public Class CFeSatFiscal
                 ' parsing the receipt XML and binding every column; any other code binds just the
                 ' number (0), session, status code and literal status.
                 If retornoCompleto.Split("|")(1) = "06000" Then
-                    Dim xml As New Xml.XmlDocument
+                    Dim xml As New System.Xml.XmlDocument
                     xml.LoadXml(cupomDecritografado)
 
                     cmd.Parameters.AddWithValue("@Cupom", xml.SelectSingleNode("/CFe/infCFe/ide/nCFe").InnerText)
@@ -71,7 +71,7 @@ Partial Public Class CFeSatFiscal
                     Dim timeStamp As String = xml.SelectSingleNode("CFe/infCFe/ide/dEmi").InnerText & xml.SelectSingleNode("CFe/infCFe/ide/hEmi").InnerText
                     ' The key is the Id attribute of the first infCFe element. The same value
                     ' names the saved files.
-                    Dim chave As String = xml.GetElementsByTagName("infCFe").Item(0).Attributes.Item("Id").InnerText
+                    Dim chave As String = xml.GetElementsByTagName("infCFe").Item(0).Attributes("Id").InnerText
 
                     Dim cpfCnpjNota As String = String.Empty
                     Dim valor As String

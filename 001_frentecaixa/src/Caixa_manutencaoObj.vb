@@ -29,4 +29,5 @@ Public Enum StatusCaixa
     FECHADO
     VENDER
     SOLICITACLIENTE
+    AUTORIZAR
 End Enum

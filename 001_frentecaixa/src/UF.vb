@@ -14,7 +14,7 @@ Public Class UF
     ''' <summary>
     ''' This property reads and writes the _uf field.
     ''' </summary>
-    Property ha() As String
+    Property UF() As String
         Get
             Return _uf
         End Get
@@ -39,11 +39,11 @@ Public Class UF
 
 
     ''' <summary>
-    ''' Copies IdUf, ha and CodigoUF from objUf, which must not be Nothing.
+    ''' Copies IdUf, UF and CodigoUF from objUf, which must not be Nothing.
     ''' </summary>
     Public Sub New(objUf As UF)
         IdUf = objUf.IdUf
-        ha = objUf.ha
+        UF = objUf.UF
         CodigoUF = objUf.CodigoUF
     End Sub
 

@@ -30,9 +30,9 @@ Partial Public Class BancoDeDados
     Public Function DecompressBase64GZip(compressedBase64 As String) As String
         Dim compressedBytes As Byte() = Convert.FromBase64String(compressedBase64)
 
-        Using compressedStream As New IO.MemoryStream(compressedBytes)
-            Using gzipStream As New IO.Compression.GZipStream(compressedStream, IO.Compression.CompressionMode.Decompress)
-                Using outputStream As New IO.MemoryStream()
+        Using compressedStream As New System.IO.MemoryStream(compressedBytes)
+            Using gzipStream As New System.IO.Compression.GZipStream(compressedStream, System.IO.Compression.CompressionMode.Decompress)
+                Using outputStream As New System.IO.MemoryStream()
                     gzipStream.CopyTo(outputStream)
                     Dim decompressedBytes As Byte() = outputStream.ToArray()
                     Return Encoding.UTF8.GetString(decompressedBytes)
@@ -314,7 +314,7 @@ Partial Public Class BancoDeDados
     ''' applied. All errors are logged, never thrown.
     ''' </summary>
     Public Sub atualizaEstoqueItens()
-        Dim listaRetorno As New List(Of IntegracaoApiErp.IntegraEstoqueItensPdv)
+        Dim listaRetorno As New List(Of IntegraEstoqueItensPdv)
         Try
             Dim webServ As New ServiceReferenceProdutos.produtosSoapClient
             Dim pdvConfig As configuracoesPDV
@@ -325,7 +325,7 @@ Partial Public Class BancoDeDados
             Dim retorno As String = webServ.listaEstoqueItensParaIntegrar(pdvConfig.IdOrganizacao, pdvConfig.IdFilial, pdvConfig.UserWS, pdvConfig.PassWS)
 
             If retorno <> "" Then
-                Dim listaItens As List(Of IntegracaoApiErp.IntegraEstoqueItensPdv) = JsonConvert.DeserializeObject(Of List(Of IntegracaoApiErp.IntegraEstoqueItensPdv))(retorno)
+                Dim listaItens As List(Of IntegraEstoqueItensPdv) = JsonConvert.DeserializeObject(Of List(Of IntegraEstoqueItensPdv))(retorno)
                 For Each item In listaItens
                     ' A negative result marks a failed local insert, and that item is left out of
                     ' the acknowledgement.

@@ -46,7 +46,7 @@ Public Class frm_encomenda_buscar_para_entrega
 
     Private Sub btConfirmar_Click(sender As Object, e As EventArgs) Handles btConfirmar.Click
         Try
-            AtivaFocuApp(Me)
+            configuracoesPDV.AtivaFocuApp(Me)
             Me.Enabled = False
             Dim encProdItens As New List(Of EncomendasProdutosItens)
             Dim historicoRetiradas As New List(Of HistoricoRetiradasItensEncomendas)
@@ -100,7 +100,7 @@ Public Class frm_encomenda_buscar_para_entrega
             ' now stored by the service.
             buscaEncomenda()
             Me.Enabled = True
-            AtivaFocuApp(Me)
+            configuracoesPDV.AtivaFocuApp(Me)
         End Try
 
     End Sub
@@ -149,7 +149,7 @@ Public Class frm_encomenda_buscar_para_entrega
             Next
             If habilita = True Then
                 principal.codigoVendedor = idVendedorEncomenda
-                principal.preparaFormVenda(1)
+                principal.preparaFormVenda(1, 0, 0, 0, 0, 0)
                 For Each item As DataGridViewRow In gdvItens.Rows
                     Dim conecta As New BancoDeDados
                     Dim produto As New produtoPDV
@@ -322,7 +322,7 @@ Public Class frm_encomenda_buscar_para_entrega
     End Sub
 
     Private Sub btImprimir_Click(sender As Object, e As EventArgs) Handles btImprimir.Click
-        AtivaFocuApp(Me)
+        configuracoesPDV.AtivaFocuApp(Me)
         Try
             If IsNumeric(textNumeroEncomenda.Text) Then
                 ' The text is converted to a number for this comparison, so zero or a negative
@@ -338,7 +338,7 @@ Public Class frm_encomenda_buscar_para_entrega
         Catch ex As Exception
             MsgBox(ex.ToString, 16, "")
         End Try
-        AtivaFocuApp(Me)
+        configuracoesPDV.AtivaFocuApp(Me)
     End Sub
 
     Private Sub btHistoricoEntregas_Click(sender As Object, e As EventArgs) Handles btHistoricoEntregas.Click

@@ -563,7 +563,7 @@ Public Class frm_funcoes
                     Dim deletado = bd.deletaUF()
                     If deletado >= 0 Then
                         For Each objUF As UF In listUF
-                            bd.insereUF(objUF.IdUf, objUF.Nome)
+                            bd.insereUF(objUF.IdUf, objUF.UF)
                             cadastrados += 1
                         Next
                     Else

@@ -633,10 +633,19 @@ Partial Public Class principal
         If (Me.lblSincronizaERP.InvokeRequired) Then
             ' Called from the sync thread. Invoke re-enters this method on the UI thread and
             ' blocks the caller until the label is set.
-            Dim d = New SetText(AddressOf SetLabelText)
+            Dim d = New frm_log_tela_carga.SetText(AddressOf SetLabelText)
             Me.lblSincronizaERP.Invoke(d, New Object() {text})
         Else
             Me.lblSincronizaERP.Text = text
+        End If
+    End Sub
+
+    Private Sub SetLabelTextCargaAutomatica(ByVal text As String)
+        If (Me.lblCargaAutomatica.InvokeRequired) Then
+            Dim d = New frm_log_tela_carga.SetText(AddressOf SetLabelTextCargaAutomatica)
+            Me.lblCargaAutomatica.Invoke(d, New Object() {text})
+        Else
+            Me.lblCargaAutomatica.Text = text
         End If
     End Sub
 

@@ -1,0 +1,3 @@
+Public Class frm_manutencao_nfce
+
+End Class

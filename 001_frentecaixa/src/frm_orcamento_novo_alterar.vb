@@ -1,0 +1,3 @@
+Public Class frm_orcamento_novo_alterar
+
+End Class
