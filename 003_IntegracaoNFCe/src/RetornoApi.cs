@@ -1,7 +1,7 @@
-using System = global::System;
-
 namespace IntegracaoNFCe
 {
+    using System = global::System;
+
 
     /// <summary>
     /// Retorno da API
