@@ -344,7 +344,7 @@ Partial Public Class BancoDeDados
                 Using clienteHttp As New HttpClient()
                     Try
                         Dim baseUri As New Uri(configuracoes.EndPointProduto)
-                        Dim baseUrl As String = $"{baseUri.Scheme}://{baseUri.Host}"
+                        Dim baseUrl As String = baseUri.GetLeftPart(UriPartial.Authority)
                         Dim url As String = baseUrl & "/" & consultaArquivos.Replace("\", "/")
                         ' Fazer a requisição HTTP para obter o arquivo
                         Dim response As HttpResponseMessage = clienteHttp.GetAsync(url).Result

@@ -1,0 +1,20 @@
+#!/usr/bin/env bash
+# Starts the program with its stand-ins on this machine: builds what is missing, starts the SQL Server stand-in
+# (127.0.0.1:14330), the back office (127.0.0.1:8085), the scale (/tmp/frentecaixa-balanca) and the printers,
+# then runs frentecaixa.exe under Mono on the current DISPLAY, or under Xvfb when there is none.
+set -u
+cd "$(dirname "$0")/.."
+root=$PWD
+export MONO_IOMAP=all LANG=pt_BR.UTF-8 LC_ALL=pt_BR.UTF-8 DOTNET_CLI_TELEMETRY_OPTOUT=1 DOTNET_NOLOGO=1
+for p in stubs/SqlServer stubs/Retaguarda 001_frentecaixa/src/frentecaixa.vbproj; do
+  dotnet build "$p" -v q -nologo > /dev/null || { echo "build of $p failed"; exit 1; }
+done
+[ -x scripts/impressoras.sh ] && bash scripts/impressoras.sh
+mkdir -p "$root/.dados"
+dotnet stubs/SqlServer/bin/Debug/net10.0/SqlServer.dll 14330 "$root/.dados" & pids=$!
+dotnet stubs/Retaguarda/bin/Debug/net10.0/Retaguarda.dll --urls http://127.0.0.1:8085 & pids="$pids $!"
+python3 stubs/balanca/balanca.py /tmp/frentecaixa-balanca 1.250 & pids="$pids $!"
+trap 'kill $pids 2>/dev/null' EXIT
+sleep 3
+cd 001_frentecaixa/src/bin/Debug
+if [ -n "${DISPLAY:-}" ]; then mono frentecaixa.exe; else xvfb-run -a -s "-screen 0 1440x1024x24" mono frentecaixa.exe; fi

@@ -1,0 +1,29 @@
+#!/usr/bin/env bash
+# Builds every part (the three projects, the stand-ins, the test projects) and runs every test under Mono,
+# under the current DISPLAY or Xvfb; prints one line "N passed, N failed" and exits non-zero on any failure.
+set -u
+cd "$(dirname "$0")/.."
+export MONO_IOMAP=all LANG=pt_BR.UTF-8 LC_ALL=pt_BR.UTF-8 DOTNET_CLI_TELEMETRY_OPTOUT=1 DOTNET_NOLOGO=1
+for p in stubs/Retaguarda stubs/SqlServer 001_frentecaixa/tests 002_IntegracaoApiErp/tests 003_IntegracaoNFCe/tests; do
+  dotnet build "$p" -v q -nologo 2>&1 | grep -E "error|rror\(s\)" | sort -u | grep -v "^ *0 Error" && { echo "build of $p failed"; echo "0 passed, 1 failed"; exit 1; }
+done
+runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
+mkdir -p TestResults
+status=0
+for dll in 002_IntegracaoApiErp/tests/bin/Debug/net48/IntegracaoApiErp.Tests.dll 003_IntegracaoNFCe/tests/bin/Debug/net48/IntegracaoNFCe.Tests.dll 001_frentecaixa/tests/bin/Debug/frentecaixa.Tests.dll; do
+  name=$(basename "$dll" .dll)
+  x=""; [ -n "${DISPLAY:-}" ] || x='xvfb-run -a -s "-screen 0 1440x1024x24"'
+  # In a process group of its own, so that stand-ins a test run leaves behind end with it.
+  setsid bash -c "$x mono '$runner' '$dll' -noshadow -xml 'TestResults/$name.xml'" & pid=$!
+  wait $pid || status=1
+  kill -- -$pid 2> /dev/null
+done
+python3 - <<'PY'
+import glob, xml.etree.ElementTree as ET
+p = f = 0
+for x in glob.glob("TestResults/*.xml"):
+    for a in ET.parse(x).getroot().iter("assembly"):
+        p += int(a.get("passed", 0)); f += int(a.get("failed", 0)) + int(a.get("errors", 0))
+print(f"{p} passed, {f} failed")
+PY
+exit $status
