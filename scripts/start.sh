@@ -9,7 +9,7 @@ export MONO_IOMAP=all LANG=pt_BR.UTF-8 LC_ALL=pt_BR.UTF-8 DOTNET_CLI_TELEMETRY_O
 for p in stubs/SqlServer stubs/Retaguarda 001_frentecaixa/src/frentecaixa.vbproj; do
   dotnet build "$p" -v q -nologo > /dev/null || { echo "build of $p failed"; exit 1; }
 done
-[ -x scripts/impressoras.sh ] && bash scripts/impressoras.sh
+bash scripts/impressoras.sh
 mkdir -p "$root/.dados"
 dotnet stubs/SqlServer/bin/Debug/net10.0/SqlServer.dll 14330 "$root/.dados" & pids=$!
 dotnet stubs/Retaguarda/bin/Debug/net10.0/Retaguarda.dll --urls http://127.0.0.1:8085 & pids="$pids $!"

@@ -604,6 +604,8 @@ Partial Public Class CFeSatFiscal
                 ' Files are named <key>-<page index>.jpg with the index starting at 0, so
                 ' rendering the same key again overwrites earlier pages.
                 Dim nomeArquivoImagemPage = caminhoImagemCupom & chaveCFEEnviar & "-" & i.ToString + ".jpg"
+                ' GDI+ takes the path as it is, without the runtime's mapping of "\" to the system's separator.
+                nomeArquivoImagemPage = nomeArquivoImagemPage.Replace("\"c, Path.DirectorySeparatorChar)
                 pages(i).Image.Save(nomeArquivoImagemPage)
                 listaArquivosImagemEnviar.Add(nomeArquivoImagemPage)
                 ' The page image is disposed right after saving, so the preview pages cannot be
@@ -637,6 +639,7 @@ Partial Public Class CFeSatFiscal
             End If
             If Not Directory.Exists(nomeArquivo) Then Directory.CreateDirectory(nomeArquivo)
             nomeArquivo = nomeArquivo + "\" + chave + "_QRCode.jpg"
+            nomeArquivo = nomeArquivo.Replace("\"c, Path.DirectorySeparatorChar)
             qrCodeImage.Save(nomeArquivo)
             geraQRCode = nomeArquivo
         Catch ex As Exception
@@ -664,6 +667,7 @@ Partial Public Class CFeSatFiscal
             End If
             If Not Directory.Exists(nomeArquivo) Then Directory.CreateDirectory(nomeArquivo)
             nomeArquivo = nomeArquivo + chave & "_BARRA.jpg"
+            nomeArquivo = nomeArquivo.Replace("\"c, Path.DirectorySeparatorChar)
             bitMapbarras.Save(nomeArquivo)
             geraBarraChave = nomeArquivo
         Catch ex As Exception

@@ -1,55 +1,66 @@
-// Stand-in for PdfiumViewer, not the real library: it loads a PDF, reads its page sizes from the page MediaBox entries,
-// and prints through a PrintDocument; each page's text is drawn where a renderer would draw the page image.
+// Stand-in for PdfiumViewer, not the real library: it opens the PDF with PDFium (through Docnet.Core), gives the page
+// sizes in points and prints each page, rendered at 203 dpi (a thermal printer's), fitted to the paper width.
 using System;
 using System.Collections.Generic;
 using System.Drawing;
+using System.Drawing.Imaging;
 using System.Drawing.Printing;
-using System.Globalization;
 using System.IO;
-using System.Text;
-using System.Text.RegularExpressions;
+using System.Runtime.InteropServices;
+using Docnet.Core;
+using Docnet.Core.Models;
+using Docnet.Core.Readers;
 
 namespace PdfiumViewer
 {
     public class PdfDocument : IDisposable
     {
-        readonly string content;
+        const double Scale = 203 / 72.0;
+        readonly IDocReader reader;
         public IList<SizeF> PageSizes { get; } = new List<SizeF>();
         public int PageCount => PageSizes.Count;
 
         PdfDocument(string path)
         {
-            content = Encoding.GetEncoding(28591).GetString(File.ReadAllBytes(path));
-            if (!content.StartsWith("%PDF")) throw new IOException("Not a PDF file: " + path);
-            foreach (Match m in Regex.Matches(content, @"/Type\s*/Page\b[^>]*?/MediaBox\s*\[\s*([\d.\-]+)\s+([\d.\-]+)\s+([\d.\-]+)\s+([\d.\-]+)|/MediaBox\s*\[\s*([\d.\-]+)\s+([\d.\-]+)\s+([\d.\-]+)\s+([\d.\-]+)\s*\][^>]*?/Type\s*/Page\b"))
-            {
-                int g = m.Groups[1].Success ? 1 : 5;
-                float n(int i) => float.Parse(m.Groups[g + i].Value, CultureInfo.InvariantCulture);
-                PageSizes.Add(new SizeF(n(2) - n(0), n(3) - n(1)));
-            }
+            reader = DocLib.Instance.GetDocReader(File.ReadAllBytes(path), new PageDimensions(Scale));
+            for (int i = 0; i < reader.GetPageCount(); i++)
+                using (var page = reader.GetPageReader(i))
+                    PageSizes.Add(new SizeF((float)(page.GetPageWidth() / Scale), (float)(page.GetPageHeight() / Scale)));
         }
 
         public static PdfDocument Load(string path) => new PdfDocument(path);
 
+        Bitmap Render(int index)
+        {
+            using (var page = reader.GetPageReader(index))
+            {
+                var bitmap = new Bitmap(page.GetPageWidth(), page.GetPageHeight(), PixelFormat.Format32bppArgb);
+                var data = bitmap.LockBits(new Rectangle(Point.Empty, bitmap.Size), ImageLockMode.WriteOnly, bitmap.PixelFormat);
+                byte[] bgra = page.GetImage(RenderFlags.RenderAnnotations);
+                for (int y = 0; y < bitmap.Height; y++) Marshal.Copy(bgra, y * bitmap.Width * 4, data.Scan0 + y * data.Stride, bitmap.Width * 4);
+                bitmap.UnlockBits(data);
+                return bitmap;
+            }
+        }
+
         public PrintDocument CreatePrintDocument()
         {
-            var texts = Regex.Matches(content, @"\((.*?)\)\s*Tj");
             var document = new PrintDocument();
-            int page = 0;
+            int next = 0;
+            document.BeginPrint += (s, e) => next = 0;
             document.PrintPage += (s, e) =>
             {
-                float y = e.MarginBounds.Top;
-                using (var font = new Font(FontFamily.GenericMonospace, 7))
-                    foreach (Match t in texts)
-                    {
-                        e.Graphics.DrawString(t.Groups[1].Value, font, Brushes.Black, e.MarginBounds.Left, y);
-                        y += font.GetHeight(e.Graphics);
-                    }
-                e.HasMorePages = ++page < PageCount;
+                using (var image = Render(next))
+                {
+                    var area = e.PageBounds;
+                    float width = Math.Min(area.Width, area.Height * image.Width / (float)image.Height);
+                    e.Graphics.DrawImage(image, area.Left, area.Top, width, width * image.Height / image.Width);
+                }
+                e.HasMorePages = ++next < PageCount;
             };
             return document;
         }
 
-        public void Dispose() { }
+        public void Dispose() => reader.Dispose();
     }
 }

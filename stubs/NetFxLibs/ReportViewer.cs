@@ -26,8 +26,9 @@ namespace Microsoft.Reporting.WinForms
         public string Render()
         {
             var sb = new StringBuilder(DisplayName).AppendLine();
-            XNamespace ns = XDocument.Load(ReportPath).Root.Name.Namespace;
-            foreach (var dataSet in XDocument.Load(ReportPath).Descendants(ns + "DataSet"))
+            var report = XDocument.Load(ReportPath);
+            XNamespace ns = report.Root.Name.Namespace;
+            foreach (var dataSet in report.Descendants(ns + "DataSet"))
             {
                 var source = DataSources.FirstOrDefault(d => d.Name == (string)dataSet.Attribute("Name"));
                 if (source == null) throw new System.InvalidOperationException("Data source missing: " + (string)dataSet.Attribute("Name"));
