@@ -255,7 +255,7 @@ Partial Public Class principal
     End Sub
 
     'Responsável por resetar todos os valores de controles dos cupons após cancelamento/fechamento do cupom
-    Private Sub resetaControlesAbreCaixa()
+    Public Sub resetaControlesAbreCaixa()
         ' Afterwards CupomFiscal is empty and idControleGeracaoSat is 0. cancelaCupom reads that 0
         ' as no open coupon.
         lblNomeTotalCompra.Text = "Total da Compra"
