@@ -14,7 +14,7 @@ for dll in 002_IntegracaoApiErp/tests/bin/Debug/net48/IntegracaoApiErp.Tests.dll
   name=$(basename "$dll" .dll)
   x=""; [ -n "${DISPLAY:-}" ] || x='xvfb-run -a -s "-screen 0 1440x1024x24"'
   # In a process group of its own, so that stand-ins a test run leaves behind end with it.
-  setsid bash -c "$x mono '$runner' '$dll' -noshadow -xml 'TestResults/$name.xml'" & pid=$!
+  setsid bash -c "timeout 1800 $x mono '$runner' '$dll' -noshadow -xml 'TestResults/$name.xml'" & pid=$!
   wait $pid || status=1
   kill -- -$pid 2> /dev/null
 done
