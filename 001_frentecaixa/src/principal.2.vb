@@ -42,6 +42,9 @@ Partial Public Class principal
     Public saldoClienteEmValor As Double = 0
     Public numeroUltimaSessaoSAT As Integer = 0
     Public Sub New()
+        ' Mono's HttpWebRequest resumes on the UI context that a service call made on this thread
+        ' blocks, so the call stalls until its timeout; no code here needs that context.
+        WindowsFormsSynchronizationContext.AutoInstall = False
         ' Esta chamada é exigida pelo designer.
         InitializeComponent()
         ' This is called after InitializeComponent so the form's controls exist, and it runs
@@ -428,7 +431,7 @@ Partial Public Class principal
     End Sub
 
 
-    Private Sub btSair_Click(sender As Object, e As EventArgs)
+    Private Sub btSair_Click(sender As Object, e As EventArgs) Handles btFechar.Click
         fechaFrmPrincipal()
     End Sub
 

@@ -138,7 +138,7 @@ Partial Public Class principal
         End If
     End Sub
 
-    Private Sub somaItem()
+    Private Sub somaItem() Handles textQtd.TextChanged, textPrecoUnitario.TextChanged
         Dim qtd As String = textQtd.Text
         Dim preco As String = textPrecoUnitario.Text
         ' Non-numeric fields count as zero, so the shown total becomes 0,00 instead of raising an
@@ -346,8 +346,8 @@ Partial Public Class principal
                     vai = True
                 ElseIf configPDV.AtivaComandaPrevendaComanda = 1 And origemManutencaoEncomenda = 1 Then
                     '' veio da tela de manutenção de encomendas
-                    If CType(Application.OpenForms("frm_busca_encomenda_pOS_paga"), frm_encomenda_buscar_para_entrega).idVendedorEncomenda > 0 Then
-                        codigoVendedor = CType(Application.OpenForms("frm_busca_encomenda_pOS_paga"), frm_encomenda_buscar_para_entrega).idVendedorEncomenda
+                    If CType(Application.OpenForms("frm_encomenda_buscar_para_entrega"), frm_encomenda_buscar_para_entrega).idVendedorEncomenda > 0 Then
+                        codigoVendedor = CType(Application.OpenForms("frm_encomenda_buscar_para_entrega"), frm_encomenda_buscar_para_entrega).idVendedorEncomenda
                         vai = True
                     End If
 

@@ -75,4 +75,146 @@ Partial Public Class principal
             MsgBox("Erro ao ler a balança na porta " & porta & ": " & ex.Message, MsgBoxStyle.Critical, "")
         End Try
     End Sub
+
+    Private Sub btMinimize_Click(sender As Object, e As EventArgs) Handles btMinimize.Click
+        Me.WindowState = FormWindowState.Minimized
+    End Sub
+
+    Private Sub textCodigoProduto_Enter(sender As Object, e As EventArgs) Handles textCodigoProduto.Enter
+        textCodigoProduto.BackColor = Color.Yellow
+        textCodigoProduto.SelectAll()
+    End Sub
+
+    Private Sub textQtd_Leave(sender As Object, e As EventArgs) Handles textQtd.Leave
+        textQtd.BackColor = Color.White
+        somaItem()
+        bloqueiaQtdPreco()
+    End Sub
+
+    Private Sub textPrecoUnitario_DoubleClick(sender As Object, e As EventArgs) Handles textPrecoUnitario.DoubleClick
+        textPrecoUnitario.SelectAll()
+    End Sub
+
+    ''' <summary>
+    ''' While a question is still asked (its label shown), the answer box takes the focus back.
+    ''' Deferred, since focus must not be set inside Leave.
+    ''' </summary>
+    Private Sub textCaixaEntrada_Leave(sender As Object, e As EventArgs) Handles textCaixaEntrada.Leave
+        If Not IsHandleCreated Then Exit Sub
+        Me.BeginInvoke(New MethodInvoker(Sub()
+                                             If textCaixaEntrada.Visible And lblCaixaEntrada.Visible Then textCaixaEntrada.Focus()
+                                         End Sub))
+    End Sub
+
+    ''' <summary>
+    ''' Once, 10 s after start: programs opened with the system may have taken the front, so the
+    ''' till takes it back as principal_Load does.
+    ''' </summary>
+    Private Sub TimerLoadFCX_Tick(sender As Object, e As EventArgs) Handles TimerLoadFCX.Tick
+        TimerLoadFCX.Enabled = False
+        Me.TopMost = True
+        configuracoesPDV.AtivaFocuApp(Me)
+        Me.TopMost = False
+    End Sub
+
+    Private Sub TimerAtualizaEstoqueItens_Tick(sender As Object, e As EventArgs) Handles TimerAtualizaEstoqueItens.Tick
+        If configPDV.AtivaIntegracaoEstoque = "1" And Not BackgroundWorkerAtualizaEstoqueProdutos.IsBusy Then
+            BackgroundWorkerAtualizaEstoqueProdutos.RunWorkerAsync()
+        End If
+    End Sub
+
+    Private Sub BackgroundWorkerAtualizaEstoqueProdutos_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorkerAtualizaEstoqueProdutos.DoWork
+        Dim bd As New BancoDeDados
+        bd.atualizaEstoqueItens()
+    End Sub
+
+    Private Sub TimerCargaAutomaticaProdutos_Tick(sender As Object, e As EventArgs) Handles TimerCargaAutomaticaProdutos.Tick
+        If configPDV.QtdItensCargaAutomatica > 0 And Not BackgroundWorkerCargaProdutosAutomatica.IsBusy Then
+            BackgroundWorkerCargaProdutosAutomatica.RunWorkerAsync(configPDV.QtdItensCargaAutomatica)
+        End If
+    End Sub
+
+    Private Sub BackgroundWorkerCargaProdutosAutomatica_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorkerCargaProdutosAutomatica.DoWork
+        SetLabelTextCargaAutomatica("Carga automática em andamento...")
+        Dim retorno As String = New BancoDeDados().cargaAutomaticaProdutos(e.Argument)
+        qtdCarasAutomaticasDesdQueProgramaFoiAberto += 1
+        SetLabelTextCargaAutomatica(retorno & " (" & qtdCarasAutomaticasDesdQueProgramaFoiAberto & "ª carga), próxima às " & Date.Now.AddMilliseconds(TimerCargaAutomaticaProdutos.Interval).ToShortTimeString)
+    End Sub
+
+    ''' <summary>
+    ''' Encomenda slips left as text in the local printing folder go to the receipt printer and
+    ''' are removed once printed; the timer waits while they print.
+    ''' </summary>
+    Private Sub TimerMonitoraDiretorioImpressao_Tick(sender As Object, e As EventArgs) Handles TimerMonitoraDiretorioImpressao.Tick
+        If configPDV.AtivaDiretorioImpressaoLocalParaEncomenda = "1" AndAlso IO.Directory.Exists(configPDV.DiretorioImpressaoLocalParaEncomenda) Then
+            TimerMonitoraDiretorioImpressao.Enabled = False
+            Try
+                For Each arquivo As String In IO.Directory.GetFiles(configPDV.DiretorioImpressaoLocalParaEncomenda, "*.txt")
+                    If New cupomNaoFiscalImpressoraGenerica().ImprimeCupomGenerico(IO.File.ReadAllText(arquivo), configPDV.NomeImpressoraNAOFiscal) = 1 Then
+                        IO.File.Delete(arquivo)
+                    End If
+                Next
+            Catch ex As Exception
+                configuracoesPDV.gravaLogLocal("ERRO AO IMPRIMIR ENCOMENDA DO DIRETÓRIO LOCAL: " & ex.ToString)
+            End Try
+            TimerMonitoraDiretorioImpressao.Enabled = True
+        End If
+    End Sub
+
+    Private Sub TimerLeDiretorioNFCE_Tick(sender As Object, e As EventArgs) Handles TimerLeDiretorioNFCE.Tick
+        If Not BackgroundWorkerDiretorioImpressaoNFCE.IsBusy Then
+            BackgroundWorkerDiretorioImpressaoNFCE.RunWorkerAsync()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Prints each NFC-e PDF that salvaNFCeParaImpressao left in IMPRESSAO_NFCE and removes it; a
+    ''' failed print is logged (the NFC-e is reprinted from F6 > Alt+N).
+    ''' </summary>
+    Private Sub BackgroundWorkerDiretorioImpressaoNFCE_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorkerDiretorioImpressaoNFCE.DoWork
+        Dim diretorio As String = AppDomain.CurrentDomain.BaseDirectory & "IMPRESSAO_NFCE\"
+        If IO.Directory.Exists(diretorio) Then
+            For Each arquivo As String In IO.Directory.GetFiles(diretorio, "*.pdf")
+                Dim retorno As String = New cupomNaoFiscalImpressoraGenerica().imprimirPDF(arquivo, configPDV.NomeImpressoraNAOFiscal)
+                If retorno <> "OK" Then
+                    configuracoesPDV.gravaLogLocal("NFCE NÃO IMPRESSA " & arquivo & ": " & retorno)
+                End If
+                IO.File.Delete(arquivo)
+            Next
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' SAT in network (started by enviaSATRede): the SAT server sends the tills' sales and
+    ''' cancellations, a till reads the replies left for it.
+    ''' </summary>
+    Private Sub TimerMonitoraSAT_Tick(sender As Object, e As EventArgs) Handles TimerMonitoraSAT.Tick
+        If configPDV.SatServer = 1 Then
+            If Not BackgroundWorkerSatRedeEnvia.IsBusy Then BackgroundWorkerSatRedeEnvia.RunWorkerAsync()
+        ElseIf Not BackgroundWorkerSatRedeRecebe.IsBusy Then
+            BackgroundWorkerSatRedeRecebe.RunWorkerAsync()
+        End If
+        If Not BackgroundWorkerEnviaRecebeCancelamentos.IsBusy Then
+            BackgroundWorkerEnviaRecebeCancelamentos.RunWorkerAsync()
+        End If
+    End Sub
+
+    Private Sub BackgroundWorkerSatRedeEnvia_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorkerSatRedeEnvia.DoWork
+        Dim sat As New CFeSatFiscal
+        sat.enviaSatRedeSatServer()
+    End Sub
+
+    Private Sub BackgroundWorkerSatRedeRecebe_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorkerSatRedeRecebe.DoWork
+        Dim sat As New CFeSatFiscal
+        sat.recebeSatRedeSatServer()
+    End Sub
+
+    Private Sub BackgroundWorkerEnviaRecebeCancelamentos_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorkerEnviaRecebeCancelamentos.DoWork
+        Dim sat As New CFeSatFiscal
+        If configPDV.SatServer = 1 Then
+            sat.enviaCancelamentoSatRede()
+        Else
+            sat.trataRetornoCancelamentoSATRede()
+        End If
+    End Sub
 End Class

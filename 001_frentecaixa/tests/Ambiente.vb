@@ -115,7 +115,8 @@ Public Class Ambiente
                         acoes.RemoveAt(i)
                     End If
                 End SyncLock
-                If acao IsNot Nothing Then acao(f)
+                ' Posted, not run here: a dialog the action opens must not hold up this timer's next tick.
+                If acao IsNot Nothing Then f.BeginInvoke(acao, f)
             End If
         Next
     End Sub
