@@ -8,22 +8,28 @@ for p in stubs/Retaguarda stubs/SqlServer 001_frentecaixa/tests 002_IntegracaoAp
   dotnet build "$p" -v q -nologo 2>&1 | grep -E "error|rror\(s\)" | sort -u | grep -v "^ *0 Error" && { echo "build of $p failed"; echo "0 passed, 1 failed"; exit 1; }
 done
 runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
-mkdir -p TestResults
+rm -rf TestResults; mkdir -p TestResults
 status=0
 for dll in 002_IntegracaoApiErp/tests/bin/Debug/net48/IntegracaoApiErp.Tests.dll 003_IntegracaoNFCe/tests/bin/Debug/net48/IntegracaoNFCe.Tests.dll 001_frentecaixa/tests/bin/Debug/frentecaixa.Tests.dll; do
   name=$(basename "$dll" .dll)
   x=""; [ -n "${DISPLAY:-}" ] || x='xvfb-run -a -s "-screen 0 1440x1024x24"'
   # In a process group of its own, so that stand-ins a test run leaves behind end with it.
   setsid bash -c "timeout 1800 $x mono '$runner' '$dll' -noshadow -xml 'TestResults/$name.xml'" & pid=$!
-  wait $pid || status=1
+  wait $pid
   kill -- -$pid 2> /dev/null
 done
-python3 - <<'PY'
-import glob, xml.etree.ElementTree as ET
+# The results files decide: a run that ends with a runner error after its tests (e.g. finalizers at domain unload) still
+# counts what it ran, and an assembly without results counts as failed.
+python3 - <<'PY' || status=1
+import os, sys, xml.etree.ElementTree as ET
 p = f = 0
-for x in glob.glob("TestResults/*.xml"):
+for name in ["IntegracaoApiErp.Tests", "IntegracaoNFCe.Tests", "frentecaixa.Tests"]:
+    x = f"TestResults/{name}.xml"
+    if not os.path.exists(x):
+        print(f"{name}: no results"); f += 1; continue
     for a in ET.parse(x).getroot().iter("assembly"):
         p += int(a.get("passed", 0)); f += int(a.get("failed", 0)) + int(a.get("errors", 0))
 print(f"{p} passed, {f} failed")
+sys.exit(1 if f else 0)
 PY
 exit $status
