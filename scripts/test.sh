@@ -12,6 +12,9 @@ rm -rf TestResults; mkdir -p TestResults
 status=0
 for dll in 002_IntegracaoApiErp/tests/bin/Debug/net48/IntegracaoApiErp.Tests.dll 003_IntegracaoNFCe/tests/bin/Debug/net48/IntegracaoNFCe.Tests.dll 001_frentecaixa/tests/bin/Debug/frentecaixa.Tests.dll; do
   name=$(basename "$dll" .dll)
+  # The program's tests reach the back office at the address of their configuration: a free port for this run.
+  porta=$(python3 -c 'import socket; s = socket.socket(); s.bind(("127.0.0.1", 0)); print(s.getsockname()[1])')
+  [ -f "$dll.config" ] && sed -i "s|127\.0\.0\.1:[0-9]*/webservice|127.0.0.1:$porta/webservice|g" "$dll.config"
   x=""; [ -n "${DISPLAY:-}" ] || x='xvfb-run -a -s "-screen 0 1440x1024x24"'
   # In a process group of its own, so that stand-ins a test run leaves behind end with it.
   setsid bash -c "timeout 1800 $x mono '$runner' '$dll' -noshadow -xml 'TestResults/$name.xml'" & pid=$!

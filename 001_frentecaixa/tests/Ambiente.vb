@@ -30,7 +30,10 @@ Public Class Ambiente
         ' its own; the test runner's domain gives it without one.
         Dim setup As AppDomainSetup = GetType(AppDomain).GetProperty("SetupInformationNoCopy", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(AppDomain.CurrentDomain)
         If Not setup.ApplicationBase.EndsWith("/") Then setup.ApplicationBase &= "/"
-        PortaRetaguarda = PortaLivre()
+        ' The program's WCF endpoints were read from this assembly's configuration when the runner started: the back
+        ' office listens where they point (scripts/test.sh sets a free port there before the run).
+        Dim configuracao As String = AppDomain.CurrentDomain.SetupInformation.ConfigurationFile
+        PortaRetaguarda = CInt(Text.RegularExpressions.Regex.Match(File.ReadAllText(configuracao), "127\.0\.0\.1:(\d+)/webservice").Groups(1).Value)
         Dim portaSql As Integer = PortaLivre()
         Dim dadosSql As String = Path.Combine(Path.GetTempPath(), "fcx-testes-" & portaSql)
         Directory.CreateDirectory(dadosSql)
@@ -41,9 +44,6 @@ Public Class Ambiente
         Dim config As String = File.ReadAllText(Path.Combine(Raiz, "001_frentecaixa/src/config_frente_caixa.xml"))
         config = config.Replace("127.0.0.1:8085", "127.0.0.1:" & PortaRetaguarda).Replace("<MSSQLServerPorta>14330<", "<MSSQLServerPorta>" & portaSql & "<")
         File.WriteAllText(Path.Combine(base, "config_frente_caixa.xml"), config)
-        ' Default WCF endpoints come from this assembly's configuration: point them at this run's port.
-        Dim configuracao As String = AppDomain.CurrentDomain.SetupInformation.ConfigurationFile
-        File.WriteAllText(configuracao, File.ReadAllText(configuracao).Replace("127.0.0.1:8085", "127.0.0.1:" & PortaRetaguarda))
 
         Dim api As New ServiceReferenceApiGeneral.ApiGeneralSoapClient("ApiGeneralSoap", "http://127.0.0.1:" & PortaRetaguarda & "/webservice/ApiGeneral.asmx")
         api.realizaBloqueioDesbloqueioOrganizacao("1", "", "DESBLOQUEIO", "", "")

@@ -5,7 +5,7 @@ using System.Net.Mail;
 
 public static class RestApiNFCe
 {
-    public const string DefaultMasterToken = "nfce-master-local";
+    public const string DefaultMasterToken = "5b0e6f4a-2c1d-4e8b-9a37-6d2f1c8e4b90"; // the shipped ClientKeyErp, which the program sends as master token
     static readonly Dictionary<string, string> Tokens = new(); // CNPJ -> token
 
     public static void Map(WebApplication app)
