@@ -414,7 +414,7 @@ Partial Public Class CFeSatFiscal
 
         ' Or is not short-circuiting, so both the text-file write and the database record always
         ' run; the follow-up steps need only one of them to succeed.
-        If gravaTXTRetornoEnviaVenda(str.Split("|")(8), str) = "1" Or gravaRetornoEnviaVenda("FF", retornoCupom, retornoCupomDECODE, str, 0, 0, 0, 0, "", "", 0, "", "") > 0 Then
+        If gravaTXTRetornoEnviaVenda(str.Split("|")(8), str) = "1" Or gravaRetornoEnviaVenda(0, retornoCupom, retornoCupomDECODE, str, 0, 0, 0, 0, "", "", 0, "", "") > 0 Then
             gravaXmlLocalRetornoSEFAZ(retornoCupomDECODE, str.Split("|")(8))
             gravaXmlLocalEnviadoSEFAZ(retornoCupomDECODE, str.Split("|")(8))
             liberaIntegracaoAtualizacaNumeroCupom(retornoCupomDECODE, 0)
@@ -463,12 +463,12 @@ Partial Public Class CFeSatFiscal
                                 xmlDoc.Load(ArquivoEnviar.FullName)
 
                                 Dim SatFiscal As New CFeSatFiscal
-                                Dim nuCaixa As Integer = xmlDoc.SelectSingleNode("/CFeCanc/infCFe/ide/numeroCaixa").InnerText
+                                Dim nuCaixa As Integer = xmlDoc.SelectSingleNode("/CFe/infCFe/ide/numeroCaixa").InnerText
                                 Dim retornoCupom As String = SatFiscal.EnviaVendaSAT(principal.configPDV.geraNumeroSessaoSatFiscal(), principal.configPDV.SatFiscalCodigoAtivacao, xmlDoc.OuterXml, 0, 1, ArquivoEnviar.Name, 1, 0, nuCaixa, "", "", 0, 0, 0, 0, "", "")
 
-                                ' An empty reply from EnviaVendaSAT counts as accepted, and the
-                                ' file is deleted so it is not sent again.
-                                If retornoCupom = "" Then
+                                ' "OK" from EnviaVendaSAT means the reply was left in RETORNO for the
+                                ' client till, and the file is deleted so it is not sent again.
+                                If retornoCupom = "OK" Then
                                     result = excluiTXT_OU_XML_SatRedeRetornadoTratado(ArquivoEnviar.FullName)
                                 ElseIf retornoCupom <> "" Then
 
@@ -493,18 +493,18 @@ Partial Public Class CFeSatFiscal
                                         End If
                                     End If
 
-                                    If retornoCupom = "" Then
+                                    If retornoCupom = "OK" Then
                                         result = excluiTXT_OU_XML_SatRedeRetornadoTratado(ArquivoEnviar.FullName)
                                     End If
 
 
                                 End If
 
-                                ' The attempt is counted whatever the outcome, including after the
-                                ' second send.
+                                ' A failed attempt is counted (the file is still there); every sale of
+                                ' the till comes under the same file name, so sent ones are not.
                                 Dim contEnvios As CFeSatFiscal.contaEnviosSATRede = New contaEnviosSATRede
                                 contEnvios.NomeArquivo = ArquivoEnviar.Name
-                                principal.arquivosSATRede.Add(contEnvios)
+                                If IO.File.Exists(ArquivoEnviar.FullName) Then principal.arquivosSATRede.Add(contEnvios)
 
                             End If
 

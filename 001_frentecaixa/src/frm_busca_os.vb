@@ -170,7 +170,11 @@ Public Class frm_busca_os
 
 
                 Else
-
+                    ' The SAT of this till issues it, as frm_busca_pedidos_erp does (again without cEAN on 1460); importaIdOS ties it to the OS.
+                    idCfeSefaz = objEnvioCfe.EnviaVendaSAT(principal.configPDV.geraNumeroSessaoSatFiscal(), principal.configPDV.SatFiscalCodigoAtivacao, retornoCfe, 0, 0, "", idGerenteTabela, 0, principal.configPDV.NumeroCaixa, "", "", 0, 0, 0, 0, "", "")
+                    If idCfeSefaz.Split("|").Length >= 3 AndAlso idCfeSefaz.Split("|")(2) = "1460" Then idCfeSefaz = objEnvioCfe.EnviaVendaSAT(principal.configPDV.geraNumeroSessaoSatFiscal(), principal.configPDV.SatFiscalCodigoAtivacao, objEnvioCfe.geraXml(0, False, cupomFiscalLista, formaPgto, infoAdicional, principal.configPDV.NumeroCaixa), 0, 0, "", idGerenteTabela, 0, principal.configPDV.NumeroCaixa, "", "", 0, 0, 0, 0, "", "")
+                    sucessoEnvioSAT = (idCfeSefaz = "OK")
+                    If Not sucessoEnvioSAT Then MsgBox("ERRO:" & vbNewLine & idCfeSefaz, vbCritical)
                 End If
 
             Else

@@ -145,16 +145,18 @@ public static partial class SoapServices
         // ---- cfe (SAT) ----
         On("cfe", "incluiCupons", r =>
         {
-            var id = 0;
+            // Answers the till's IdRegistroLocal of the coupon (the till deletes that row; 0 for a resend by hand).
+            var id = -1;
             foreach (var c in LerXml(r.S("strCupons"), "CFeSatFiscal").Where(c => c.Count > 0))
             {
-                if (Str(c, "Chave") != "" && L("cfes").FirstOrDefault(x => Str(x, "Chave") == Str(c, "Chave")) is { } ja) { id = (int)Num(ja, "IdCFe"); continue; }
-                c["IdCFe"] = id = NovoId("cfes", "IdCFe"); c["IdFilial"] = r.I("idFilial"); c["IdOs"] = r.I("idOs"); c["IdPedidoERP"] = r.I("idPedidoERP");
+                id = (int)Num(c, "IdRegistroLocal");
+                if (Str(c, "Chave") != "" && L("cfes").Any(x => Str(x, "Chave") == Str(c, "Chave"))) continue;
+                c["IdCFe"] = NovoId("cfes", "IdCFe"); c["IdFilial"] = r.I("idFilial"); c["IdOs"] = r.I("idOs"); c["IdPedidoERP"] = r.I("idPedidoERP");
                 L("cfes").Add(c);
                 foreach (var os in L("ordensServico").Where(o => Num(o, "IdOs") == r.I("idOs") && r.I("idOs") > 0)) os["QtdCFesEmitidos"] = Num(os, "QtdCFesEmitidos") + 1;
                 foreach (var pe in L("pedidosERP").Where(o => Num(o, "IdPedido") == r.I("idPedidoERP") && r.I("idPedidoERP") > 0)) pe["QtdCFEsEmitidos"] = Num(pe, "QtdCFEsEmitidos") + 1;
             }
-            return id > 0 ? id.ToString() : "ERRO - nenhum cupom SAT no envio";
+            return id >= 0 ? id.ToString() : "ERRO - nenhum cupom SAT no envio";
         });
         On("cfe", "cancelaCupomWS", r =>
         {

@@ -5,6 +5,7 @@
 #define _GNU_SOURCE
 #include <ctype.h>
 #include <dlfcn.h>
+#include <locale.h>
 #include <math.h>
 #include <pthread.h>
 #include <setjmp.h>
@@ -163,7 +164,10 @@ static void ssave(void) { sb b = {0}; add(&b, "", 0); for (int i = 0; i < nst; i
 
 // --- computed parts of a CF-e ---
 static const char *digits(const char *s) { sb b = {0}; add(&b, "", 0); for (; s && *s; s++) if (isdigit((unsigned char)*s)) add(&b, s, 1); char *r = dupn(b.s, b.n); free(b.s); return r; }
-static int number(const char *s, double *v) { char *e; if (!s || !*s || strspn(s, "0123456789.") != strlen(s)) return 0; *v = strtod(s, &e); return !*e; }
+/* The host program may have set a locale with a decimal comma (Mono under pt_BR): numbers are read in C. */
+static int number(const char *s, double *v) { static locale_t c; char *e; if (!s || !*s || strspn(s, "0123456789.") != strlen(s)) return 0;
+    if (!c) c = newlocale(LC_NUMERIC_MASK, "C", (locale_t)0);
+    *v = strtod_l(s, &e, c); return !*e; }
 static ll cents(const char *s) { double v; return number(s, &v) ? llround(v * 100) : 0; }
 static int mod11(const char *d, int n) { int s = 0, w = 2; for (int i = n - 1; i >= 0; i--) { s += (d[i] - '0') * w; w = w == 9 ? 2 : w + 1; } int r = 11 - s % 11; return r >= 10 ? 0 : r; }
 static int same(const char *d) { size_t i = 0; while (d[i] && d[i] == d[0]) i++; return !d[i]; }
