@@ -214,7 +214,8 @@ Public Class frm_cadastra_cliente
     Public Function IsConnectedToInternet() As Boolean
 
         'Returns True if connection is available
-        Dim Hostname As String = "google.com"
+        ' The look-up goes to the back office, so its host is the one that must answer.
+        Dim Hostname As String = New Uri(New configuracoesPDV().listaConfiguracoesPDV().EndPointCliente).Host
         Dim PingReply As PingReply
 
         ' The function name is the return value, so the function returns False unless the ping

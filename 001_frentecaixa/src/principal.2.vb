@@ -45,6 +45,8 @@ Partial Public Class principal
         ' Mono's HttpWebRequest resumes on the UI context that a service call made on this thread
         ' blocks, so the call stalls until its timeout; no code here needs that context.
         WindowsFormsSynchronizationContext.AutoInstall = False
+        ' The form's own constructor already installed one on this thread.
+        Threading.SynchronizationContext.SetSynchronizationContext(Nothing)
         ' Esta chamada é exigida pelo designer.
         InitializeComponent()
         ' This is called after InitializeComponent so the form's controls exist, and it runs

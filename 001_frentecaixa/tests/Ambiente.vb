@@ -58,7 +58,8 @@ Public Class Ambiente
                                       respondedor.Start()
                                       ' The database as the Funções button creates it, before the till opens on it.
                                       Call New configuracoesPDV().atualizaCriaBD("REDE", "127.0.0.1", "SQLEXPRESS", "sa", "fcx", portaSql.ToString())
-                                      Principal = New principal()
+                                      ' The default instance, as the program's start creates it (other code reaches it as My.Forms.principal).
+                                      Principal = Global.frente_caixa.My.MyProject.Forms.principal
                                       Principal.Show()
                                   Catch ex As Exception
                                       erro = ex
@@ -147,6 +148,14 @@ Public Class Ambiente
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        ' Forms go while the UI thread runs: finalized at the runner's exit they can end it before the results are written.
+        NaUI(Sub()
+                 For Each f In Application.OpenForms.Cast(Of Form)().ToList()
+                     f.Dispose()
+                 Next
+                 GC.Collect()
+                 GC.WaitForPendingFinalizers()
+             End Sub)
         For Each p In processos
             If Not p.HasExited Then p.Kill()
         Next

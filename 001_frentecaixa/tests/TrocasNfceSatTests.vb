@@ -121,7 +121,7 @@ Public Class TrocasNfceSatTests
                                                 Dim ret As String = sat.EnviaVendaSAT(cfg.geraNumeroSessaoSatFiscal, cfg.SatFiscalCodigoAtivacao, xml, 0, 0, "", 0, 0, cfg.NumeroCaixa,
                                                                                       "", "", 0, 0, 0, 0, "FF", Date.Now.ToString("dd/MM/yyyy"))
                                                 Assert.True(ret = "OK", ret & vbLf & xml)
-                                                Return sat.listaCuponsIntegrarERPWEB().Last().Chave
+                                                Return CType(sat.listaCuponsIntegrarERPWEB(), List(Of CFeSatFiscal)).Last().Chave
                                             End Function)
 
         Dim f = Abre(Of frm_lista_cupons_sat_fiscal)(Keys.Alt Or Keys.C)

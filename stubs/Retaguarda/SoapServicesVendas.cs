@@ -50,7 +50,7 @@ public static partial class SoapServices
             if (c["Documento"] == null || Str(c, "Documento") == "") c["Documento"] = r.S("cpfcnpj");
             if (r.I("idClientePontuacao") > 0) c["IdClientePontuacao"] = r.I("idClientePontuacao");
             Estoque(r.I("idFilial"), r.I("codigoProdutoRetaguarda"), seq, -r.D("qtdDoItem"));
-            if (r.S("configAtual").TrimStart().StartsWith('<') && r.S("macAdressOrigem") != "")
+            if (r.S("configAtual").TrimStart().StartsWith('<'))
             {
                 L("configsCaixa").RemoveAll(x => Str(x, "Mac") == r.S("macAdressOrigem"));
                 L("configsCaixa").Add(Obj(("Mac", r.S("macAdressOrigem")), ("Xml", r.S("configAtual"))));
@@ -95,7 +95,7 @@ public static partial class SoapServices
                 && (r.I("numeroCupom") <= 0 || Num(c, "Numero") == r.I("numeroCupom")) && (tipo == "" || Str(c, "TipoCupom") == tipo)
                 && (doc == "" || Digitos(Str(c, "Documento")) == doc) && (r.I("idCliente") <= 0 || Num(c, "IdCliente") == r.I("idCliente"))
                 && NoPeriodo(Str(c, "Data"), r.S("dataDe"), r.S("dataAte")) && Str(c, "Status") != "CANCELADO").ToList();
-            return XList("ListaDeCupons", "CupomReimpressaoCaixa", cupons.Select(Reimpressao), Tns, new()
+            return XList("ListaDeCupons", "CupomReimpressaoCaixa", cupons.Select(Reimpressao), null, new()
                 { ["FinalizadorasCupom"] = "finalizadorasFrenteCaixa", ["ItensCupom"] = "cupomFiscalItens", ["CarneCrediarioFidelidade"] = "carneCrediarioFidelidade", ["ParcelasDetalhadas"] = "parcelasCarneFidelidade" });
         });
         On("cupom", "listaItensCupom", r => Cupom(r.I("idFilial"), r.I("numeroCaixa"), r.I("numeroCupom"), r.S("tipo")) is { } c && Str(c, "Status") != "CANCELADO"
