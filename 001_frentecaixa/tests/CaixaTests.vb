@@ -35,13 +35,11 @@ Public Class CaixaTests
 
     ''' <summary>
     ''' Operators and products loaded once, as Funções does (carrega operadores e vendedores; the
-    ''' general load and the load screen's passes). The program runs principal as its default
-    ''' instance (My.Forms), which frm_cencela_item calls.
+    ''' general load and the load screen's passes).
     ''' </summary>
     Private Shared Sub Carrega()
         If carregado Then Return
         Ambiente.NaUI(Sub()
-                          Global.frente_caixa.My.MyProject.Forms.m_principal = P
                           Using funcoes As New frm_funcoes
                               funcoes.carregaOperadoresVendedores()
                           End Using
@@ -109,6 +107,7 @@ Public Class CaixaTests
         Assert.Equal(StatusCaixa.FECHADO, P.statusCaixa)
         Ambiente.NaUI(Sub() Ambiente.Chama(P, "textCaixaEntrada_KeyPress", P, New KeyPressEventArgs(Chr(27))))
         Assert.False(P.textCaixaEntrada.Visible)
+        CaixaAberto()
     End Sub
 
     <Fact>
@@ -119,6 +118,7 @@ Public Class CaixaTests
         Assert.True(Disse("SAÍDA DE OPERADOR EFETUADA COM SUCESSO!"))
         Assert.Equal(StatusCaixa.FECHADO, P.statusCaixa)
         Assert.NotEqual(abertura.ToString(), New BancoDeDados().buscarOperadorAbertoFechado(False, 1).IdUnicoAbertura)
+        CaixaAberto()
     End Sub
 
     <Fact>
