@@ -110,6 +110,8 @@ Public Class SatTests
                           Dim p = Ambiente.Principal
                           If p.objOperador Is Nothing Then p.objOperador = New operador
                           p.objOperador.IdOperador = 1
+                          ' No coupon left open by an earlier test: F3 starts a new one.
+                          If p.cupomAberto Then p.resetaControlesAbreCaixa()
                           p.statusCaixa = StatusCaixa.ABERTO
                           Ambiente.Chama(p, "principal_KeyUp", p, New KeyEventArgs(Keys.F3))
                           p.textCodigoProduto.Text = "7891000100103"

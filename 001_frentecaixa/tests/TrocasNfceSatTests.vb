@@ -112,7 +112,12 @@ Public Class TrocasNfceSatTests
     Public Sub CupomSatReimpressoECancelado()
         Dim chave As String = Ambiente.NaUI(Function()
                                                 Dim cfg = Ambiente.Principal.configPDV
-                                                Call New BancoDeDados().cargaAutomaticaProdutos(100)
+                                                ' The products as the Funções load puts them in the till's table (geraXml leaves out the others).
+                                                Dim bd As New BancoDeDados
+                                                Assert.Equal("1", bd.carregaProdutosGeral(0))
+                                                While CInt(bd.consultaArquivosCargaCarregar()) > 0
+                                                    bd.baixaArquivosCarregaCargaProdutos(0)
+                                                End While
                                                 Dim sat As New CFeSatFiscal
                                                 Dim itens As New List(Of cupomFiscal) From {New cupomFiscal With {.CodigoProdutoRetaguarda = "101", .ItemCodigoEAN = "7891000100103",
                                                     .ItemDescricao = "ARROZ TIPO 1 5KG", .ItemQtd = "1", .ItemValor = "24,90", .TotalItem = "24,90"}}
