@@ -16,5 +16,7 @@ dotnet stubs/Retaguarda/bin/Debug/net10.0/Retaguarda.dll --urls http://127.0.0.1
 python3 stubs/balanca/balanca.py /tmp/frentecaixa-balanca 1.250 & pids="$pids $!"
 trap 'kill $pids 2>/dev/null' EXIT
 sleep 3
+make -s -C stubs/balanca || exit 1
+export LD_PRELOAD=$root/stubs/balanca/libmodemlines.so
 cd 001_frentecaixa/src/bin/Debug
 if [ -n "${DISPLAY:-}" ]; then mono frentecaixa.exe; else xvfb-run -a -s "-screen 0 1440x1024x24" mono frentecaixa.exe; fi

@@ -7,6 +7,9 @@ export MONO_IOMAP=all LANG=pt_BR.UTF-8 LC_ALL=pt_BR.UTF-8 DOTNET_CLI_TELEMETRY_O
 for p in stubs/Retaguarda stubs/SqlServer 001_frentecaixa/tests 002_IntegracaoApiErp/tests 003_IntegracaoNFCe/tests; do
   dotnet build "$p" -v q -nologo 2>&1 | grep -E "error|rror\(s\)" | sort -u | grep -v "^ *0 Error" && { echo "build of $p failed"; echo "0 passed, 1 failed"; exit 1; }
 done
+make -s -C stubs/balanca || exit 1
+# Mono's SerialPort on the scale stand-in's pseudo-terminal needs its modem-line requests answered (stubs/balanca).
+export LD_PRELOAD=$PWD/stubs/balanca/libmodemlines.so
 runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
 rm -rf TestResults; mkdir -p TestResults
 status=0
