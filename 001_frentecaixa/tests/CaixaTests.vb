@@ -248,4 +248,26 @@ Public Class CaixaTests
         Assert.Equal("Deseja realmente sair do caixa?", Ambiente.Mensagens(antes))
         Assert.True(P.Visible)
     End Sub
+
+    ''' <summary>Alt+F turns the open ticket into a fiscal coupon, F3 then takes the CPF/CNPJ (a wrong one is refused), Alt+T turns it back.</summary>
+    <Fact>
+    Public Sub AltFEAltTTrocamTicketEFiscalEF3PedeODocumento()
+        Vende("7891000100103")
+        Tecla(Keys.Alt Or Keys.F)
+        Assert.Equal({1, 0}, {P.satAtivado, P.imprimeNaoFiscal})
+        Assert.All(P.CupomFiscal, Sub(i) Assert.Equal("FF", i.TipoCupom))
+        P.configPDV.SolicitaCNPJCPF = 1
+        Try
+            Tecla(Keys.F3)
+            Digita("textCaixaEntrada", "529.982.247-26")
+            Assert.True(Disse("CPF INVÁLIDO!"))
+            Digita("textCaixaEntrada", "529.982.247-25")
+            Assert.Equal("52998224725", P.cpfOUcnpj)
+        Finally
+            P.configPDV.SolicitaCNPJCPF = 0
+        End Try
+        Tecla(Keys.Alt Or Keys.T)
+        Assert.Equal({0, 1}, {P.satAtivado, P.imprimeNaoFiscal})
+        Assert.All(P.CupomFiscal, Sub(i) Assert.Equal("NF", i.TipoCupom))
+    End Sub
 End Class
