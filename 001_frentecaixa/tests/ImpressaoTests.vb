@@ -119,6 +119,21 @@ Public Class ImpressaoTests
         End Using
     End Sub
 
+    ''' <summary>Funções F3 opens the cash drawer by printing its slip on the till's printer, and closes the menu.</summary>
+    <Fact>
+    Public Sub FuncoesF3ImprimeAberturaDeGaveta()
+        Dim antes = Directory.GetFiles(Saida)
+        Ambiente.NaUI(Sub()
+                          Using funcoes As New frm_funcoes
+                              funcoes.Show()
+                              Ambiente.Chama(funcoes, "frm_funcoes_KeyUp", funcoes, New KeyEventArgs(Keys.F3))
+                              Assert.False(funcoes.Visible)
+                          End Using
+                      End Sub)
+        Dim texto As String = Nothing
+        Assert.NotNull(Impresso(antes, Function(pdf) Executa("pdftotext", "-layout " & pdf & " -", texto) AndAlso texto.Contains("ABERTURA DE GAVETA EM")))
+    End Sub
+
     ''' <summary>Waits up to 30 s for a PDF that cups-pdf wrote after antes and that pronto accepts.</summary>
     Private Shared Function Impresso(antes As String(), pronto As Func(Of String, Boolean)) As String
         For i = 1 To 60
