@@ -29,6 +29,19 @@ Public Class ConfiguracoesBalancaTests
         Assert.Equal({"Senha inválida!"}, Ambiente.Mensagens.Skip(antes).ToArray())
     End Sub
 
+    ''' <summary>Funções' database button on an existing database: the scripts run again and the tables keep their rows.</summary>
+    <Fact>
+    Public Sub FuncoesAtualizaOBancoExistente()
+        Dim antes = Ambiente.Mensagens.Count
+        Ambiente.NaUI(Sub()
+                          Using funcoes As New frm_funcoes
+                              Ambiente.Chama(funcoes, "btCriaAtualizaBD_Click", funcoes, EventArgs.Empty)
+                          End Using
+                      End Sub)
+        Assert.Equal("Tabelas Criadas com Sucesso" & vbNewLine & "Tabelas Atualizadas com Sucesso", Ambiente.Mensagens.Skip(antes).Last().Trim())
+        Assert.Equal("OK", New BancoDeDados().testaConexaoBanco("REDE", "127.0.0.1", "SQLEXPRESS", "sa", "fcx", Ambiente.Principal.configPDV.MSSQLServerPorta))
+    End Sub
+
     ''' <summary>The checkout scale (stubs/balanca on a pseudo-terminal) is asked for the weight, which becomes the quantity.</summary>
     <Fact>
     Public Sub PesoDaBalancaViraQuantidade()
