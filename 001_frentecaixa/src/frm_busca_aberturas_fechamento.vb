@@ -41,7 +41,7 @@ Public Class frm_busca_aberturas_fechamento
             ' The same date is passed as both start and end, so one search covers a single day.
             ' The calendar allows only one selected day.
             Dim resultJSon As String = wOperadores.listaAberturasFechamentos(principalAp.configPDV.IdOrganizacao, principalAp.configPDV.IdFilial, dataSelecao.SelectionRange.Start.ToString("dd/MM/yyyy"), dataSelecao.SelectionRange.Start.ToString("dd/MM/yyyy"), principalAp.configPDV.UserWS, principalAp.configPDV.PassWS)
-            Dim lista As List(Of Object) = JsonConvert.DeserializeObject(Of List(Of Object))(resultJSon)
+            Dim lista As DataTable = JsonConvert.DeserializeObject(Of DataTable)(resultJSon) ' a table, whose columns Mono's grid binding sees
 
             ' Set before DataSource so the grid shows only the designer columns, bound through
             ' their DataPropertyName.

@@ -162,6 +162,7 @@ Public Class frm_busca_comanda
                                     If lp.CupomFiscal.Count > 0 And lp.cupomAberto = True Then
                                         lp.PrePagaPagamentoEncomendas = v.Item(0).PrePagaPagamentoEncomendas
 
+                                        Me.Enabled = True ' a disabled form ignores Close under Mono
                                         Me.Close()
                                     End If
                                 End If

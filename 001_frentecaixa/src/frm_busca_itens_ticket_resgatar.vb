@@ -149,6 +149,7 @@ Public Class frm_busca_itens_ticket_resgatar
                                     'Sai do form
                                     Dim formFunc As frm_funcoes = Application.OpenForms().Item("frm_funcoes")
                                     formFunc.Close()
+                                    Me.Enabled = True ' a disabled form ignores Close under Mono
                                     Me.Close()
                                 End If
                             End If

@@ -218,6 +218,7 @@ Public Class frm_importa_itens_os
                                             objFormulario.textCaixaEntrada.Focus()
                                         End If
 
+                                        Me.Enabled = True ' a disabled form ignores Close under Mono
                                         Me.Close()
 
                                     End If

@@ -45,7 +45,7 @@ Public Class RetaguardaTests
         Ambiente.Chama(grade.FindForm(), grade.Name & "_CellContentClick", grade, New DataGridViewCellEventArgs(coluna, linha))
     End Sub
 
-    ''' <summary>The till open for operator 1 with no sale, as the sale screens expect it.</summary>
+    ''' <summary>The till open for operator 1 with no sale, in ticket mode as F8 sets it.</summary>
     Private Shared Sub CaixaAberto()
         Ambiente.NaUI(Sub()
                           Dim p = Ambiente.Principal
@@ -53,6 +53,8 @@ Public Class RetaguardaTests
                           p.objOperador.IdOperador = 1
                           p.objOperador.NomeOperador = "MARIA CAIXA"
                           p.statusCaixa = StatusCaixa.VENDER
+                          p.imprimeNaoFiscal = 1
+                          p.satAtivado = 0
                       End Sub)
     End Sub
 

@@ -52,8 +52,9 @@ public static partial class SoapServices
             }
             return 1;
         });
+        // IdCliente is the till's own row id (above zero the till updates that row), so the clients go without it
         On("clientes", "listaCadastroClientesEntregaFrenteCaixa", r =>
-            XList("ClienteEntrega", "ClienteEntrega", L("clientesEntrega").Where(c => Filial(c, r)).Select(c => Copia(c, "IdFilial"))));
+            XList("ClienteEntrega", "ClienteEntrega", L("clientesEntrega").Where(c => Filial(c, r)).Select(c => Copia(c, "IdFilial", "IdCliente"))));
         On("clientes", "listaUFIBGE", r => Json(L("ufs")));
         On("clientes", "listaCidadesIBGE", r => Json(L("cidades").Where(c => r.S("uf") == "" || Str(c, "UF") == r.S("uf"))));
         On("clientes", "listaBancosFebraban", r =>
