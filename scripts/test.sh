@@ -13,23 +13,30 @@ export LD_PRELOAD=$PWD/stubs/balanca/libmodemlines.so
 runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
 rm -rf TestResults; mkdir -p TestResults
 status=0
-for dll in 002_IntegracaoApiErp/tests/bin/Debug/net48/IntegracaoApiErp.Tests.dll 003_IntegracaoNFCe/tests/bin/Debug/net48/IntegracaoNFCe.Tests.dll 001_frentecaixa/tests/bin/Debug/frentecaixa.Tests.dll; do
-  name=$(basename "$dll" .dll)
+# The program's tests run a class at a time: each class gets its own stand-ins, database and principal.
+runs="002_IntegracaoApiErp/tests/bin/Debug/net48/IntegracaoApiErp.Tests.dll:IntegracaoApiErp.Tests
+003_IntegracaoNFCe/tests/bin/Debug/net48/IntegracaoNFCe.Tests.dll:IntegracaoNFCe.Tests"
+for c in $(grep -l '<Collection("Ambiente")>' 001_frentecaixa/tests/*.vb | xargs -n1 basename | sed 's/\.vb$//'); do
+  runs="$runs
+001_frentecaixa/tests/bin/Debug/frentecaixa.Tests.dll:frentecaixa.Tests.$c:-class frente_caixa.Tests.$c"
+done
+while IFS=: read -r dll name filtro; do
   # The program's tests reach the back office at the address of their configuration: a free port for this run.
   porta=$(python3 -c 'import socket; s = socket.socket(); s.bind(("127.0.0.1", 0)); print(s.getsockname()[1])')
-  [ -f "$dll.config" ] && sed -i "s|127\.0\.0\.1:[0-9]*/webservice|127.0.0.1:$porta/webservice|g" "$dll.config"
+  [ -f "$dll.config" ] && sed -i "s|127\\.0\\.0\\.1:[0-9]*/webservice|127.0.0.1:$porta/webservice|g" "$dll.config"
   x=""; [ -n "${DISPLAY:-}" ] || x='xvfb-run -a -s "-screen 0 1440x1024x24"'
   # In a process group of its own, so that stand-ins a test run leaves behind end with it.
-  setsid bash -c "timeout 1800 $x mono '$runner' '$dll' -noshadow -xml 'TestResults/$name.xml'" & pid=$!
+  setsid bash -c "timeout 1200 $x mono '$runner' '$dll' $filtro -noshadow -xml 'TestResults/$name.xml'" < /dev/null & pid=$!
   wait $pid
   kill -- -$pid 2> /dev/null
-done
+  echo "$name" >> TestResults/esperados
+done <<< "$runs"
 # The results files decide: a run that ends with a runner error after its tests (e.g. finalizers at domain unload) still
 # counts what it ran, and an assembly without results counts as failed.
 python3 - <<'PY' || status=1
 import os, sys, xml.etree.ElementTree as ET
 p = f = 0
-for name in ["IntegracaoApiErp.Tests", "IntegracaoNFCe.Tests", "frentecaixa.Tests"]:
+for name in open("TestResults/esperados").read().split():
     x = f"TestResults/{name}.xml"
     if not os.path.exists(x):
         print(f"{name}: no results"); f += 1; continue

@@ -22,6 +22,7 @@ Public Class Ambiente
     Public Shared ReadOnly Mensagens As New List(Of String)
     Public Shared ReadOnly Respostas As New Queue(Of DialogResult)
     Private Shared ReadOnly acoes As New List(Of KeyValuePair(Of String, Action(Of Form)))
+    Private Shared fechaDialogos As Boolean
     Private ReadOnly processos As New List(Of Process)
     Private uiThread As Thread
 
@@ -76,11 +77,24 @@ Public Class Ambiente
 
     ''' <summary>Runs the action on principal's thread, as a key press or click would.</summary>
     Public Shared Sub NaUI(acao As Action)
-        Principal.Invoke(acao)
+        NaUI(Function()
+                 acao()
+                 Return True
+             End Function)
     End Sub
 
+    ''' <summary>
+    ''' A dialog left open by a failed test would hold principal's thread for good: after 3 minutes the
+    ''' call fails and the dialogs open on that thread are closed.
+    ''' </summary>
     Public Shared Function NaUI(Of T)(funcao As Func(Of T)) As T
-        Return CType(Principal.Invoke(funcao), T)
+        If Not Principal.InvokeRequired Then Return funcao()
+        Dim chamada = Principal.BeginInvoke(funcao)
+        If Not chamada.AsyncWaitHandle.WaitOne(180000) Then
+            fechaDialogos = True
+            Throw New TimeoutException("principal's thread did not return: a dialog was left open")
+        End If
+        Return CType(Principal.EndInvoke(chamada), T)
     End Function
 
     ''' <summary>When a form with this name opens (also a modal one), the action runs once on it.</summary>
@@ -98,6 +112,10 @@ Public Class Ambiente
 
     Private Shared Sub Responde(sender As Object, e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If fechaDialogos AndAlso f IsNot Principal Then
+                f.Close()
+                Continue For
+            End If
             If f.GetType().Name = "MessageBoxForm" Then
                 If f.Tag IsNot Nothing Then Continue For
                 f.Tag = "respondida"
@@ -120,6 +138,7 @@ Public Class Ambiente
                 If acao IsNot Nothing Then f.BeginInvoke(acao, f)
             End If
         Next
+        If Application.OpenForms.Count <= 1 Then fechaDialogos = False
     End Sub
 
     Private Shared Function PortaLivre() As Integer

@@ -19,7 +19,7 @@ Public Class InicioTests
     Public Sub OrganizacaoBloqueadaEncerraOPrograma()
         Dim pasta As String = Path.Combine(Path.GetTempPath(), "fcx-bloqueada-" & Ambiente.PortaRetaguarda)
         Directory.CreateDirectory(pasta)
-        For Each arquivo In Directory.GetFiles(AppDomain.CurrentDomain.BaseDirectory)
+        For Each arquivo In Directory.GetFiles(AppDomain.CurrentDomain.BaseDirectory).Where(Function(a) {".exe", ".dll", ".config", ".so", ".xml"}.Contains(Path.GetExtension(a)))
             File.Copy(arquivo, Path.Combine(pasta, Path.GetFileName(arquivo)), True)
         Next
         Dim config As String = Path.Combine(pasta, "config_frente_caixa.xml")
