@@ -1,6 +1,6 @@
 #!/usr/bin/env bash
 # Starts the program with its stand-ins on this machine: builds what is missing, starts the SQL Server stand-in
-# (127.0.0.1:14330), the back office (127.0.0.1:8085), the scale (/tmp/frentecaixa-balanca) and the printers,
+# (port 14330 of this machine), the back office (127.0.0.1:8085), the scale (COM1 in the program's folder) and the printers,
 # then runs frentecaixa.exe under Mono on the current DISPLAY, or under Xvfb when there is none.
 set -u
 cd "$(dirname "$0")/.."
@@ -13,7 +13,7 @@ bash scripts/impressoras.sh
 mkdir -p "$root/.dados"
 dotnet stubs/SqlServer/bin/Debug/net10.0/SqlServer.dll 14330 "$root/.dados" & pids=$!
 dotnet stubs/Retaguarda/bin/Debug/net10.0/Retaguarda.dll --urls http://127.0.0.1:8085 & pids="$pids $!"
-python3 stubs/balanca/balanca.py /tmp/frentecaixa-balanca 1.250 & pids="$pids $!"
+python3 stubs/balanca/balanca.py 001_frentecaixa/src/bin/Debug/COM1 1.250 & pids="$pids $!"
 trap 'kill $pids 2>/dev/null' EXIT
 sleep 3
 make -s -C stubs/balanca || exit 1

@@ -42,8 +42,10 @@ Public Class Ambiente
         Inicia("stubs/SqlServer/bin/Debug/net10.0/SqlServer.dll", portaSql & " """ & dadosSql & """", portaSql)
 
         Dim base As String = AppDomain.CurrentDomain.BaseDirectory
+        ' The shipped settings, with this machine's name as the database server as the build writes it.
         Dim config As String = File.ReadAllText(Path.Combine(Raiz, "001_frentecaixa/src/config_frente_caixa.xml"))
-        config = config.Replace("127.0.0.1:8085", "127.0.0.1:" & PortaRetaguarda).Replace("<MSSQLServerPorta>14330<", "<MSSQLServerPorta>" & portaSql & "<")
+        config = config.Replace("127.0.0.1:8085", "127.0.0.1:" & PortaRetaguarda).Replace("<MSSQLServerPorta>14330<", "<MSSQLServerPorta>" & portaSql & "<") _
+            .Replace("<MSSQLServerServidor><", "<MSSQLServerServidor>" & Environment.MachineName & "<")
         File.WriteAllText(Path.Combine(base, "config_frente_caixa.xml"), config)
 
         Dim api As New ServiceReferenceApiGeneral.ApiGeneralSoapClient("ApiGeneralSoap", "http://127.0.0.1:" & PortaRetaguarda & "/webservice/ApiGeneral.asmx")
@@ -58,7 +60,7 @@ Public Class Ambiente
                                       AddHandler respondedor.Tick, AddressOf Responde
                                       respondedor.Start()
                                       ' The database as the Funções button creates it, before the till opens on it.
-                                      Call New configuracoesPDV().atualizaCriaBD("REDE", "127.0.0.1", "SQLEXPRESS", "sa", "fcx", portaSql.ToString())
+                                      Call New configuracoesPDV().atualizaCriaBD("REDE", Environment.MachineName, "SQLEXPRESS", "sa", "fcx", portaSql.ToString())
                                       ' The default instance, as the program's start creates it (other code reaches it as My.Forms.principal).
                                       Principal = Global.frente_caixa.My.MyProject.Forms.principal
                                       Principal.Show()

@@ -42,10 +42,14 @@ Public Class ConfiguracoesBalancaTests
         Assert.Equal("OK", New BancoDeDados().testaConexaoBanco("REDE", "127.0.0.1", "SQLEXPRESS", "sa", "fcx", Ambiente.Principal.configPDV.MSSQLServerPorta))
     End Sub
 
-    ''' <summary>The checkout scale (stubs/balanca on a pseudo-terminal) is asked for the weight, which becomes the quantity.</summary>
+    ''' <summary>
+    ''' The checkout scale (stubs/balanca on a pseudo-terminal) at the shipped port, a name the settings screen's
+    ''' upper-casing keeps, in the program's working folder, is asked for the weight, which becomes the quantity.
+    ''' </summary>
     <Fact>
     Public Sub PesoDaBalancaViraQuantidade()
-        Dim porta As String = Path.Combine(Path.GetTempPath(), "fcx-balanca-" & Ambiente.PortaRetaguarda)
+        Dim porta As String = Ambiente.Principal.configPDV.BalancaCheckoutPorta
+        Assert.Equal(porta.ToUpper(), porta)
         Using balanca = Process.Start(New ProcessStartInfo("python3", """" & Path.Combine(Ambiente.Raiz, "stubs/balanca/balanca.py") & """ " & porta & " 1.250") With {.UseShellExecute = False})
             For i = 1 To 50
                 If File.Exists(porta) Then Exit For
@@ -60,6 +64,7 @@ Public Class ConfiguracoesBalancaTests
                 Assert.Equal("1,250", qtd)
             Finally
                 balanca.Kill()
+                File.Delete(porta)
             End Try
         End Using
     End Sub

@@ -82,6 +82,28 @@ Public Class PagamentoTests
         Assert.Equal(2, New BancoDeDados().listaItensCupom(numero, "NF", 0, 1).Count)
     End Sub
 
+    ''' <summary>principal's sync timer sends the paid ticket to the back office, where tickets maintenance (Alt+M) lists it.</summary>
+    <Fact>
+    Public Sub TicketPagoChegaARetaguardaPelaSincronizacao()
+        AbreVenda(1, "12,00")
+        Dim numero As Integer = Ambiente.NaUI(Function() Ambiente.Principal.numeroCupomFiscalAberto)
+        Assert.True(Paga(Sub(f) Adiciona(f, "DINHEIRO", "12,00")).vendaFinalizada)
+        Ambiente.NaUI(Sub() Ambiente.Chama(Ambiente.Principal, "Timer_Tick", Ambiente.Principal, EventArgs.Empty))
+        Dim t = Ambiente.NaUI(Function()
+                                  Dim f As New frm_manutencao_tickets()
+                                  f.Show()
+                                  f.textNumeroTicket.Text = numero.ToString()
+                                  Return f
+                              End Function)
+        For i = 1 To 30
+            Ambiente.NaUI(Sub() Ambiente.Chama(t, "btBuscar_Click", t, EventArgs.Empty))
+            If t.lblCountRegistros.Text = "1 registro retornado" Then Exit For
+            Threading.Thread.Sleep(1000)
+        Next
+        Ambiente.NaUI(Sub() t.Close())
+        Assert.Equal("Total: 12,00", t.Label6.Text)
+    End Sub
+
     <Fact>
     Public Sub DuasFormasDePagamento()
         AbreVenda(1, "40,00")

@@ -81,6 +81,8 @@ Public Class RetaguardaTests
     <Fact>
     Public Sub FuncoesSolicitaECarregaProdutosOperadoresEVendedores()
         Dim f = Abre(Function() New frm_funcoes())
+        ' The loads are offered only on the database's own machine, which the settings name.
+        Assert.True(f.panelCargas.Enabled)
         Assert.Equal({"Carga solicitada para o caixa 1: 5 produto(s)"}, Diz(Sub() Clica(f, "btSolicitaCargaCaixa")).Skip(1).ToArray())
         ' The load window polls the back office until no load file is left.
         Dim tela As frm_log_tela_carga = Nothing

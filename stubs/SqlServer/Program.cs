@@ -1,10 +1,11 @@
-// Stand-in for Microsoft SQL Server (not the real server): speaks TDS 7.4 on 127.0.0.1 to the till's SqlClient
+// Stand-in for Microsoft SQL Server (not the real server): speaks TDS 7.4 on this machine (loopback and its own addresses) to the till's SqlClient
 // (PRELOGIN without encryption, LOGIN7, SQL batches, RPC sp_executesql) and runs the program's T-SQL on SQLite,
 // one file <database>.db per database in the data folder. Declared T-SQL column types stay in the SQLite schema
 // and type the results (bit, decimal(p,s), datetime, nvarchar).
 // Run: dotnet run --project stubs/SqlServer -- [port=14330] [dataFolder=<program folder>/data] [user=sa] [password=fcx]
 using System.Globalization;
 using System.Net;
+using System.Net.NetworkInformation;
 using System.Net.Sockets;
 using System.Numerics;
 using System.Text;
@@ -19,13 +20,23 @@ Tds.User = args.Length > 2 ? args[2] : "sa";
 Tds.Password = args.Length > 3 ? args[3] : "fcx";
 Directory.CreateDirectory(Tds.Folder);
 using (var m = Tds.Open("master")) { }
-var listener = new TcpListener(IPAddress.Loopback, port);
-listener.Start();
-Console.WriteLine($"SQL Server stand-in on 127.0.0.1:{port}, databases in {Tds.Folder}");
-while (true)
+// Loopback, and this machine's own IPv4 addresses: Mono resolves the machine's name (the till's MSSQLServerServidor) to those.
+var addresses = NetworkInterface.GetAllNetworkInterfaces().Where(n => n.OperationalStatus == OperationalStatus.Up)
+    .SelectMany(n => n.GetIPProperties().UnicastAddresses).Select(u => u.Address)
+    .Where(a => a.AddressFamily == AddressFamily.InterNetwork).Append(IPAddress.Loopback).Distinct();
+foreach (var address in addresses)
 {
-    var client = listener.AcceptTcpClient();
-    new Thread(() => new Tds(client).Run()) { IsBackground = true }.Start();
+    var listener = new TcpListener(address, port);
+    listener.Start();
+    Console.WriteLine($"SQL Server stand-in on {address}:{port}, databases in {Tds.Folder}");
+    new Thread(() =>
+    {
+        while (true)
+        {
+            var client = listener.AcceptTcpClient();
+            new Thread(() => new Tds(client).Run()) { IsBackground = true }.Start();
+        }
+    }).Start();
 }
 
 class SqlError(int number, string message, byte cls = 16) : Exception(message)
