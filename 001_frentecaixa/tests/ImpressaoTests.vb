@@ -11,7 +11,7 @@ Imports System.Text.RegularExpressions
 <Collection("Ambiente")>
 Public Class ImpressaoTests
 
-    Private Const Saida As String = "/var/spool/cups-pdf/impressoes"
+    Friend Const Saida As String = "/var/spool/cups-pdf/impressoes"
 
     Private Shared Function Itens() As List(Of cupomFiscal)
         Return New List(Of cupomFiscal) From {
@@ -135,7 +135,7 @@ Public Class ImpressaoTests
     End Sub
 
     ''' <summary>Waits up to 30 s for a PDF that cups-pdf wrote after antes and that pronto accepts.</summary>
-    Private Shared Function Impresso(antes As String(), pronto As Func(Of String, Boolean)) As String
+    Friend Shared Function Impresso(antes As String(), pronto As Func(Of String, Boolean)) As String
         For i = 1 To 60
             For Each pdf In Directory.GetFiles(Saida).Except(antes)
                 If pronto(pdf) Then Return pdf
@@ -145,7 +145,7 @@ Public Class ImpressaoTests
         Return Nothing
     End Function
 
-    Private Shared Function Executa(programa As String, argumentos As String, ByRef saida As String) As Boolean
+    Friend Shared Function Executa(programa As String, argumentos As String, ByRef saida As String) As Boolean
         Using p = Process.Start(New ProcessStartInfo(programa, argumentos) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
             saida = p.StandardOutput.ReadToEnd()
             p.WaitForExit()

@@ -104,6 +104,8 @@ Public Class RetaguardaTests
         Assert.Contains("Vendedores carregados com sucesso!", texto)
         Assert.DoesNotContain("ERRO", texto)
         Assert.Equal("CAFE TORRADO 500G", New BancoDeDados().coletaInformacoesDoItemParaVenda("7891000300305", 0).NomeProduto)
+        Dim estoque As List(Of IntegraEstoqueItensPdv) = Ambiente.Chama(New BancoDeDados(), "listaEstoqueLocal", 104, 0)
+        Assert.Equal(12.5, CDbl(estoque.Single().Qtd))
         Assert.Equal("JOAO GERENTE", New BancoDeDados().listaOperadores(2, "").Single().NomeOperador)
         Assert.Equal(2, New BancoDeDados().listaVendedores(0, "").Count)
     End Sub
@@ -328,6 +330,14 @@ Public Class RetaguardaTests
         Assert.Equal(125.0, f.saldoClientePontos)
         Assert.Equal(12.5, f.saldoClienteValor)
         Assert.Equal(3550308, CInt(f.dropCidade.SelectedValue))
+        ' Confirmed as at sale start: the back office keeps his credit limit and points.
+        Assert.Empty(Diz(Sub() Clica(f, "btSalvar")))
+        Assert.Equal(1, New BancoDeDados().sincronizaCadastrosClientes())
+        f = Abre(Function() New frm_cadastra_cliente())
+        f.textCPF.Text = "52998224725"
+        Ambiente.NaUI(Sub() Clica(f, "btBuscarCliente"))
+        Assert.Equal(125.0, f.saldoClientePontos)
+        Assert.Equal(500D, New BancoDeDados().buscaClienteFidelidade("", "", 1, 100).Single().LimiteCredito)
         f.textCPF.Text = "39053344705"
         Assert.Equal({"Cliente não encontrado"}, Diz(Sub() Clica(f, "btBuscarCliente")))
         Ambiente.NaUI(Sub()
@@ -375,6 +385,24 @@ Public Class RetaguardaTests
         Ambiente.NaUI(Sub() Clica(t, "btBuscar"))
         Assert.Equal("1 registro retornado", t.lblCountRegistros.Text)
         Assert.Equal("Total: 59,79", t.Label6.Text)
+        ' Card 30 + cash 30, discount 4,36 and change 4,57 written on each payment row as the payment screen does.
+        For Each pg In {({"CARTAO CREDITO", "30", "1"}), ({"DINHEIRO", "25,43", "2"})}
+            Assert.True(bd.atualizaFormaPagamentoCupomFiscal("880100", pg(0), CDec(pg(1)), 0, 1, 59.79D, 1, "1", 0, "", "NF", 0, New carneCrediarioFidelidade, 0, 4.36D, 4.57D,
+                0, 0, pg(2), 0, 1, 0, "", 0, "", 0, "127.0.0.1", "", "caixa", 0, "", 0) > 0)
+        Next
+        bd.sobePagamentoCupons()
+        Ambiente.NaUI(Sub() Clica(t, "btBuscar"))
+        Assert.Equal({4.36, 4.57}, {CDbl(t.gdvCupons.Rows(0).Cells("Desconto").Value), CDbl(t.gdvCupons.Rows(0).Cells("Troco").Value)})
+        ' Reprint of a ticket without a points client; then its NFC-e, which Alt+N lists.
+        Assert.Empty(Diz(Sub() ClicaCelula(t.gdvCupons, 11, 0)))
+        For Each pede In {"frm_pede_cpf_reenvio", "frm_pede_email_reenvio", "frm_pede_wpp"}
+            Ambiente.AoAbrir(pede, Sub(d) d.Close())
+        Next
+        Assert.Equal("NFCe Emitida com SUCESSO!", Diz(Sub() ClicaCelula(t.gdvCupons, 13, 0))(1))
+        Dim nfce = Abre(Function() New frm_manutencao_nfce())
+        Ambiente.NaUI(Sub() Clica(nfce, "btBuscar"))
+        Assert.Contains(55.43D, nfce.gdvNFCe.Rows.Cast(Of DataGridViewRow).Select(Function(l) CDec(l.Cells("ValorTotal").Value)))
+        Ambiente.NaUI(Sub() nfce.Close())
         Ambiente.AoAbrir("frm_cancela_cupom_no_erp", Sub(c)
                                                           CType(c, frm_cancela_cupom_no_erp).textMotivoCancelamento.Text = "CLIENTE DESISTIU"
                                                           Clica(c, "btOk")
@@ -386,19 +414,32 @@ Public Class RetaguardaTests
         Ambiente.NaUI(Sub() t.Close())
     End Sub
 
-    ''' <summary>Alt+F lists the day's openings/closings uploaded by the till and prints the chosen one.</summary>
+    ''' <summary>Alt+F lists the day's openings/closings uploaded by the till, each apart, and prints the chosen one with its float and sangria.</summary>
     <Fact>
     Public Sub HistoricoDeFechamentosListaEImprime()
-        Dim ab As New aberturaFechamentoOperador With {.IdAberturaFechamento = "0", .IdOperador = 1, .IdUnicoAberturaLoca = 9001, .NomeOperador = "MARIA CAIXA",
-            .DataHoraAbertura = Now.ToString("dd/MM/yyyy 08:00:00"), .DataHoraFechamento = Now.ToString("dd/MM/yyyy 18:00:00"), .NumeroCaixa = "1", .Suprimento = 50, .StatusFechamento = "F"}
-        Assert.True(ab.integraAB(ab, 1, 1) > 0)
+        Dim bd As New BancoDeDados()
+        Assert.Equal(1, bd.insereSangria(New sangria With {.IdAberturaFechamento = 9001, .ValorSangria = 12.5D, .OBS = "COFRE", .IdOperador = 1}, 1, 1, "127.0.0.1", "", "caixa"))
+        bd.integraSangria()
+        For Each id In {"9001", "9002"}
+            Dim ab As New aberturaFechamentoOperador With {.IdAberturaFechamento = id, .IdOperador = 1, .NomeOperador = "MARIA CAIXA",
+                .DataHoraAbertura = Now.ToString("dd/MM/yyyy 08:00:00"), .DataHoraFechamento = Now.ToString("dd/MM/yyyy 18:00:00"), .NumeroCaixa = "1", .Suprimento = 50, .StatusFechamento = "F"}
+            Assert.True(ab.integraAB(ab, 1, 1) > 0)
+        Next
         Dim f = Abre(Function() New frm_busca_aberturas_fechamento())
         Ambiente.NaUI(Sub() Clica(f, "btBuscar"))
-        Dim linha = f.gdvFechamentos.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("Operador").Value).Contains("MARIA"))
+        Dim linhas = f.gdvFechamentos.Rows.Cast(Of DataGridViewRow).Where(Function(r) CStr(r.Cells("Operador").Value).Contains("MARIA")).ToList()
+        Assert.Equal(2, linhas.Count)
+        Dim linha = linhas(0)
+        Assert.Equal("50,00", linha.Cells("Suprimento").FormattedValue)
+        Dim antes = Directory.GetFiles(ImpressaoTests.Saida)
         Assert.Empty(Diz(Sub()
                              f.gdvFechamentos.CurrentCell = linha.Cells(0)
                              Ambiente.Chama(f, "gdvFechamentos_CellClick", f.gdvFechamentos, New DataGridViewCellEventArgs(0, linha.Index))
                          End Sub))
+        Dim texto As String = Nothing
+        Assert.NotNull(ImpressaoTests.Impresso(antes, Function(pdf) ImpressaoTests.Executa("pdftotext", "-layout " & pdf & " -", texto) AndAlso texto.Contains("BORDER")))
+        Assert.Contains("Suprimento: 50,00", texto)
+        Assert.Contains("Valor 12,50", texto)
         Ambiente.NaUI(Sub()
                           f.dataSelecao.SetDate(Date.Today.AddDays(-1))
                           Clica(f, "btBuscar")

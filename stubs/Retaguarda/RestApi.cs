@@ -1,6 +1,6 @@
 // Stand-in for the ERP REST API that 002_IntegracaoApiErp calls (not the real service), kept in memory:
 // a token for each client key of the setting ErpClientKeys (comma list; default DefaultClientKey), NFC-e issue and
-// cancel for the emitter CNPJ of the setting ErpCnpj, and outboxes for e-mail and WhatsApp. RestApiNFCe.cs holds 003's API.
+// cancel for the emitter CNPJ of the setting ErpCnpj and organisation ErpIdOrganizacao (default 1), listed with 003's notes, and outboxes for e-mail and WhatsApp. RestApiNFCe.cs holds 003's API.
 // Every reply is RetornoApi-shaped: {code: 0 on success, else the HTTP status; msg; content}.
 using System.Net.Mail;
 using System.Text;
@@ -18,6 +18,7 @@ public static class RestApi
         var keys = (app.Configuration["ErpClientKeys"] ?? DefaultClientKey).Split(',', StringSplitOptions.RemoveEmptyEntries | StringSplitOptions.TrimEntries)
             .Select(Guid.Parse).ToHashSet();
         var cnpj = Digits(app.Configuration["ErpCnpj"] ?? "11222333000181");
+        var org = int.TryParse(app.Configuration["ErpIdOrganizacao"], out var o) ? o : 1; // the organisation the client keys belong to
         app.MapGet("/Api/AuthApi", (Guid clientKey) =>
         {
             if (!keys.Contains(clientKey)) return R(401, "ClientKey não autorizada: " + clientKey);
@@ -40,8 +41,9 @@ public static class RestApi
             var pago = Math.Round(n.FormasPagamentos.Sum(p => p.Valor), 2);
             if (total <= 0) return R(400, $"Total da NFC-e inválido: {total:F2}");
             if (pago < total) return R(400, $"Pagamento de {pago:F2} menor que o total da NFC-e de {total:F2}");
-            var nota = Emitir(new Nota { Dono = dono, IdFilial = n.IdFilial, NumeroCaixa = n.NumeroCaixa, IdOperador = n.IdOperador, NomeOperador = n.NomeOperador,
-                Origem = "API", ValorTotal = (decimal)total, Email = n.Email, CpfCnpj = doc }, cnpj, 35, 1,
+            // Filed under the emitter's CNPJ and organisation, as 003's API lists them: one back office, one emitter.
+            var nota = Emitir(new Nota { Dono = cnpj, IdOrganizacao = org, IdFilial = n.IdFilial, NumeroCaixa = n.NumeroCaixa, IdOperador = n.IdOperador, NomeOperador = n.NomeOperador,
+                Origem = "FRENTECAIXA", ValorTotal = (decimal)total, Email = n.Email, CpfCnpj = doc }, cnpj, 35, 1,
                 n.Itens.Select(i => $"{i.IdProduto} {i.Quantidade:0.###} x {i.Preco:F2} = {i.Preco * i.Quantidade - (i.Deconto ?? 0):F2}")
                     .Concat(n.FormasPagamentos.Select(p => $"{p.FormaPagamento} {p.Valor:F2}")).Append($"Troco {pago - total:F2}"));
             lock (Outbox)
@@ -55,7 +57,7 @@ public static class RestApi
         {
             var dono = Bearer(req);
             if (dono == null) return R(401, "Token de acesso inválido");
-            var (code, msg, nota) = Cancelar(dono, uuid, motivo);
+            var (code, msg, nota) = Cancelar(cnpj, uuid, motivo);
             return code == 0 ? R(0, msg, new { uuid, chave = nota.Chave, dataCancelamento = nota.DataCancelamento }) : R(code, msg);
         });
         app.MapPost("/Api/Email", (HttpRequest req, List<EmailIn> mails) =>

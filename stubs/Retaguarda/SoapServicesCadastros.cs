@@ -34,7 +34,9 @@ public static partial class SoapServices
                         ("SaldoMinimoResgatePontuacaoCliente", 0), ("LimiteCredito", 0));
                     L("clientes").Add(atual);
                 }
-                foreach (var kv in c.Where(kv => kv.Key != "idCliente" && kv.Value != null).ToList()) atual[kv.Key] = kv.Value.DeepClone();
+                // The till doesn't manage credit limit, closing day and points: a client already held keeps them.
+                string[] daRetaguarda = atual["nomeCliente"] == null ? [] : ["LimiteCredito", "DiaFechamentoFidelidade", "SaldoEmValorPontosCliente", "SaldoEmPontosCliente", "SaldoMinimoResgatePontuacaoCliente"];
+                foreach (var kv in c.Where(kv => kv.Key != "idCliente" && kv.Value != null && !daRetaguarda.Contains(kv.Key)).ToList()) atual[kv.Key] = kv.Value.DeepClone();
             }
             return "OK";
         });
@@ -112,7 +114,7 @@ public static partial class SoapServices
             return L("cargas").RemoveAll(c => Str(c, "Nome") == nome) > 0 ? "Arquivo de carga excluído" : "Arquivo de carga não encontrado";
         });
         On("produtos", "listaEstoqueItensParaIntegrar", r => L("estoque").Any(e => Filial(e, r) && !Integrado(e))
-            ? Json(L("estoque").Where(e => Filial(e, r) && !Integrado(e)).Select(e => new { IdSku = (int)Num(e, "IdSku"), Qtd = Num(e, "Qtd").ToString(System.Globalization.CultureInfo.InvariantCulture), SequenciaFilho = Str(e, "SequenciaFilho") })) : "");
+            ? Json(L("estoque").Where(e => Filial(e, r) && !Integrado(e)).Select(e => new { IdSku = (int)Num(e, "IdSku"), Qtd = Num(e, "Qtd").ToString(Br), SequenciaFilho = Str(e, "SequenciaFilho") })) : "");
         On("produtos", "atualizaRetornoIntegracaoEstoque", r =>
         {
             foreach (var i in Parse(r.S("strItensJson")).AsArray().OfType<JsonObject>())
@@ -231,7 +233,7 @@ public static partial class SoapServices
         {
             var c = Copia(p);
             c["QtdEstoqueFilial"] = L("estoque").Where(e => Num(e, "IdFilial") == filial && Num(e, "IdSku") == Num(p, "CodigoProdutoRetaguarda")
-                && Str(e, "SequenciaFilho") == Num(p, "IdSeqenciaProdutoFilho").ToString()).Sum(e => Num(e, "Qtd")).ToString(System.Globalization.CultureInfo.InvariantCulture);
+                && Str(e, "SequenciaFilho") == Num(p, "IdSeqenciaProdutoFilho").ToString()).Sum(e => Num(e, "Qtd")).ToString(Br); // read by CDbl under pt-BR
             return c;
         }).Take(qtd > 0 ? qtd : int.MaxValue).ToList();
         L("cargas").Add(Obj(("IdFilial", filial), ("NumeroCaixa", caixa), ("Nome", $"carga_{filial}_{caixa}_{Guid.NewGuid():N}.txt"), ("Conteudo", Gzip64(Json(prods)))));

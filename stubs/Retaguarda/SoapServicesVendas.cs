@@ -77,7 +77,8 @@ public static partial class SoapServices
                 ("IdVendedor", r.I("idVendedor")), ("Desconto", r.D("desconto")), ("QtdParcelas", r.I("qtdParcelaFidelidade")), ("Data", Data(r.S("dataPagamento"))?.ToString("dd/MM/yyyy HH:mm:ss") ?? Agora()),
                 ("Troco", r.D("troco")), ("Sequencia", r.I("sequenciaPagamento"))));
             c["TotalCupom"] = r.D("totalCupom"); c["IdOperador"] = r.I("idOperador"); c["IdVendedor"] = r.I("idVendedor");
-            c["Troco"] = Arr(c, "Pagamentos").Sum(p => Num(p, "Troco")); c["Desconto"] = Arr(c, "Pagamentos").Sum(p => Num(p, "Desconto"));
+            // Every payment row carries the coupon's discount and change (the till's readers take one row's): not summed.
+            c["Troco"] = r.D("troco"); c["Desconto"] = r.D("desconto");
             foreach (var (k, v) in new[] { ("DadosClienteEntrega", r.S("entregaLocalDadosCliente")), ("DadosOrcamentoLocal", r.S("orcamentoLocal")),
                 ("DocClientePontuacao", r.S("docClientePontuacao")), ("IdCliente", r.I("idCliente").ToString()), ("IdOrcamentoLocal", r.I("orcamentoLocalID").ToString()),
                 ("IdClienteEntrega", r.I("entregaLocalIdCliente").ToString()), ("IdClientePontuacao", r.I("idClientePontuacao").ToString()) })
@@ -188,6 +189,10 @@ public static partial class SoapServices
         On("operadores", "integraAberturaFechamentoOperador", r =>
         {
             var ab = LerXml(r.S("strAB"), "aberturaFechamentoOperador").First();
+            // The till's own id of the opening (its sangrias name it too) keys the closing with till and branch.
+            ab["IdUnicoAberturaLoca"] = Num(ab, "IdAberturaFechamento");
+            foreach (var k in new[] { "Suprimento", "GTInicial", "GTFinal", "CancelamentoInicial", "CancelamentoFinal", "VendaBrutaDiariaAbertura", "VendaBrutaDiariaFechamento" })
+                ab[k] = Num(ab, k) + 0.00m; // numbers with cents (a float column of the closings grid), as the screen formats them
             if (Num(ab, "IdOperador") <= 0 || Data(Str(ab, "DataHoraAbertura")) == null) return 0;
             var ja = L("aberturas").FirstOrDefault(x => Num(x, "IdFilial") == r.I("idFilial") && Num(x, "NumeroCaixa") == Num(ab, "NumeroCaixa") && Num(x, "IdUnicoAberturaLoca") == Num(ab, "IdUnicoAberturaLoca"));
             var id = ja == null ? NovoId("aberturas", "IdAberturaFechamento") : (int)Num(ja, "IdAberturaFechamento");
@@ -215,7 +220,7 @@ public static partial class SoapServices
                 && Data(Str(o, data)) is { } d && d >= de && d <= ate;
             var pags = L("cupons").Where(c => Num(c, "IdFilial") == Num(a, "IdFilial") && Num(c, "NumeroCaixa") == Num(a, "NumeroCaixa") && Str(c, "Status") != "CANCELADO")
                 .SelectMany(c => Arr(c, "Pagamentos").Select(p => Obj(("IdOperador", Num(p, "IdOperador")), ("NumeroCaixa", Num(c, "NumeroCaixa")), ("Data", Str(p, "Data")),
-                    ("Nome", Str(p, "FormaPagamento")), ("Valor", Num(p, "Valor") - Num(p, "Troco"))))).Where(p => Meu(p, "Data")).ToList();
+                    ("Nome", Str(p, "FormaPagamento")), ("Valor", Num(p, "Valor"))))).Where(p => Meu(p, "Data")).ToList();
             var receb = L("recebimentos").Where(p => Meu(p, "Data")).ToList();
             JsonArray Soma(IEnumerable<(string n, decimal v)> l) => new(l.GroupBy(x => x.n).Select(g => (JsonNode)Obj(("Nome", g.Key), ("Valor", g.Sum(x => x.v)))).ToArray());
             var info = Copia(a);
@@ -282,7 +287,7 @@ public static partial class SoapServices
                 ("ParcelasDetalhadas", new JsonArray(g.Select(x => (JsonNode)Obj(("IdParcelaLocal", Num(x, "IdParcelamentoConta")), ("IdCupom", Num(c, "Numero")),
                     ("NumeroParcela", Num(x, "NumeroParcela")), ("ValorParcela", Num(x, "ValorParcela")), ("Vencimento", Str(x, "DataVencimento")), ("TipoCupom", Str(c, "TipoCupom")))).ToArray())))).ToArray())),
             ("Troco", Num(c, "Troco")), ("IdOperador", idOp), ("NomeClienteFidelidade", NomeDe("clientes", "idCliente", idCli, "nomeCliente")),
-            ("CodigoClienteFidelidade", idCli > 0 ? idCli.ToString() : ""), ("Desconto", Num(c, "Desconto")), ("NumeroCaixa", (int)Num(c, "NumeroCaixa")),
+            ("CodigoClienteFidelidade", idCli.ToString()), ("Desconto", Num(c, "Desconto")), ("NumeroCaixa", (int)Num(c, "NumeroCaixa")),
             ("IdFilial", Num(c, "IdFilial").ToString()), ("TipoCupom", Str(c, "TipoCupom")), ("IdOrcamentoLocal", Num(c, "IdOrcamentoLocal")),
             ("DadosClienteEntregaIdClienteLocal", Num(c, "IdClienteEntrega")), ("DadosOrcamentoLocal", Str(c, "DadosOrcamentoLocal")),
             ("DadosClienteEntrega", Str(c, "DadosClienteEntrega")), ("DadosClientePontuacao", Str(c, "DocClientePontuacao")));
