@@ -35,9 +35,11 @@ Public Class frm_pagamento_cupom
         totalCompra = CDbl(total)
         configPDV = New configuracoesPDV().listaConfiguracoesPDV
 
-        ' frm_desconto reads lblTotalCompra as the sale total and writes lblDesconto.
+        ' frm_desconto reads lblTotalCompra as the sale total and adds to the discount shown in
+        ' lblDesconto, which starts with the comanda's discount (frm_busca_comanda).
         lblTotalCompra.Text = FormatNumber(totalCompra, 2)
-        lblDesconto.Text = "desconto: " & FormatNumber(0, 2)
+        descontoPagamento = principal.descontoComanda
+        lblDesconto.Text = "desconto: " & FormatNumber(descontoPagamento, 2)
         lblCliente.Text = ""
         lblNomeCliente.Text = ""
         defineClienteEntrega(idCliente, "")
@@ -288,6 +290,19 @@ Public Class frm_pagamento_cupom
         imprimeComprovantesFidelidade(p, numeroCupom, fiscal, dadosEntrega)
         If p.idOrcamentoVenda > 0 Then
             Call New BancoDadosOrcamento().finalizaOrcamentoVenda(p.idOrcamentoVenda, idOperador, p.configPDV.GetMacAddress())
+        End If
+        If p.idVendaComanda > 0 Then
+            ' The comanda of the sale is confirmed as paid with this coupon, as frm_busca_comanda
+            ' confirms the ones it closes itself; the back office then no longer lists it.
+            Try
+                Dim servComd As New ServiceReferenceComanda.comanda_pre_vendaSoapClient
+                Dim retBaixaCmd As String = servComd.confirmaBaixaComanda(p.idVendaComanda, Date.Now, p.PrePagaPagamentoEncomendas, numeroCupom, tipoCupom, idOperador, numeroCaixa)
+                If retBaixaCmd.IndexOf("ERRO_BAIXA_COMANDA-") >= 0 Then
+                    MsgBox("ATENÇÃO" & vbCrLf & "OCORREU UM ERRO AO BAIXAR A COMANDA, AVISE O SUPORTE TÉCNICO URGENTE!" & vbCrLf & vbCrLf & retBaixaCmd, vbCritical)
+                End If
+            Catch ex As Exception
+                MsgBox("HOUVE UM ERRO NO RETORNO DO WEBSERVICE!" & vbNewLine & ex.ToString, vbCritical)
+            End Try
         End If
 
         vendaFinalizada = True

@@ -263,6 +263,7 @@ Partial Public Class principal
         idVendaComanda = 0
         obsTicket = ""
         PrePagaPagamentoEncomendas = ""
+        descontoComanda = 0
         CupomFiscal.Clear()
         sequenciaItem = 0
         cupomAberto = False

@@ -192,9 +192,12 @@ Public Class RetaguardaTests
         End Try
     End Sub
 
-    ''' <summary>A pre-paid comanda fills the sale; a missing one is reported; a POSPAGA one with encomenda items is closed in the back office.</summary>
+    ''' <summary>
+    ''' A pre-paid comanda fills the sale and, paid with F5, gives its discount to the payment and is closed in the
+    ''' back office; a missing one is reported; a POSPAGA one with encomenda items is closed in the back office.
+    ''' </summary>
     <Fact>
-    Public Sub ComandaPreVendaCarregaItensNaVenda()
+    Public Sub ComandaPreVendaCarregaItensEPagaEFechada()
         Cadastros()
         CaixaAberto()
         Dim f = Abre(Function() New frm_busca_comanda())
@@ -210,7 +213,21 @@ Public Class RetaguardaTests
         Assert.Equal({"7891000100103", "7891000500501"}, Ambiente.NaUI(Function() p.CupomFiscal.Select(Function(i) i.ItemCodigoEAN).ToArray()))
         Assert.Equal(501, p.idVendaComanda)
         Assert.Equal("MESA 4", p.obsTicket)
-        CancelaVenda()
+        Dim numero As Integer = Ambiente.NaUI(Function() p.numeroCupomFiscalAberto)
+        Dim desconto As String = ""
+        Ambiente.AoAbrir("frm_pagamento_cupom", Sub(pg)
+                                                    Dim fp = CType(pg, frm_pagamento_cupom)
+                                                    desconto = fp.lblDesconto.Text
+                                                    Ambiente.Chama(fp, "textCartaoFidelidade_KeyDown", fp.textCartaoFidelidade, New KeyEventArgs(Keys.Enter))
+                                                    If Not fp.vendaFinalizada Then fp.Close()
+                                                End Sub)
+        Diz(Sub() Ambiente.Chama(p, "principal_KeyUp", p, New KeyEventArgs(Keys.F5)))
+        Assert.Equal("desconto: 2,00", desconto)
+        Assert.Equal(2D, CDec(New BancoDeDados().listaPagamentosCupom(numero, "NF", 0, 1).Single().Desconto))
+        f = Abre(Function() New frm_busca_comanda())
+        f.textNumeroComanda.Text = "10"
+        Assert.Equal({"Comanda 10 não encontrada ou já fechada"}, Diz(Sub() Clica(f, "btBuscar")))
+        Ambiente.NaUI(Sub() f.Close())
     End Sub
 
     <Fact>

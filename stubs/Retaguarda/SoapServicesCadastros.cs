@@ -134,7 +134,8 @@ public static partial class SoapServices
         {
             var c = L("comandas").FirstOrDefault(x => Num(x, "IdVendaComanda") == r.I("idComanda"));
             if (c == null || Num(c, "ComandaFechada") == 1) return $"ERRO_BAIXA_COMANDA-comanda {r.I("idComanda")} não encontrada ou já baixada";
-            c["ComandaFechada"] = 1; c["DataPagamento"] = r.S("dataPagamento"); c["Cupom"] = r.I("pCupom"); c["IdOperadorPagamento"] = r.I("pIdOperadorPagamento");
+            c["ComandaFechada"] = 1; c["DataPagamento"] = r.S("dataPagamento"); c["Cupom"] = r.I("pCupom"); c["TipoCupom"] = r.S("pTipoCupom");
+            c["StatusPagamentoEncomenda"] = r.S("pStatusPagamentoEncomenda"); c["IdOperadorPagamento"] = r.I("pIdOperadorPagamento");
             return $"Comanda {Num(c, "NumeroComanda")} baixada-MSG";
         });
 
