@@ -109,6 +109,7 @@ Public Class frm_envia_cfe_email
                 Dim ret As Integer = enviaMsg(textEmail.Text, "Cupom Fiscal Nº " & numeroCFEEnviar & " Chave: " & chaveCFEEnviar, msg, caminhoPDF)
                 ' On failure the form stays open with the typed address so the user can retry.
                 If ret = 1 Then
+                    Me.Enabled = True ' a disabled form ignores Close under Mono
                     Me.Close()
                 Else
                     MsgBox("E-mail não enviado, houve um erro", MsgBoxStyle.Critical)

@@ -29,6 +29,7 @@ Partial Class frm_lista_cupons_sat_fiscal
         Me.btReimprimir = New System.Windows.Forms.Button()
         Me.btCancelar = New System.Windows.Forms.Button()
         Me.btReenviar = New System.Windows.Forms.Button()
+        Me.btEmail = New System.Windows.Forms.Button()
         Me.btFechar = New System.Windows.Forms.Button()
         CType(Me.gdvCupons, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
@@ -126,6 +127,15 @@ Partial Class frm_lista_cupons_sat_fiscal
         Me.btReenviar.Name = "btReenviar"
         Me.btReenviar.TabIndex = 11
         '
+        'btEmail
+        '
+        Me.btEmail.Location = New System.Drawing.Point(446, 438)
+        Me.btEmail.Size = New System.Drawing.Size(140, 26)
+        Me.btEmail.Text = "Enviar por e-mail"
+        Me.btEmail.UseVisualStyleBackColor = True
+        Me.btEmail.Name = "btEmail"
+        Me.btEmail.TabIndex = 13
+        '
         'btFechar
         '
         Me.btFechar.Location = New System.Drawing.Point(786, 438)
@@ -142,6 +152,7 @@ Partial Class frm_lista_cupons_sat_fiscal
         Me.ClientSize = New System.Drawing.Size(894, 472)
         Me.Controls.Add(Me.btFechar)
         Me.Controls.Add(Me.btReenviar)
+        Me.Controls.Add(Me.btEmail)
         Me.Controls.Add(Me.btCancelar)
         Me.Controls.Add(Me.btReimprimir)
         Me.Controls.Add(Me.lblCountRegistros)
@@ -170,4 +181,5 @@ Partial Class frm_lista_cupons_sat_fiscal
     Friend WithEvents btCancelar As Button
     Friend WithEvents btReenviar As Button
     Friend WithEvents btFechar As Button
+    Friend WithEvents btEmail As Button
 End Class

@@ -2,7 +2,7 @@ Option Compare Text
 
 ''' <summary>
 ''' The SAT coupons this till still holds in CuponsSatFiscal (the ones not yet taken by the back
-''' office): reprint, cancel on the SAT and resend to the back office.
+''' office): reprint, e-mail, cancel on the SAT and resend to the back office.
 ''' </summary>
 Public Class frm_lista_cupons_sat_fiscal
 
@@ -37,10 +37,19 @@ Public Class frm_lista_cupons_sat_fiscal
         Return gdvCupons.CurrentRow.DataBoundItem
     End Function
 
+    Private Sub btReimprimir_Click(sender As Object, e As EventArgs) Handles btReimprimir.Click
+        extrato(0)
+    End Sub
+
+    Private Sub btEmail_Click(sender As Object, e As EventArgs) Handles btEmail.Click
+        extrato(1)
+    End Sub
+
     ''' <summary>
     ''' Only an authorized coupon (status 06000) keeps its XML and QR code signature for the extract.
+    ''' With enviaEmail = 1 the extract goes to frm_envia_cfe_email instead of the printer.
     ''' </summary>
-    Private Sub btReimprimir_Click(sender As Object, e As EventArgs) Handles btReimprimir.Click
+    Private Sub extrato(enviaEmail As Integer)
         Dim c As CFeSatFiscal = cupomSelecionado()
         If c Is Nothing Then Exit Sub
         If c.CupomDecriptografado = "" Then
@@ -48,9 +57,9 @@ Public Class frm_lista_cupons_sat_fiscal
             Exit Sub
         End If
         Try
-            c.imprimeExtratoVenda(c.CupomDecriptografado, c.AssinaturaQRCodeCriptografado, c.EntregaLocalIdCliente, 0, c.IdOrcamentoLocal, c.IdPedidoERP)
+            c.imprimeExtratoVenda(c.CupomDecriptografado, c.AssinaturaQRCodeCriptografado, c.EntregaLocalIdCliente, enviaEmail, c.IdOrcamentoLocal, c.IdPedidoERP)
         Catch ex As Exception
-            configuracoesPDV.gravaLogLocal("AO REIMPRIMIR CUPOM SAT" & vbNewLine & ex.ToString)
+            configuracoesPDV.gravaLogLocal(IIf(enviaEmail = 1, "AO ENVIAR CUPOM SAT POR E-MAIL", "AO REIMPRIMIR CUPOM SAT") & vbNewLine & ex.ToString)
             MsgBox(ex.Message, MsgBoxStyle.Critical, "")
         End Try
     End Sub

@@ -104,7 +104,7 @@ Public Class SatTests
     End Sub
 
     <Fact>
-    Public Sub VendaFiscalF3F5AutorizadaImpressaEnviadaEOferecidaPorEmail()
+    Public Sub VendaFiscalF3F5AutorizadaImpressaEEnviada()
         Ambiente.NaUI(Sub()
                           Produto(101, "7891000100103", "ARROZ TIPO 1 5KG", "24,90")
                           Dim p = Ambiente.Principal
@@ -143,19 +143,6 @@ Public Class SatTests
         ' Uploaded to the back office (cfe.incluiCupons), which then lists it.
         Assert.True(Ambiente.NaUI(Function() New CFeSatFiscal().enviaCuponsServidor()) > 0)
         Assert.Contains(cfe.Chave, CfesNaRetaguarda())
-
-        ' The e-mail offer: the receipt as a PDF sent through the back office's e-mail service.
-        Dim email As Form = Nothing
-        Ambiente.AoAbrir("frm_envia_cfe_email", Sub(f) f.BeginInvoke(Sub()
-                                                    email = f
-                                                    CType(f, frm_envia_cfe_email).textEmail.Text = "cliente@exemplo.com.br"
-                                                    Ambiente.Chama(f, "btOK_Click", f, EventArgs.Empty)
-                                                    If Not f.IsDisposed Then f.Close()
-                                                End Sub))
-        msgs = Mensagens(Sub() Ambiente.NaUI(Sub() cfe.imprimeExtratoVenda(cfe.CupomDecriptografado, cfe.AssinaturaQRCodeCriptografado, 0, 1, 0, 0)))
-        Assert.Equal("", msgs)
-        Assert.False(email.Visible)
-        Assert.True(File.Exists(AppDomain.CurrentDomain.BaseDirectory & "TEMP_CUPONS_CFE/" & cfe.Chave & ".pdf"))
     End Sub
 
     ''' <summary>Only the last CF-e can be cancelled, once; the cancellation goes to the back office.</summary>
@@ -262,6 +249,37 @@ Public Class SatTests
             Cfg.SatServerCaminhoRede = caminho
             Cfg.SatServer = servidor
         End Try
+    End Sub
+
+    ''' <summary>Funções LOG SAT REDE and FILA DO SAT REDE show their folder's files in Explorer (stubs/explorer).</summary>
+    <Fact>
+    Public Sub LogEFilaDoSatRedeMostramSuasPastas()
+        For Each botao In {"btAbrirLogSATRede:LOG_SAT_REDE", "btFilaSATREDE:SAT-SERVER/ENVIAR"}
+            Dim pasta = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, botao.Split(":")(1))
+            Directory.CreateDirectory(pasta)
+            File.WriteAllText(Path.Combine(pasta, "teste-explorer.txt"), "1")
+            Ambiente.NaUI(Sub()
+                              Using funcoes As New frm_funcoes
+                                  Ambiente.Chama(funcoes, botao.Split(":")(0) & "_Click", funcoes, EventArgs.Empty)
+                              End Using
+                          End Sub)
+            ' Explorer's window is the stand-in's xmessage, titled with the folder and listing its files.
+            Dim janela As Diagnostics.Process = Nothing
+            For i = 1 To 50
+                janela = Diagnostics.Process.GetProcesses().FirstOrDefault(Function(x)
+                                                                                Dim linha As String = ""
+                                                                                Try
+                                                                                    linha = File.ReadAllText("/proc/" & x.Id & "/cmdline")
+                                                                                Catch ex As IOException
+                                                                                End Try
+                                                                                Return linha.StartsWith("xmessage" & vbNullChar & "-title" & vbNullChar & pasta & "/" & vbNullChar) AndAlso linha.Contains("teste-explorer.txt")
+                                                                            End Function)
+                If janela IsNot Nothing Then Exit For
+                Threading.Thread.Sleep(100)
+            Next
+            Assert.NotNull(janela)
+            janela.Kill()
+        Next
     End Sub
 
     ''' <summary>Funções Alt+O: the SAT button of a service order issues its CF-e, tied to the OS.</summary>

@@ -109,7 +109,7 @@ Public Class TrocasNfceSatTests
     End Sub
 
     <Fact>
-    Public Sub CupomSatReimpressoECancelado()
+    Public Sub CupomSatReimpressoEnviadoPorEmailECancelado()
         Dim chave As String = Ambiente.NaUI(Function()
                                                 Dim cfg = Ambiente.Principal.configPDV
                                                 ' The products as the Funções load puts them in the till's table (geraXml leaves out the others).
@@ -133,6 +133,16 @@ Public Class TrocasNfceSatTests
         Dim linha = Function() Ambiente.NaUI(Function() f.gdvCupons.Rows.Cast(Of DataGridViewRow).Single(Function(r) r.Cells("Chave").Value = chave))
         Ambiente.NaUI(Sub() f.gdvCupons.CurrentCell = linha().Cells("IdCupom"))
         Assert.Equal("", Clica(f, "btReimprimir"))
+        ' The e-mail form sends the extract as a PDF through the back office's e-mail service and closes when it takes it.
+        Dim enviado As Boolean = False
+        Ambiente.AoAbrir("frm_envia_cfe_email", Sub(m)
+                                                    CType(m, frm_envia_cfe_email).textEmail.Text = "cliente@exemplo.com.br"
+                                                    Ambiente.Chama(m, "btOK_Click", m, EventArgs.Empty)
+                                                    enviado = Not m.Visible
+                                                    m.Close()
+                                                End Sub)
+        Assert.Equal("", Clica(f, "btEmail"))
+        Assert.True(enviado)
         Assert.Equal("Confirma cancelamento do cupom SAT " & linha().Cells("IdCupom").Value & "?" & vbLf & "Cupom SAT Fiscal cancelado com sucesso!", Clica(f, "btCancelar"))
         Ambiente.NaUI(Sub() f.gdvCupons.CurrentCell = linha().Cells("IdCupom"))
         Assert.Contains("ja cancelado", Clica(f, "btCancelar"))
