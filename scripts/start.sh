@@ -18,5 +18,6 @@ trap 'kill $pids 2>/dev/null' EXIT
 sleep 3
 make -s -C stubs/balanca || exit 1
 export LD_PRELOAD=$root/stubs/balanca/libmodemlines.so
+export PATH=$root/stubs/explorer:$PATH
 cd 001_frentecaixa/src/bin/Debug
 if [ -n "${DISPLAY:-}" ]; then mono frentecaixa.exe; else xvfb-run -a -s "-screen 0 1440x1024x24" mono frentecaixa.exe; fi

@@ -10,6 +10,8 @@ done
 make -s -C stubs/balanca || exit 1
 # Mono's SerialPort on the scale stand-in's pseudo-terminal needs its modem-line requests answered (stubs/balanca).
 export LD_PRELOAD=$PWD/stubs/balanca/libmodemlines.so
+# Windows Explorer's stand-in, found on PATH as the program starts it (stubs/explorer).
+export PATH=$PWD/stubs/explorer:$PATH
 runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
 rm -rf TestResults; mkdir -p TestResults
 status=0

@@ -421,18 +421,20 @@ Public Class frm_funcoes
     End Sub
 
     ''' <summary>
-    ''' When the folder does not exist nothing happens and no message is shown.
+    ''' When the folder does not exist nothing happens and no message is shown. The folder goes
+    ''' as this system writes it: Mono reads a trailing backslash on Explorer's command line as an
+    ''' escape.
     ''' </summary>
     Private Sub btAbrirLogSATRede_Click(sender As Object, e As EventArgs) Handles btAbrirLogSATRede.Click
         Dim inicial As String = AppDomain.CurrentDomain.BaseDirectory & "LOG_SAT_REDE\"
         If Directory.Exists(inicial) Then
-            Process.Start("explorer.exe", inicial)
+            Process.Start("explorer.exe", Path.GetFullPath(inicial))
         End If
     End Sub
     Private Sub btFilaSATREDE_Click(sender As Object, e As EventArgs) Handles btFilaSATREDE.Click
         Dim inicial As String = AppDomain.CurrentDomain.BaseDirectory & "SAT-SERVER\ENVIAR\"
         If Directory.Exists(inicial) Then
-            Process.Start("explorer.exe", inicial)
+            Process.Start("explorer.exe", Path.GetFullPath(inicial))
         End If
     End Sub
 
