@@ -1,7 +1,9 @@
 #!/usr/bin/env bash
 # Starts the program with its stand-ins on this machine: builds what is missing, starts the SQL Server stand-in
 # (127.0.0.1:14330), the back office (127.0.0.1:8085), the scale (/tmp/frentecaixa-balanca) and the printers,
-# then runs frentecaixa.exe under Mono on the current DISPLAY, or under Xvfb when there is none.
+# then runs frentecaixa.exe under Mono on the current DISPLAY, or under Xvfb when there is none, with the openbox
+# window manager: without one Mono's forms don't learn which window is active, so after a dialog closes the keys reach no
+# control and a dialog's Close can be refused.
 set -u
 cd "$(dirname "$0")/.."
 root=$PWD
@@ -19,4 +21,6 @@ sleep 3
 make -s -C stubs/balanca || exit 1
 export LD_PRELOAD=$root/stubs/balanca/libmodemlines.so
 cd 001_frentecaixa/src/bin/Debug
-if [ -n "${DISPLAY:-}" ]; then mono frentecaixa.exe; else xvfb-run -a -s "-screen 0 1440x1024x24" mono frentecaixa.exe; fi
+if [ -n "${DISPLAY:-}" ]; then mono frentecaixa.exe; exit; fi
+dpkg -s openbox > /dev/null 2>&1 || DEBIAN_FRONTEND=noninteractive apt-get install -y -q --no-install-recommends openbox > /dev/null
+xvfb-run -a -s "-screen 0 1440x1024x24" sh -c 'openbox & exec mono frentecaixa.exe'

@@ -173,6 +173,7 @@ Public Class frm_paga_conta_receber
                                 MsgBox("" & resultado & "", MsgBoxStyle.Information, "")
                             End If
 
+                            Me.Enabled = True ' a disabled form ignores Close under Mono
                             Me.Close()
                         ElseIf contas.Count = 1 Then
                             ' The amount in textValor is not sent on this path, only juros and
@@ -184,6 +185,7 @@ Public Class frm_paga_conta_receber
                                 MsgBox("" & resultado & "", MsgBoxStyle.Information, "")
                             End If
 
+                            Me.Enabled = True ' a disabled form ignores Close under Mono
                             Me.Close()
                         ElseIf contas.Count > 1 Then
                             ' Every account gets the same payment method because the whole list
@@ -221,6 +223,7 @@ Public Class frm_paga_conta_receber
                                     ' alone when there is no installment, for example "15/2, 18".
                                     imprimeComprovante(valorPago, dropFormaPagamento.SelectedItem.FormaPagamento, idsContasEnvolvidas)
                                 End If
+                                Me.Enabled = True ' a disabled form ignores Close under Mono
                                 Me.Close()
 
                             End Using

@@ -32,12 +32,9 @@ Public Class RetaguardaTests
         Ambiente.Chama(f, botao & "_Click", f, EventArgs.Empty)
     End Sub
 
-    ''' <summary>The payment form, when it opens, confirms with the values it was given.</summary>
+    ''' <summary>The payment form, when it opens, confirms with the values it was given and closes itself.</summary>
     Private Shared Sub ConfirmaPagamento()
-        Ambiente.AoAbrir("frm_paga_conta_receber", Sub(p)
-                                                       Clica(p, "btConfirmar")
-                                                       If Not p.IsDisposed Then p.Close()
-                                                   End Sub)
+        Ambiente.AoAbrir("frm_paga_conta_receber", Sub(p) Clica(p, "btConfirmar"))
     End Sub
 
     Private Shared Sub ClicaCelula(grade As DataGridView, coluna As Integer, linha As Integer)
