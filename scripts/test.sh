@@ -16,8 +16,9 @@ runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.conso
 rm -rf TestResults; mkdir -p TestResults
 status=0
 # The program's tests run a class at a time: each class gets its own stand-ins, database and principal.
-runs="002_IntegracaoApiErp/tests/bin/Debug/net48/IntegracaoApiErp.Tests.dll:IntegracaoApiErp.Tests
-003_IntegracaoNFCe/tests/bin/Debug/net48/IntegracaoNFCe.Tests.dll:IntegracaoNFCe.Tests"
+# The libraries' tests run without an application domain of their own: Mono can hang unloading one (its timer thread).
+runs="002_IntegracaoApiErp/tests/bin/Debug/net48/IntegracaoApiErp.Tests.dll:IntegracaoApiErp.Tests:-noappdomain
+003_IntegracaoNFCe/tests/bin/Debug/net48/IntegracaoNFCe.Tests.dll:IntegracaoNFCe.Tests:-noappdomain"
 for c in $(grep -l '<Collection("Ambiente")>' 001_frentecaixa/tests/*.vb | xargs -n1 basename | sed 's/\.vb$//'); do
   runs="$runs
 001_frentecaixa/tests/bin/Debug/frentecaixa.Tests.dll:frentecaixa.Tests.$c:-class frente_caixa.Tests.$c"

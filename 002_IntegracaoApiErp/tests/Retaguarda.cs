@@ -21,7 +21,7 @@ public class Retaguarda : IDisposable
         l.Start();
         Url = "http://127.0.0.1:" + ((IPEndPoint)l.LocalEndpoint).Port;
         l.Stop();
-        var dir = AppDomain.CurrentDomain.BaseDirectory;
+        var dir = Path.GetDirectoryName(typeof(Retaguarda).Assembly.Location);
         while (!Directory.Exists(Path.Combine(dir, "stubs", "Retaguarda"))) dir = Path.GetDirectoryName(dir.TrimEnd('/'));
         var dll = Environment.GetEnvironmentVariable("RETAGUARDA_DLL") ?? Path.Combine(dir, "stubs/Retaguarda/bin/Debug/net10.0/Retaguarda.dll");
         _process = Process.Start(new ProcessStartInfo("dotnet", $"\"{dll}\" --urls {Url} --ErpClientKeys={ClientKey} --NfceMasterToken={MasterToken}")
