@@ -1307,6 +1307,9 @@ Public Class configuracoesPDV
             If form IsNot Nothing AndAlso form.Handle <> IntPtr.Zero Then
                 ' Windows may refuse to bring the window forward, and the result is ignored.
                 SetForegroundWindow(form.Handle)
+                ' The window takes the keyboard when none of its fields has it, as SetForegroundWindow gives it on
+                ' Windows; under Mono the keys would reach no control after a dialog (principal with no field shown).
+                If Not form.ContainsFocus Then form.Focus()
             End If
         Catch ex As Exception
             gravaLogLocal(ex.ToString)

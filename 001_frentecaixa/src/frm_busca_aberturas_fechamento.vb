@@ -138,7 +138,7 @@ Public Class frm_busca_aberturas_fechamento
                     For Each ff In info(0).Item("DadosParaFechamentoVendaRealizadaPorFormaDePagamento")
                         msg += String.Format("{0,-20} {1,-20}", ff.Item("Nome"), FormatNumber(ff.Item("Valor").ToString, 2))
                         msg += vbNewLine
-                        TVendas = TVendas + ff.Item("Valor")
+                        TVendas = TVendas + CDbl(ff.Item("Valor").ToString) ' Mono's VB runtime adds no JValue to a Double: read as text, as above
                     Next
                     msg += String.Format("{0,-20} {1,-20}", "TOTAL", FormatNumber(TVendas, 2))
                     msg += vbNewLine

@@ -61,6 +61,12 @@ Partial Public Class principal
         ' formats.
         Thread.CurrentThread.CurrentCulture = New CultureInfo("pt-BR")
 
+        ' Mono stacks the background picture over the controls listed before it (the key bar, the till
+        ' prompts, the items list): each control is brought to the front again, in the form's own order.
+        For Each controle As Control In Controls.Cast(Of Control)().Reverse().ToList()
+            controle.BringToFront()
+        Next
+
         ' TopMost is raised around the focus call so the form comes to the front, then dropped so
         ' it is not kept above other windows.
         Me.TopMost = True

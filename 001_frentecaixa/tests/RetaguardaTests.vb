@@ -436,9 +436,13 @@ Public Class RetaguardaTests
         Dim bd As New BancoDeDados()
         Assert.Equal(1, bd.insereSangria(New sangria With {.IdAberturaFechamento = 9001, .ValorSangria = 12.5D, .OBS = "COFRE", .IdOperador = 1}, 1, 1, "127.0.0.1", "", "caixa"))
         bd.integraSangria()
+        ' A ticket paid during the closing's hours: the printout totals the sales.
+        Assert.True(bd.atualizaFormaPagamentoCupomFiscal("880300", "DINHEIRO", 30D, 0, 1, 30D, 1, "1", 0, "", "NF", 0, New carneCrediarioFidelidade, 0, 0D, 0D,
+            0, 0, "1", 0, 1, 0, "", 0, "", 0, "127.0.0.1", "", "caixa", 0, "", 0) > 0)
+        bd.sobePagamentoCupons()
         For Each id In {"9001", "9002"}
             Dim ab As New aberturaFechamentoOperador With {.IdAberturaFechamento = id, .IdOperador = 1, .NomeOperador = "MARIA CAIXA",
-                .DataHoraAbertura = Now.ToString("dd/MM/yyyy 08:00:00"), .DataHoraFechamento = Now.ToString("dd/MM/yyyy 18:00:00"), .NumeroCaixa = "1", .Suprimento = 50, .StatusFechamento = "F"}
+                .DataHoraAbertura = Now.ToString("dd/MM/yyyy 00:00:00"), .DataHoraFechamento = Now.ToString("dd/MM/yyyy 23:59:59"), .NumeroCaixa = "1", .Suprimento = 50, .StatusFechamento = "F"}
             Assert.True(ab.integraAB(ab, 1, 1) > 0)
         Next
         Dim f = Abre(Function() New frm_busca_aberturas_fechamento())
@@ -456,6 +460,7 @@ Public Class RetaguardaTests
         Assert.NotNull(ImpressaoTests.Impresso(antes, Function(pdf) ImpressaoTests.Executa("pdftotext", "-layout " & pdf & " -", texto) AndAlso texto.Contains("BORDER")))
         Assert.Contains("Suprimento: 50,00", texto)
         Assert.Contains("Valor 12,50", texto)
+        Assert.Matches("TOTAL +[1-9]", texto)
         Ambiente.NaUI(Sub()
                           f.dataSelecao.SetDate(Date.Today.AddDays(-1))
                           Clica(f, "btBuscar")
