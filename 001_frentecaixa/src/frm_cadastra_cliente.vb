@@ -348,6 +348,11 @@ Public Class frm_cadastra_cliente
         End If
     End Sub
 
+    ' Mono's MaskedTextBox raises no KeyPress for the keys typed in it: there KeyDown hands Enter and Escape on to it.
+    Private Sub textCPF_KeyDown(sender As Object, e As KeyEventArgs) Handles textCPF.KeyDown
+        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso (e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Escape) Then textCPF_KeyPress(sender, New KeyPressEventArgs(ChrW(e.KeyCode)))
+    End Sub
+
     Private Sub textCPF_KeyPress(sender As Object, e As KeyPressEventArgs) Handles textCPF.KeyPress
         If e.KeyChar = Chr(System.Windows.Forms.Keys.Enter) Then
             buscaCliente()

@@ -34,6 +34,11 @@ Public Class frm_pede_wpp
         Me.Close()
     End Sub
 
+    ' Mono's MaskedTextBox raises no KeyPress for the keys typed in it: there KeyDown hands Enter on to it.
+    Private Sub textWpp_KeyDown(sender As Object, e As KeyEventArgs) Handles textWpp.KeyDown
+        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso e.KeyCode = Keys.Enter Then textWpp_KeyPress(sender, New KeyPressEventArgs(ChrW(e.KeyCode)))
+    End Sub
+
     Private Sub textWpp_KeyPress(sender As Object, e As KeyPressEventArgs) Handles textWpp.KeyPress
         If e.KeyChar = Chr(13) Then
             validaFechar()
