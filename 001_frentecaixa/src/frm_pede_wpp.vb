@@ -34,8 +34,9 @@ Public Class frm_pede_wpp
         Me.Close()
     End Sub
 
-    Private Sub textWpp_KeyPress(sender As Object, e As KeyPressEventArgs) Handles textWpp.KeyPress
-        If e.KeyChar = Chr(13) Then
+    Private Sub textWpp_KeyDown(sender As Object, e As KeyEventArgs) Handles textWpp.KeyDown
+        ' KeyDown: Mono's MaskedTextBox raises no KeyPress
+        If e.KeyCode = Keys.Enter Then
             validaFechar()
         End If
     End Sub
