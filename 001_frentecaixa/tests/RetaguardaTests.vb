@@ -411,9 +411,16 @@ Public Class RetaguardaTests
         Assert.Equal({4.36, 4.57}, {CDbl(t.gdvCupons.Rows(0).Cells("Desconto").Value), CDbl(t.gdvCupons.Rows(0).Cells("Troco").Value)})
         ' Reprint of a ticket without a points client; then its NFC-e, which Alt+N lists.
         Assert.Empty(Diz(Sub() ClicaCelula(t.gdvCupons, 11, 0)))
-        For Each pede In {"frm_pede_cpf_reenvio", "frm_pede_email_reenvio", "frm_pede_wpp"}
+        For Each pede In {"frm_pede_cpf_reenvio", "frm_pede_email_reenvio"}
             Ambiente.AoAbrir(pede, Sub(d) d.Close())
         Next
+        ' The WhatsApp dialog closes on Enter in its number field, keyed as the keyboard sends it: key down, then its character.
+        Ambiente.AoAbrir("frm_pede_wpp", Sub(d)
+                                             Dim campo = CType(d, frm_pede_wpp).textWpp
+                                             For Each msg In {&H100, &H102}
+                                                 Ambiente.Chama(campo, "WndProc", Message.Create(campo.Handle, msg, New IntPtr(13), IntPtr.Zero))
+                                             Next
+                                         End Sub)
         Assert.Equal("NFCe Emitida com SUCESSO!", Diz(Sub() ClicaCelula(t.gdvCupons, 13, 0))(1))
         Dim nfce = Abre(Function() New frm_manutencao_nfce())
         Ambiente.NaUI(Sub() Clica(nfce, "btBuscar"))
