@@ -184,7 +184,8 @@ Partial Class frm_cartao_fidelidade
         Me.gdvParcelamento.Name = "gdvParcelamento"
         Me.gdvParcelamento.RowHeadersVisible = False
         Me.gdvParcelamento.RowTemplate.DefaultCellStyle.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.gdvParcelamento.RowTemplate.Height = 25
+        ' Tall enough for a line of its 15 pt font: Mono draws no text in a cell the line doesn't fit (25 showed the instalments blank).
+        Me.gdvParcelamento.RowTemplate.Height = 30
         Me.gdvParcelamento.Size = New System.Drawing.Size(465, 312)
         Me.gdvParcelamento.TabIndex = 7
         Me.gdvParcelamento.TabStop = False
