@@ -22,8 +22,8 @@ Partial Public Class BancoDeDados
     ''' </summary>
     Public Function carregaOperadores() As Integer
         Dim resultado As Integer = 0
+        Dim EAtendimento As ServiceReferenceOperadores.operadoresSoapClient = Nothing
         Try
-            Dim EAtendimento As New ServiceReferenceOperadores.operadoresSoapClient
 
             Dim obj As New configuracoesPDV
             Dim objConfig As configuracoesPDV = obj.listaConfiguracoesPDV
@@ -63,9 +63,23 @@ Partial Public Class BancoDeDados
             ' The error is shown in a message box and -1 is returned.
             MsgBox(ex.Message)
             resultado = -1
+        Finally
+            fechaCliente(EAtendimento)
         End Try
         Return resultado
     End Function
+    Private Sub fechaCliente(ByVal cliente As ICommunicationObject)
+        If cliente Is Nothing Then Return
+        Try
+            If cliente.State = CommunicationState.Faulted Then
+                cliente.Abort()
+            Else
+                cliente.Close()
+            End If
+        Catch
+            cliente.Abort()
+        End Try
+    End Sub
     ''' <summary>
     ''' Same flow and return codes as carregaOperadores, applied to salespeople.
     ''' </summary>
@@ -252,9 +266,9 @@ Partial Public Class BancoDeDados
                 cmd = New SqlCommand(strSQL, conn)
                 Using cmd
                     cmd.Parameters.AddWithValue("@idCupom", idCupom)
-                    ' The date is sent as text from the terminal's clock in the current culture
-                    ' format, and SQL Server converts it to the column type.
-                    cmd.Parameters.AddWithValue("@dataCancelamento", Date.Now.ToString())
+                    ' The date is sent as a typed date value from the terminal's clock, so no
+                    ' text conversion depends on culture or server date order.
+                    cmd.Parameters.AddWithValue("@dataCancelamento", Date.Now)
                     cmd.Parameters.AddWithValue("@tipoCupom", tipoCupom)
                     cmd.Parameters.AddWithValue("@numeroCaixa", numeroCaixa)
                     cmd.Parameters.AddWithValue("@ip", ip)
@@ -390,7 +404,8 @@ Partial Public Class BancoDeDados
                     End Using
 
                 Catch ex As Exception
-                    ' Errors are not logged, and the caller receives an empty list.
+                    ' Errors are logged, and the caller receives an empty list.
+                    configuracoesPDV.gravaLogLocal("AO LISTAR ABERTURA/FECHAMENTO PARA INTEGRACAO" & vbNewLine & ex.ToString)
                     lista.Clear()
                 Finally
                     conn.Close()
