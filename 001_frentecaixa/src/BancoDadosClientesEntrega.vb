@@ -196,7 +196,7 @@ Public Class BancoDadosClientesEntrega
 
             resp += 1
             Dim objConfig = New configuracoesPDV
-            tela.configPDV.UltimoIdCadastroClienteEntrega += resp
+            tela.configPDV.UltimoIdCadastroClienteEntrega = resp
 
             objConfig.atualizaXml(tela.configPDV)
         End If
@@ -282,7 +282,6 @@ Public Class BancoDadosClientesEntrega
                             cli.Cidade = Trim(dr("cidade").ToString().ToUpper())
                             cli.Obs = Trim(dr("obs").ToString().ToUpper())
                             cli.Telefone = dr("telefone").ToString()
-                            cli.Documento = dr("documento").ToString()
 
                             resp.Add(cli)
                         Loop
