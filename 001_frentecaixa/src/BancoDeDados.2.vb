@@ -370,14 +370,17 @@ Partial Public Class BancoDeDados
 
                                 'Atualiza banco local e também estoque local
                                 retorno += IIf(retorno <> "", vbCrLf, "") & "Atualizando produtos..."
-                                retorno += IIf(retorno <> "", vbCrLf, "") & atualizaProdutosLocal(cargaAutomatica, produtos)
+                                Dim resultadoAtualizacao As String = atualizaProdutosLocal(cargaAutomatica, produtos)
+                                retorno += IIf(retorno <> "", vbCrLf, "") & resultadoAtualizacao
 
                                 'Deletando arquivo que já foi usado para atualizar produtos
-                                retorno += IIf(retorno <> "", vbCrLf, "") & "Excluindo arquivo de atualização..."
-                                ' The server file is deleted whenever the list had items. The text
-                                ' returned by atualizaProdutosLocal is appended to the result but
-                                ' not checked before the delete.
-                                retorno += IIf(retorno <> "", vbCrLf, "") & ws.deletaArquivoCargaProdutosAtualizado(consultaArquivos)
+                                ' The server file is deleted only when the text returned by
+                                ' atualizaProdutosLocal reports no failure to delete or insert
+                                ' local products, so the load file stays on the server otherwise.
+                                If Not resultadoAtualizacao.Contains("Erro ao excluir os produtos") AndAlso Not resultadoAtualizacao.Contains("Erro ao cadastrar os produtos") Then
+                                    retorno += IIf(retorno <> "", vbCrLf, "") & "Excluindo arquivo de atualização..."
+                                    retorno += IIf(retorno <> "", vbCrLf, "") & ws.deletaArquivoCargaProdutosAtualizado(consultaArquivos)
+                                End If
 
                             Else
                                 retorno += IIf(retorno <> "", vbCrLf, "") & "Sem produtos atualizar"
@@ -416,17 +419,21 @@ Partial Public Class BancoDeDados
             If cargaAutomatica > 0 Then
                 'CARGA ATUALIZAÇÃO CADASTRAL PRODUTOS
 
+                Dim codigosExcluidos As New HashSet(Of String)
                 For Each item In listaProdutos
 
                     'EXCLUINDO PRODUTOS E DEIXANDO APENAS OS PRODUTOS QUE SERÃO ATUALIZADOS
-                    Dim result As Integer = deletaTodosProdutosPdvLocal(item.CodigoBarras)
+                    Dim result As Integer = 0
+                    If codigosExcluidos.Add(CStr(item.CodigoBarras)) Then
+                        result = deletaTodosProdutosPdvLocal(item.CodigoBarras)
+                    End If
 
 
                     If result >= 0 Then
                         'INSERINDO NOVAMENTE OS PRODUTOS SELECIONADOS PARA ATUALIZAR
                         Dim produtoPdvList As New List(Of produtoPDV)
-                        ' Each pass deletes by barcode alone. It then re-inserts the first load
-                        ' entry that has the same barcode and child sequence.
+                        ' The first pass for a barcode deletes by barcode alone. Each pass then
+                        ' re-inserts the first load entry that has the same barcode and child sequence.
                         produtoPdvList.Add(listaProdutos.FindAll(Function(p) p.CodigoBarras = item.CodigoBarras And p.IdSeqenciaProdutoFilho = item.IdSeqenciaProdutoFilho).First())
                         Dim resultInsert As String = carregaNovosItemDaCarga(produtoPdvList)
 
@@ -554,7 +561,7 @@ Partial Public Class BancoDeDados
 
                     retorno = -1
 
-                    configuracoesPDV.gravaLogLocal("Erro ao excluir Bancos Febraban:" & vbCrLf & retorno)
+                    configuracoesPDV.gravaLogLocal("Erro ao excluir Bancos Febraban:" & vbCrLf & ex.ToString())
 
                 Finally
                     con.Close()
