@@ -18,8 +18,8 @@ Partial Public Class BancoDeDados
 
         Dim i As Integer = 0
         Dim frmPrincipal As principal = CType(Application.OpenForms("principal"), principal)
-        ' deletaEstoqueItem returns 0 both when no row existed and when the delete failed, and
-        ' never a negative value, so the insert always follows. The delete and the insert run on
+        ' deletaEstoqueItem returns 0 when no row existed and -1 when the delete failed, so the
+        ' insert follows only a delete that ran. The delete and the insert run on
         ' separate connections with no shared transaction.
         If deletaEstoqueItem(sku, sequenciaFilho) >= 0 Then
             Using conntemp As New SqlConnection(stringConSQL)
@@ -46,8 +46,8 @@ Partial Public Class BancoDeDados
     End Function
 
     ''' <summary>
-    ''' Returns the rows deleted, or 0 on failure, which is written to the local log, so a caller
-    ''' cannot tell a failure from a missing row.
+    ''' Returns the rows deleted, or -1 on failure, which is written to the local log, so a caller
+    ''' can tell a failure from a missing row.
     ''' </summary>
     Public Function deletaEstoqueItem(sku As Integer, sequenciaFilho As Integer) As Integer
 
@@ -63,7 +63,7 @@ Partial Public Class BancoDeDados
                     conntemp.Open()
                     i = cmdgrava.ExecuteNonQuery
                 Catch ex As Exception
-                    i = 0
+                    i = -1
                     configuracoesPDV.gravaLogLocal(ex.ToString)
                 Finally
                     conntemp.Close()
@@ -332,8 +332,9 @@ Partial Public Class BancoDeDados
                     End Using
                 Catch ex As Exception
                     ' A failed query returns an empty list, the same as an empty table, and
-                    ' nothing is logged.
+                    ' the error is written to the local log.
                     listaUfs.Clear()
+                    configuracoesPDV.gravaLogLocal("ERRO AO LISTAR UFS: " & ex.ToString())
                 Finally
                     conntemp.Close()
                     conntemp.Dispose()
@@ -382,9 +383,10 @@ Partial Public Class BancoDeDados
                         End While
                     End Using
                 Catch ex As Exception
-                    ' A failed query returns an empty list, the same as no match, and nothing is
-                    ' logged.
+                    ' A failed query returns an empty list, the same as no match, and the error is
+                    ' written to the local log.
                     listaCidadeIBGE.Clear()
+                    configuracoesPDV.gravaLogLocal("ERRO AO LISTAR CIDADES: " & ex.ToString())
                 Finally
                     conntemp.Close()
                     conntemp.Dispose()
@@ -524,18 +526,19 @@ Partial Public Class BancoDeDados
     Public Function cancelaCupomRetaguarda(numeroCupomFiscalC As String, dataCancelamento As String, tipoCupom As String, numeroCaixa As Integer, ip As String, macAddress As String, idOperador As Integer) As Integer
 
         Dim cnf As configuracoesPDV = New configuracoesPDV().listaConfiguracoesPDV()
-        Dim srvRegistraVendaWSCupom As ServiceReferenceCupom.cupomSoapClient = New ServiceReferenceCupom.cupomSoapClient()
+        Dim srvRegistraVendaWSCupom As ServiceReferenceCupom.cupomSoapClient
         srvRegistraVendaWSCupom = New ServiceReferenceCupom.cupomSoapClient("cupomSoap", cnf.EndPointCupom)
         ' The reply is held as text and converted to Integer on return, so only 1 or -1 leave the
         ' method.
         Dim retornoSubirVenda As String = 0
         ' Without an organization, a branch and a register number above zero, the service is not
         ' called and -1 is returned.
+        Try
         If cnf.IdOrganizacao > 0 And
             cnf.IdFilial > 0 And
             numeroCaixa > 0 Then
             retornoSubirVenda = srvRegistraVendaWSCupom.cancelaCupomRetaguarda(numeroCupomFiscalC, dataCancelamento, cnf.IdOrganizacao, numeroCaixa,
-                                                                                cnf.UserWS, cnf.UserWS, cnf.IdFilial, tipoCupom,
+                                                                                cnf.UserWS, cnf.PassWS, cnf.IdFilial, tipoCupom,
                                                                                 System.Environment.MachineName, ip, macAddress, idOperador, "", 0)
 
             If retornoSubirVenda = "1" Then
@@ -548,6 +551,9 @@ Partial Public Class BancoDeDados
             retornoSubirVenda = -1
             CType(Application.OpenForms("principal"), principal).logIntegracaoERP &= "ERRO SUBIR CUPONS CANCELADOS => " & vbCrLf & "Verifique Código da Organização, Filial e Número de Caixa!" & vbCrLf & vbCrLf
         End If
+        Finally
+            fechaCliente(srvRegistraVendaWSCupom)
+        End Try
 
         Return retornoSubirVenda
 
@@ -559,7 +565,7 @@ Partial Public Class BancoDeDados
     ''' </summary>
     Public Function cancelaItemRetaguarda(idCupom As String, sequencia As Integer, codProdutoRetaguarda As Integer, dataCancelamento As String, tipoCupom As String, numeroCaixa As Integer, ip As String, macAddress As String, nomeMaquinaRegistro As String, idOperadorAutorizaCancelamento As Integer, qtd As Double, preco As Double, idOperadorMovimento As Integer) As Integer
 
-        Dim srvRegistraVendaWSCupom As ServiceReferenceCupom.cupomSoapClient = New ServiceReferenceCupom.cupomSoapClient()
+        Dim srvRegistraVendaWSCupom As ServiceReferenceCupom.cupomSoapClient
 
         Dim cnf As configuracoesPDV = New configuracoesPDV().listaConfiguracoesPDV()
         srvRegistraVendaWSCupom = New ServiceReferenceCupom.cupomSoapClient("cupomSoap", cnf.EndPointCupom)
@@ -567,8 +573,9 @@ Partial Public Class BancoDeDados
         ' Holds the reply as text; it is converted to Integer on return.
         Dim retornoSubirVenda As String = 0
 
+        Try
         ' A non-numeric idCupom is sent as 0. The number must fit in Integer, because the Int64
-        ' result is narrowed on assignment and a larger value overflows outside any Try.
+        ' result is narrowed on assignment and a larger value overflows and reaches the caller.
         Dim id_cupom_norm As Integer = Convert.ToInt64(IIf(IsNumeric(idCupom), idCupom, 0))
 
         If cnf.IdOrganizacao > 0 And
@@ -587,6 +594,9 @@ Partial Public Class BancoDeDados
             retornoSubirVenda = -1
             CType(Application.OpenForms("principal"), principal).logIntegracaoERP &= "ERRO SUBIR ITENS CANCELADOS" & vbCrLf & "Verifique Código da Organização, Filial e Número de Caixa!" & vbCrLf & vbCrLf
         End If
+        Finally
+            fechaCliente(srvRegistraVendaWSCupom)
+        End Try
 
         Return retornoSubirVenda
 
