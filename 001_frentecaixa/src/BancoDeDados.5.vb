@@ -192,6 +192,7 @@ Partial Public Class BancoDeDados
         Dim conta As String = 0
         Dim idPagamento As Integer
         Dim idsRegistro As New List(Of Integer)
+        Dim wsIntegracao As ServiceReferenceCupom.cupomSoapClient = Nothing
         Dim principal As principal = Application.OpenForms.Item("principal")
         Using conSQLServer As New SqlClient.SqlConnection(stringConSQL)
             ' Only rows released for integration are sent, at most 100 per call.
@@ -204,14 +205,14 @@ Partial Public Class BancoDeDados
                     conSQLServer.Open()
 
                     Using reader = comando.ExecuteReader
-                        ' The settings are read once per batch. A new client is then built for
-                        ' each row and pointed at the configured endpoint.
+                        ' The settings and one client, pointed at the configured endpoint, are
+                        ' set up once per batch.
                         Dim configPdv As configuracoesPDV = New configuracoesPDV().listaConfiguracoesPDV
+                        wsIntegracao = New ServiceReferenceCupom.cupomSoapClient
+                        wsIntegracao.Endpoint.Address =
+                        New System.ServiceModel.EndpointAddress(configPdv.EndPointCupom)
                         While reader.Read
                             idPagamento = reader.Item("id_pagamento").ToString
-                            Dim wsIntegracao As New ServiceReferenceCupom.cupomSoapClient
-                            wsIntegracao.Endpoint.Address =
-                            New System.ServiceModel.EndpointAddress(configPdv.EndPointCupom)
                             Dim idCupomLocal As Integer
                             If IsNumeric(reader.Item("id_cupom").ToString) Then
                                 idCupomLocal = Convert.ToInt32(reader.Item("id_cupom").ToString)
@@ -252,11 +253,16 @@ Partial Public Class BancoDeDados
                     End Using
 
                 Catch ex As Exception
-                    conta = conta - 1
+                    If IsNumeric(conta) Then
+                        conta = conta - 1
+                    Else
+                        conta = -1
+                    End If
                     ' idPagamento holds the last row read, which identifies where the batch
                     ' stopped.
                     CType(Application.OpenForms.Item("principal"), principal).logIntegracaoERP += "ERRO SUBIR PAGAMENTO CUPOM => " & idPagamento & vbCrLf & vbCrLf & ex.ToString & vbCrLf & vbCrLf & vbCrLf
                 Finally
+                    fechaCliente(wsIntegracao)
                     conSQLServer.Close()
                     conSQLServer.Dispose()
                 End Try
@@ -275,6 +281,9 @@ Partial Public Class BancoDeDados
                     Exit For
                 End If
             Next
+        End If
+        If Not IsNumeric(conta) Then
+            conta = -1
         End If
         Return conta
     End Function
@@ -380,8 +389,16 @@ Partial Public Class BancoDeDados
         ' The wait has no timeout. A lock file left behind by a process that ended between
         ' creating and deleting it blocks every later call indefinitely. Each check polls every
         ' 100 ms.
-        While File.Exists(arquivoBloqueio)
-            Sleep(100)
+        Dim bloqueioObtido As Boolean = False
+        While Not bloqueioObtido
+            Try
+                File.Open(arquivoBloqueio, FileMode.CreateNew).Dispose()
+                bloqueioObtido = True
+            Catch exBloqueio As IOException When File.Exists(arquivoBloqueio)
+                Sleep(100)
+            Catch exBloqueio As Exception
+                Exit While
+            End Try
         End While
 
         Dim ultimoCupomTicket As Integer
