@@ -46,6 +46,7 @@ Partial Public Class BancoDeDados : Inherits acessaBancos
                     End Using
                 Catch ex As Exception
                     retorno.Clear()
+                    Call configuracoesPDV.gravaLogLocal("AO CARREGAR AS PARCELAS DO CARNE FIDELIDADE" & vbCrLf & ex.ToString)
                 Finally
                     Con.Close()
                     Con.Dispose()
@@ -231,13 +232,14 @@ Partial Public Class BancoDeDados : Inherits acessaBancos
             SQL = "SELECT TOP 100 * FROM sangrias WHERE 1=1 "
             Dim Cmd As New SqlCommand(SQL, Con)
             Using Cmd
+                Dim SOAP As ServiceReferenceOperadores.operadoresSoapClient = Nothing
                 Try
                     Con.Open()
                     Using Dr = Cmd.ExecuteReader()
                         Dim ObjPrincipai As principal = DirectCast(Application.OpenForms("principal"), principal)
                         Dim config = New configuracoesPDV().listaConfiguracoesPDV
+                        SOAP = New ServiceReferenceOperadores.operadoresSoapClient
                         While Dr.Read()
-                            Dim SOAP As New ServiceReferenceOperadores.operadoresSoapClient
 
                             ' When the stored terminal or till number is not numeric, for example
                             ' empty from a NULL column, the numbers configured on the principal
@@ -283,12 +285,14 @@ Partial Public Class BancoDeDados : Inherits acessaBancos
 
                             End If
                         End While
+                        SOAP.Close()
                     End Using
                 Catch ex As Exception
                     ' If an exception stops the loop partway, the ids already queued in
                     ' listaDeletar are still deleted below, because the list survives the Catch.
                     retorno = -1
                 Finally
+                    If SOAP IsNot Nothing AndAlso SOAP.State <> System.ServiceModel.CommunicationState.Closed Then SOAP.Abort()
                     Con.Close()
                     Con.Dispose()
                 End Try
@@ -423,6 +427,7 @@ Partial Public Class BancoDeDados : Inherits acessaBancos
                     End Using
                 Catch ex As Exception
                     retorno.Clear()
+                    Call configuracoesPDV.gravaLogLocal("AO CARREGAR OS VENDEDORES" & vbCrLf & ex.ToString)
                 Finally
                     Con.Close()
                     Con.Dispose()
