@@ -32,7 +32,7 @@ Partial Public Class BancoDeDados
         Dim principal = CType(Application.OpenForms("principal"), principal)
         Using conn As New SqlConnection(stringConSQL)
             ' With neither a code nor an sku, no query text is built, and the caller gets Nothing.
-            If codProduto <> "" Or sku > 0 Then
+            If (codProduto <> "" And codProduto <> "0") Or sku > 0 Then
                 strSQL = "SELECT tab1.codigo_produto, tab1.nome_produto, tab1.preco, tab1.und, tab1.aliquota, tab1.valor_aliquota, "
                 strSQL += "tab1.codigo_produto_retaguarda, tab1.ncm, tab1.balanca, tab1.marca, tab1.nome_cupom, tab1.aliquota_pis, tab1.aliquota_cofins, "
                 strSQL += "tab1.id_sequencia_produto_filho, tab1.ids_atributos_produto_filho, tab1.sequencia_und_qtd_pacote, tab1.und_qtd_pacote, "
@@ -258,6 +258,7 @@ Partial Public Class BancoDeDados
             If _listaOrcamentos.Count > 0 Then
                 Dim cfgClass As configuracoesPDV = New configuracoesPDV().listaConfiguracoesPDV
                 Dim orcamentoSoap As frente_caixa.ServiceReferenceOrcamento.orcamentoSoapClient = New frente_caixa.ServiceReferenceOrcamento.orcamentoSoapClient("orcamentoSoap", cfgClass.EndPointOrcamento)
+                Try
                 ' retorno ends up holding the outcome of the last quote only. It is 1 if that
                 ' quote's integration update touched a row, and -1 if the ERP or the update
                 ' failed. It stays 0 when nothing is pending. An exception stops the loop, and the
@@ -286,6 +287,10 @@ Partial Public Class BancoDeDados
                         configuracoesPDV.gravaLogLocal("ERRO INSERIR/EDITAR ORÇAMENTO NO ERP" & _resultadoInsert)
                     End If
                 Next
+                    orcamentoSoap.Close()
+                Finally
+                    orcamentoSoap.Abort()
+                End Try
             End If
         Catch ex As Exception
             retorno = -1
@@ -314,11 +319,11 @@ Partial Public Class BancoDeDados
                     ' listaCadastroClientesParaIntegracao. The part before the first '#' must
                     ' convert to Integer, or the whole loop stops in the catch.
                     Dim idCadastro As Integer = cad.Split("#")(0)
-                    ' Only the text between the first '#' and any next '#' is sent. dados_cliente
-                    ' must therefore not contain '#', or the payload is cut short. The local row
+                    ' Everything after the first '#' is sent, so dados_cliente may itself contain
+                    ' '#'. The local row
                     ' is deleted only after the ERP answers OK, so rejected records are picked up
                     ' again on the next run.
-                    _resultadoInsert = clienteSoap.insereEditaCliente(cfgClass.IdOrganizacao, cfgClass.IdFilial, cad.Split("#")(1), cfgClass.UserWS, cfgClass.PassWS)
+                    _resultadoInsert = clienteSoap.insereEditaCliente(cfgClass.IdOrganizacao, cfgClass.IdFilial, cad.Split(New Char() {"#"c}, 2)(1), cfgClass.UserWS, cfgClass.PassWS)
                     If _resultadoInsert = "OK" Then
                         Dim retornoDel As Integer = deletaCadastroCliente(idCadastro)
                         If retornoDel > 0 Then
@@ -354,7 +359,7 @@ Partial Public Class BancoDeDados
                     ' Each entry has the form "id#json", as built in
                     ' listaPontuacaoClientesParaIntegracao.
                     Dim idCadastro As Integer = cad.Split("#")(0)
-                    Dim _resultadoInsert As String = clienteSoap.insereUtilizacaoPontuacaoCliente(cfgClass.IdOrganizacao, cfgClass.IdFilial, cfgClass.UserWS, cfgClass.PassWS, cad.Split("#")(1))
+                    Dim _resultadoInsert As String = clienteSoap.insereUtilizacaoPontuacaoCliente(cfgClass.IdOrganizacao, cfgClass.IdFilial, cfgClass.UserWS, cfgClass.PassWS, cad.Split(New Char() {"#"c}, 2)(1))
                     ' This service signals success with "1" rather than "OK". Any other answer
                     ' leaves the row in cliente_pontuacao, so it is resent on the next run.
                     If _resultadoInsert = "1" Then
@@ -509,8 +514,8 @@ Partial Public Class BancoDeDados
     End Function
 
     Private Function validaEnderecoEmailPrivate(emailaddress As String) As Boolean
-        Dim pattern As String = "\w+([-+.']\w+)*@\w+([-.]\w+)*\.\w+([-.]\w+)*"
-        Dim match As Match = Regex.Match(emailaddress, pattern)
+        Dim pattern As String = "^\w+([-+.']\w+)*@\w+([-.]\w+)*\.\w+([-.]\w+)*$"
+        Dim match As Match = Regex.Match(Trim(emailaddress), pattern)
         If match.Success Then
             Return True
         End If
