@@ -9,7 +9,7 @@ Public Class BemaSatDLL
     ''' <summary>
     ''' Declare without a charset modifier marshals the path as ANSI, matching the A entry point.
     ''' </summary>
-    Public Declare Function LoadLibrary Lib "kernel32" Alias "LoadLibraryA" (ByVal lpLibFileName As String) As Long
+    Public Declare Function LoadLibrary Lib "kernel32" Alias "LoadLibraryA" (ByVal lpLibFileName As String) As IntPtr
 
     'Venda Bematech
     <DllImport("\DLL_IMPRESSORAS_FISCAIS\SAT_BEMATECH\BemaSAT32.dll", EntryPoint:="EnviarDadosVenda")>
