@@ -87,14 +87,15 @@ Partial Public Class CFeSatFiscal
                     Dim caixaRetorno As Integer = docRetornoImpresso.SelectSingleNode("/CFeCanc/infCFe/ide/numeroCaixa").InnerText
                     Dim nomeArquivo As String = arquivo.Name.Split(".")(0).Split("-")(0)
 
-                    ' VB "And" does not short-circuit, so the database write runs even when the
-                    ' text write fails. The file is deleted only when both succeed. Printing does
-                    ' not depend on either result, so a file that stays in the folder is printed
-                    ' again on the next call.
-                    If gravaTXTRetornoCancelamento(nomeArquivo, arquivoString) = "1" And gravaBDLocalInformacoesCancelamento(numeroVenda, nomeArquivo, arquivoString, caixaRetorno) = 1 Then retornoOK = excluiTXT_OU_XML_SatRedeRetornadoTratado(arquivo.FullName)
+                    ' "AndAlso" skips the database write when the text write fails. The file is
+                    ' deleted and its receipt printed only when both succeed, so a file that stays
+                    ' in the folder is handled and printed on a later call.
+                    If gravaTXTRetornoCancelamento(nomeArquivo, arquivoString) = "1" AndAlso gravaBDLocalInformacoesCancelamento(numeroVenda, nomeArquivo, arquivoString, caixaRetorno) = 1 Then
+                        retornoOK = excluiTXT_OU_XML_SatRedeRetornadoTratado(arquivo.FullName)
 
-                    'IMPRIME O CUPOM
-                    imprimeExtratoCancelamento(numeroVenda, xmlDecode, arquivoString.Split("|")(11))
+                        'IMPRIME O CUPOM
+                        imprimeExtratoCancelamento(numeroVenda, xmlDecode, arquivoString.Split("|")(11))
+                    End If
 
                 Next
 
