@@ -213,11 +213,16 @@ Partial Public Class CFeSatFiscal
                     Dim l As New List(Of CFeSatFiscal)
                     l.Add(cfg)
                     Dim str As String = serializaCuponsParaIntegracao(l)
-                    Dim u = New ServiceReferenceCFe.cfeSoapClient
+                    Dim u As ServiceReferenceCFe.cfeSoapClient
                     ' Takes the "cfeSoap" endpoint settings but the address configured for this
                     ' POS in EndPointCFE.
                     u = New ServiceReferenceCFe.cfeSoapClient("cfeSoap", principal.configPDV.EndPointCFE)
-                    Dim retornoIntegracao As String = u.incluiCupons(principal.configPDV.IdOrganizacao, principal.configPDV.IdFilial, My.Forms.principal.configPDV.UserWS, My.Forms.principal.configPDV.PassWS, str, cfg.NumeroCaixa, "", 0, 0, 0, 0, 0, "", "", 0, "", "")
+                    Dim retornoIntegracao As String
+                    Try
+                        retornoIntegracao = u.incluiCupons(principal.configPDV.IdOrganizacao, principal.configPDV.IdFilial, My.Forms.principal.configPDV.UserWS, My.Forms.principal.configPDV.PassWS, str, cfg.NumeroCaixa, "", 0, 0, 0, 0, 0, "", "", 0, "", "")
+                    Finally
+                        If u.State = System.ServiceModel.CommunicationState.Faulted Then u.Abort() Else u.Close()
+                    End Try
                     ' Numeric replies 0 and 1 count as sent, and any other number adds a generic
                     ' error line. Non-numeric text is shown as returned.
                     If IsNumeric(retornoIntegracao) Then
