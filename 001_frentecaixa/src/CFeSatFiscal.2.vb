@@ -91,11 +91,11 @@ Partial Public Class CFeSatFiscal
                     'dest CNPJ cpf
                     If configSistema.ExtractNumbers(itens.Item(0).CnpjCpf).Length = 11 Then
                         xmlEndereco = xmlDoc.CreateElement("CPF")
-                        xmlEndereco.InnerText = itens.Item(0).CnpjCpf
+                        xmlEndereco.InnerText = configSistema.ExtractNumbers(itens.Item(0).CnpjCpf)
                         dest.AppendChild(xmlEndereco)
                     ElseIf configSistema.ExtractNumbers(itens.Item(0).CnpjCpf).Length > 11 Then
                         xmlEndereco = xmlDoc.CreateElement("CNPJ")
-                        xmlEndereco.InnerText = itens.Item(0).CnpjCpf
+                        xmlEndereco.InnerText = configSistema.ExtractNumbers(itens.Item(0).CnpjCpf)
                         dest.AppendChild(xmlEndereco)
                     End If
                     ' Item number for the nItem attribute, starting at 1.
@@ -110,8 +110,8 @@ Partial Public Class CFeSatFiscal
                         produtosBanco = New BancoDeDados().listaProdutos("",
                                                                          item.CodigoProdutoRetaguarda,
                                                                          0, -1, 0)
-                        ' When the product lookup returns nothing, the item is left out of the
-                        ' document entirely. Its IBPT share is also not added to the totals.
+                        ' When the product lookup returns nothing, an error message is returned
+                        ' instead of the document.
                         If produtosBanco.Count > 0 Then
                             Dim det As XmlElement = xmlDoc.CreateElement("det")
                             infCFe.AppendChild(det)
@@ -501,12 +501,11 @@ Partial Public Class CFeSatFiscal
                                     COFINS.AppendChild(COFINSOutr)
                                 End If
                             End If
+                            ' Only items written to the document use up a number.
+                            MultiPlicador += 1
+                        Else
+                            Return "ERROXMLSAT-PRODUTO NÃO ENCONTRADO: " & item.CodigoProdutoRetaguarda
                         End If
-
-                        ' This increment sits outside the product check, so an item whose product
-                        ' is not found still uses up a number. If the first item is skipped, the
-                        ' next det gets nItem 2.
-                        MultiPlicador += 1
                     Next
                     Dim total As XmlElement = xmlDoc.CreateElement("total")
                     infCFe.AppendChild(total)
@@ -560,7 +559,7 @@ Partial Public Class CFeSatFiscal
                                 MP.AppendChild(xmlEndereco)
                             Case Else
                                 ' A name that contains "CARTAO" but neither "CREDITO" nor "DEBITO"
-                                ' gets no cMP at all. Any other unmatched name gets "99".
+                                ' gets "99", as does any other unmatched name.
                                 If pagamento.NomeFormaPagamento.IndexOf("CARTAO") >= 0 Then
                                     If pagamento.NomeFormaPagamento.IndexOf("CREDITO") >= 0 Then
                                         xmlEndereco = xmlDoc.CreateElement("cMP")
@@ -569,6 +568,10 @@ Partial Public Class CFeSatFiscal
                                     ElseIf pagamento.NomeFormaPagamento.IndexOf("DEBITO") >= 0 Then
                                         xmlEndereco = xmlDoc.CreateElement("cMP")
                                         xmlEndereco.InnerText = "04"
+                                        MP.AppendChild(xmlEndereco)
+                                    Else
+                                        xmlEndereco = xmlDoc.CreateElement("cMP")
+                                        xmlEndereco.InnerText = "99"
                                         MP.AppendChild(xmlEndereco)
                                     End If
                                 Else

@@ -160,6 +160,25 @@ Public Class SatTests
         Assert.True(Ambiente.NaUI(Function() New CFeSatFiscal().enviaWSCancelamentoCupomSat()) > 0)
     End Sub
 
+    ''' <summary>The sale's CF-e: an item whose product is not in the till's table stops it; a voucher card carries a payment code the SAT takes.</summary>
+    <Fact>
+    Public Sub CfeRecusaItemSemCadastroEAceitaCartaoVoucher()
+        Dim semCadastro As String = Ambiente.NaUI(Function()
+                                                      Produto(101, "7891000100103", "ARROZ TIPO 1 5KG", "24,90")
+                                                      Dim lista = Itens()
+                                                      lista.Add(New cupomFiscal With {.CodigoProdutoRetaguarda = "999", .ItemCodigoEAN = "7891000999990", .ItemDescricao = "SEM CADASTRO", .ItemQtd = "1", .ItemValor = "5,00", .TotalItem = "5,00"})
+                                                      Return New CFeSatFiscal().geraXml(0, True, lista, Pagos("29,90"), "", Cfg.NumeroCaixa)
+                                                  End Function)
+        Assert.StartsWith("ERROXMLSAT-", semCadastro)
+        Dim voucher As String = Ambiente.NaUI(Function()
+                                                  Dim sat As New CFeSatFiscal
+                                                  Dim pagos As New List(Of formasPagamentoCupom) From {New formasPagamentoCupom With {.NomeFormaPagamento = "CARTAO VOUCHER", .ValorPago = "24,90"}}
+                                                  Dim xml As String = sat.geraXml(0, True, Itens(), pagos, "", Cfg.NumeroCaixa)
+                                                  Return sat.EnviaVendaSAT(Cfg.geraNumeroSessaoSatFiscal, Cfg.SatFiscalCodigoAtivacao, xml, 0, 0, "", 0, 0, Cfg.NumeroCaixa, "", "", 0, 0, 0, 0, "", "")
+                                              End Function)
+        Assert.Equal("OK", voucher)
+    End Sub
+
     ''' <summary>Replies the parsing code tells apart: wrong activation code and a rejected sale store nothing.</summary>
     <Fact>
     Public Sub CodigoDeAtivacaoErradoEVendaRejeitadaNaoGravamCupom()
