@@ -164,7 +164,7 @@ Partial Public Class CFeSatFiscal
             valorItem = FormatNumber(qtd, 3) * FormatNumber(unitario, 2)
             valor_total_itens = valor_total_itens + valorItem
 
-            Dim imposto_shopping_create As Double
+            Dim imposto_shopping_create As Double = 0
 
             If det.SelectSingleNode("imposto/vItem12741") IsNot Nothing Then
                 imposto_shopping_create = configSistema.formataDoubleToDecimalPTBR(det.SelectSingleNode("imposto/vItem12741").InnerText, 2)
@@ -208,9 +208,9 @@ Partial Public Class CFeSatFiscal
         extratoVenda = extratoVenda + vbNewLine
 
 
-        ' The discount line appears only when DescAcrEntr exists, and its value is printed with a
-        ' leading minus.
-        If docConsultaCFe.SelectNodes("/CFe/infCFe/total/DescAcrEntr").Count > 0 Then
+        ' The discount line appears only when DescAcrEntr/vDescSubtot exists, and its value is
+        ' printed with a leading minus.
+        If docConsultaCFe.SelectNodes("/CFe/infCFe/total/DescAcrEntr/vDescSubtot").Count > 0 Then
             Dim total_descontos As String
             total_descontos = configSistema.formataDoubleToDecimalPTBR(docConsultaCFe.SelectSingleNode("/CFe/infCFe/total/DescAcrEntr/vDescSubtot").InnerText, 2)
             extratoVenda = extratoVenda & String.Format("{0,-26} {1,18}", "Total de descontos", "-" & FormatNumber(total_descontos, 2))
@@ -292,20 +292,16 @@ Partial Public Class CFeSatFiscal
             ' amount rows. Shorter texts print unchanged.
             If strobsFisco.Length > 45 Then
                 Dim arrPalavras As String()
-                Dim numPalavra As Integer
                 Dim numCaracterLinha As String
                 numCaracterLinha = ""
                 arrPalavras = strobsFisco.Split(" ")
-                numPalavra = 1
                 For Each palavra In arrPalavras
-                    strMensagemFinal = strMensagemFinal & palavra & " "
-                    numCaracterLinha = numCaracterLinha & palavra & " "
-                    If numPalavra >= 140 Then
+                    If numCaracterLinha <> "" AndAlso numCaracterLinha.Length + palavra.Length > 45 Then
                         strMensagemFinal = strMensagemFinal & vbNewLine
-                        numPalavra = 1
                         numCaracterLinha = ""
                     End If
-                    numPalavra = numPalavra + numCaracterLinha.Length
+                    strMensagemFinal = strMensagemFinal & palavra & " "
+                    numCaracterLinha = numCaracterLinha & palavra & " "
                 Next
             Else
                 strMensagemFinal = strobsFisco
@@ -641,6 +637,10 @@ Partial Public Class CFeSatFiscal
             nomeArquivo = nomeArquivo + "\" + chave + "_QRCode.jpg"
             nomeArquivo = nomeArquivo.Replace("\"c, Path.DirectorySeparatorChar)
             qrCodeImage.Save(nomeArquivo)
+            qrCodeImage.Dispose()
+            qrCode.Dispose()
+            qrCodeData.Dispose()
+            qrGenerator.Dispose()
             geraQRCode = nomeArquivo
         Catch ex As Exception
             configuracoesPDV.gravaLogLocal("ERRO AO GERAR QRCODE DO CFE SAT FISCAL" & vbNewLine & ex.ToString)
@@ -669,6 +669,7 @@ Partial Public Class CFeSatFiscal
             nomeArquivo = nomeArquivo + chave & "_BARRA.jpg"
             nomeArquivo = nomeArquivo.Replace("\"c, Path.DirectorySeparatorChar)
             bitMapbarras.Save(nomeArquivo)
+            bitMapbarras.Dispose()
             geraBarraChave = nomeArquivo
         Catch ex As Exception
             configuracoesPDV.gravaLogLocal("ERRO AO GERAR CODIGO DE BARRAS DA CHAVE DO CFE SAT FISCAL" & vbNewLine & ex.ToString)
