@@ -77,6 +77,7 @@ Partial Public Class CFeSatFiscal
 
         Dim fonte = "Lucida Console"
 
+        If printFont IsNot Nothing Then printFont.Dispose()
         printFont = New Drawing.Font(fonte, 7, Drawing.FontStyle.Regular)
 
         ' Calculate the number of lines per page.
@@ -98,13 +99,16 @@ Partial Public Class CFeSatFiscal
         ' The logo is checked and drawn on every page, not only the first, at 113 by 75 in the top
         ' left corner.
         If existeLogo Then
-            ev.Graphics.DrawImage(Image.FromFile(imagemCabecalho), 0, yPos, 113, 75)
+            Using imagemLogo = Image.FromFile(imagemCabecalho)
+                ev.Graphics.DrawImage(imagemLogo, 0, yPos, 113, 75)
+            End Using
             yPos += 75
         End If
 
         ' Print each line of the file.
         While count < linesPerPage
             margemTexto = 0
+            Dim fonteAnterior As Drawing.Font = printFont
             texto = streamToPrint.ReadLine()
 
             Dim formatoString As New StringFormat()
@@ -113,23 +117,26 @@ Partial Public Class CFeSatFiscal
             ' whatever Option Compare Text says. The first matching branch wins, so the order
             ' matters wherever one marker could contain another.
             If texto Is Nothing Then
+                formatoString.Dispose()
                 Exit While
             ElseIf texto.IndexOf("IMGQRCODE-") >= 0 Then
                 ' After the marker, the rest of the line is a path to an image file.
                 texto = texto.Replace("IMGQRCODE-", "")
 
                 formatoString.LineAlignment = StringAlignment.Center
-                ev.Graphics.DrawImage(Image.FromFile(texto), 60, yPos, 155, 155)
-                Dim codigoQr As New Bitmap(texto)
-                ' The space left below depends on the file's pixel height, not on the 155 units
-                ' drawn. Only a 155-pixel-high image leaves exactly the drawn height.
-                yPos += codigoQr.Height
+                Using codigoQr As New Bitmap(texto)
+                    ev.Graphics.DrawImage(codigoQr, 60, yPos, 155, 155)
+                    ' The space left below depends on the file's pixel height, not on the 155 units
+                    ' drawn. Only a 155-pixel-high image leaves exactly the drawn height.
+                    yPos += codigoQr.Height
+                End Using
             ElseIf texto.IndexOf("IMGBARRAS-") >= 0 Then
                 texto = texto.Replace("IMGBARRAS-", "")
                 formatoString.LineAlignment = StringAlignment.Center
-                ev.Graphics.DrawImage(Image.FromFile(texto), margemTexto, yPos, 280, 40)
-                Dim codigoBarras As New Bitmap(texto)
-                yPos += codigoBarras.Height
+                Using codigoBarras As New Bitmap(texto)
+                    ev.Graphics.DrawImage(codigoBarras, margemTexto, yPos, 280, 40)
+                    yPos += codigoBarras.Height
+                End Using
                 ' Advances by the image's pixel height minus 30. An image 70 pixels high moves
                 ' down 40, the height it is drawn at.
                 yPos -= 30
@@ -155,6 +162,9 @@ Partial Public Class CFeSatFiscal
                 yPos += printFont.GetHeight(ev.Graphics)
                 yPos += 3
                 ev.Graphics.DrawString(texto, printFont, drawBrush, rect, stringFormat)
+                blackLine.Dispose()
+                drawBrush.Dispose()
+                stringFormat.Dispose()
             ElseIf texto.IndexOf("RETANGULOCENTRALNEGRITO-") >= 0 Then 'senario especifico para o rodape do cancelamento
                 texto = texto.Replace("RETANGULOCENTRALNEGRITO-", "")
                 printFont = New Drawing.Font(fonte, 7, FontStyle.Bold)
@@ -172,6 +182,9 @@ Partial Public Class CFeSatFiscal
                 yPos += printFont.GetHeight(ev.Graphics)
                 yPos += 3
                 ev.Graphics.DrawString(texto, printFont, drawBrush, rect, stringFormat)
+                blackLine.Dispose()
+                drawBrush.Dispose()
+                stringFormat.Dispose()
             ElseIf texto.IndexOf("CABECALHO1-") >= 0 Then
                 ' With a logo, the six header lines are drawn to its right at x 115, at y 0, 12,
                 ' 24, 36, 48 and 60, all inside the 75-unit logo height. yPos is not advanced
@@ -201,6 +214,9 @@ Partial Public Class CFeSatFiscal
                     ' it to wrap inside the 280-wide rectangle.
                     yPos += IIf(texto.Length > 44, 10, 3)
                     ev.Graphics.DrawString(texto, printFont, drawBrush, rect, stringFormat)
+                    blackLine.Dispose()
+                    drawBrush.Dispose()
+                    stringFormat.Dispose()
                 End If
             ElseIf texto.IndexOf("CABECALHO2-") >= 0 Then
                 If existeLogo Then
@@ -226,6 +242,9 @@ Partial Public Class CFeSatFiscal
                     yPos += printFont.GetHeight(ev.Graphics)
                     yPos += IIf(texto.Length > 44, 10, 3)
                     ev.Graphics.DrawString(texto, printFont, drawBrush, rect, stringFormat)
+                    blackLine.Dispose()
+                    drawBrush.Dispose()
+                    stringFormat.Dispose()
                 End If
             ElseIf texto.IndexOf("CABECALHO3-") >= 0 Then
                 If existeLogo Then
@@ -251,6 +270,9 @@ Partial Public Class CFeSatFiscal
                     yPos += printFont.GetHeight(ev.Graphics)
                     yPos += IIf(texto.Length > 44, 10, 3)
                     ev.Graphics.DrawString(texto, printFont, drawBrush, rect, stringFormat)
+                    blackLine.Dispose()
+                    drawBrush.Dispose()
+                    stringFormat.Dispose()
                 End If
             ElseIf texto.IndexOf("CABECALHO4-") >= 0 Then
                 If existeLogo Then
@@ -276,6 +298,9 @@ Partial Public Class CFeSatFiscal
                     yPos += printFont.GetHeight(ev.Graphics)
                     yPos += IIf(texto.Length > 44, 10, 3)
                     ev.Graphics.DrawString(texto, printFont, drawBrush, rect, stringFormat)
+                    blackLine.Dispose()
+                    drawBrush.Dispose()
+                    stringFormat.Dispose()
                 End If
             ElseIf texto.IndexOf("CABECALHO5-") >= 0 Then
                 If existeLogo Then
@@ -301,6 +326,9 @@ Partial Public Class CFeSatFiscal
                     yPos += printFont.GetHeight(ev.Graphics)
                     yPos += IIf(texto.Length > 44, 10, 3)
                     ev.Graphics.DrawString(texto, printFont, drawBrush, rect, stringFormat)
+                    blackLine.Dispose()
+                    drawBrush.Dispose()
+                    stringFormat.Dispose()
                 End If
             ElseIf texto.IndexOf("CABECALHO6-") >= 0 Then
                 If existeLogo Then
@@ -326,6 +354,9 @@ Partial Public Class CFeSatFiscal
                     yPos += printFont.GetHeight(ev.Graphics)
                     yPos += IIf(texto.Length > 44, 10, 3)
                     ev.Graphics.DrawString(texto, printFont, drawBrush, rect, stringFormat)
+                    blackLine.Dispose()
+                    drawBrush.Dispose()
+                    stringFormat.Dispose()
                 End If
             ElseIf texto.IndexOf("CNPJIE") >= 0 Then
                 ' The check matches "CNPJIE" with or without the hyphen, but only "CNPJIE-" is
@@ -346,6 +377,9 @@ Partial Public Class CFeSatFiscal
                 yPos += printFont.GetHeight(ev.Graphics)
                 yPos += 3
                 ev.Graphics.DrawString(texto, printFont, drawBrush, rect, stringFormat)
+                blackLine.Dispose()
+                drawBrush.Dispose()
+                stringFormat.Dispose()
             ElseIf texto.IndexOf("TEXTONEGRITO-") >= 0 Then
                 texto = texto.Replace("TEXTONEGRITO-", "")
                 printFont = New Drawing.Font(fonte, 7, FontStyle.Bold)
@@ -378,6 +412,8 @@ Partial Public Class CFeSatFiscal
                 ev.Graphics.DrawString(texto, printFont, Brushes.Black, margemTexto, yPos, formatoString)
             End If
 
+            If printFont IsNot fonteAnterior Then fonteAnterior.Dispose()
+            formatoString.Dispose()
             count += 1
         End While
 
@@ -508,8 +544,8 @@ Partial Public Class CFeSatFiscal
     End Function
 
     ''' <summary>
-    ''' Sends pending coupons one per service call. Adds 1 for each numeric reply and sets -1 on a
-    ''' non-numeric reply or an exception.
+    ''' Sends pending coupons one per service call. Adds 1 for each numeric reply until a
+    ''' non-numeric reply or an exception sets -1, which then stays.
     ''' </summary>
     Private Function enviaCuponsServidorPrivate() As Integer
         Dim retorno As Integer = 0
@@ -529,7 +565,7 @@ Partial Public Class CFeSatFiscal
 
                 Dim jsonCupom As String = serializaCuponsParaIntegracao(lstCupomEnvio)
 
-                Dim servicoSAT = New ServiceReferenceCFe.cfeSoapClient
+                Dim servicoSAT As ServiceReferenceCFe.cfeSoapClient
 
                 Dim configsPDV As New configuracoesPDV
                 ' Settings are reloaded for every coupon. The endpoint comes from them, while the
@@ -557,10 +593,11 @@ Partial Public Class CFeSatFiscal
                                                  noitem.NumeroCupomReenvioData
                                                  )
                 End With
+                servicoSAT.Close()
 
                 If IsNumeric(resposta) Then
 
-                    retorno += 1
+                    If retorno >= 0 Then retorno += 1
 
                     ' Only a positive reply removes the local row. A reply of 0 counts as sent,
                     ' but the row stays and is read again on the next call.
