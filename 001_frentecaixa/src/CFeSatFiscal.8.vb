@@ -99,7 +99,7 @@ Partial Public Class CFeSatFiscal
 
         ' Stock is lowered only on a positive row count, so a repeated call that finds nothing to
         ' release does not lower it twice.
-        If resp > 0 Then
+        If resp > 0 AndAlso app.importaIdOS = 0 Then
             Dim BancoDeDados As New BancoDeDados
             Dim listaItens As List(Of cupomFiscal) = BancoDeDados.listaItensCupom(numeroCupom, tipoCupom, controleAtualizacaoCupom, caixa)
             For Each item As cupomFiscal In listaItens
@@ -287,12 +287,11 @@ Partial Public Class CFeSatFiscal
         ' other non-empty value goes in CNPJ.
         Dim cpfcnpjExtraido As String = configSistema.ExtractNumbers(cpfcnpjDestino)
         If cpfcnpjExtraido.Length = 11 Then
-            ' The value is written as received, so any punctuation is kept; only the length test
-            ' uses the digits alone.
-            tagDest.AppendChild(documentoXML.CreateElement("CPF")).InnerText = cpfcnpjDestino
+            ' The value is written with the digits alone, so any punctuation is dropped.
+            tagDest.AppendChild(documentoXML.CreateElement("CPF")).InnerText = cpfcnpjExtraido
         ElseIf cpfcnpjDestino <> "" Then
             ' When the value is empty, dest is written with no child element.
-            tagDest.AppendChild(documentoXML.CreateElement("CNPJ")).InnerText = cpfcnpjDestino
+            tagDest.AppendChild(documentoXML.CreateElement("CNPJ")).InnerText = cpfcnpjExtraido
         End If
         Dim tagTotal As XmlElement = documentoXML.CreateElement("total")
         ' total is written as an empty element.
