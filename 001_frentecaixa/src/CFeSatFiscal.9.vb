@@ -750,7 +750,7 @@ Partial Public Class CFeSatFiscal
                         config = config.listaConfiguracoesPDV
                         While reader.Read
                             ' VARIAVEIS ----------------------------
-                            Dim clienteWS As New cfeSoapClient
+                            Dim clienteWS As cfeSoapClient
                             Dim retornoWS As String
                             Dim conf As New configuracoesPDV
                             conf = conf.listaConfiguracoesPDV
@@ -763,12 +763,15 @@ Partial Public Class CFeSatFiscal
                             Dim arrayXML As Byte() = Convert.FromBase64String(reader.Item("CancelamentoCriptografado").ToString)
                             Dim xmlString As String = Encoding.UTF8.GetString(arrayXML)
                             retornoWS = clienteWS.cancelaCupomWS(config.IdOrganizacao, config.IdFilial, reader.Item("IdCupom").ToString, reader.Item("Chave").ToString, reader.Item("CodigoSefaz").ToString, reader.Item("MsgSefaz").ToString, reader.Item("CancelamentoCriptografado").ToString, xmlString, reader.Item("AssinaturaQRCode").ToString, reader.Item("NumeroCaixa").ToString, reader.Item("Retorno").ToString, reader.Item("DataHoraTimeStamp").ToString)
+                            clienteWS.Close()
 
                             ' Only the exact reply "1" counts as accepted. Any other text leaves
                             ' the row in the table to be sent again and is written to the
                             ' integration log.
                             If retornoWS = "1" Then
-                                returnArray = returnArray + 1
+                                If returnArray >= 0 Then
+                                    returnArray = returnArray + 1
+                                End If
                                 ' IdRegistro is read as text and converted to Integer by the list,
                                 ' since Option Strict is off. It is turned back into text for the
                                 ' delete parameter.
@@ -802,10 +805,9 @@ Partial Public Class CFeSatFiscal
         'DELETAR OS Cancelados LOCAL
         If listaDeletar.Count > 0 Then
             For Each lista In listaDeletar
-                ' Each delete overwrites returnArray. When any row was accepted, the caller
-                ' receives the row count of the last delete (1 when it removed its row, 0
-                ' otherwise) instead of the number sent.
-                returnArray = excluiCancelamentoSATLocal(lista)
+                ' The delete result does not change returnArray, so the caller receives the
+                ' number sent, or -1.
+                excluiCancelamentoSATLocal(lista)
             Next
         End If
 
