@@ -11,7 +11,7 @@ Public Class NitereSAT
     ''' Strings go as ANSI in the system code page, so characters outside it are replaced; results
     ''' come back as IntPtr, which callers convert themselves.
     ''' </summary>
-    Public Declare Ansi Function LoadLibrary Lib "kernel32" Alias "LoadLibraryA" (ByVal lpLibFileName As String) As Long
+    Public Declare Ansi Function LoadLibrary Lib "kernel32" Alias "LoadLibraryA" (ByVal lpLibFileName As String) As IntPtr
 
     'Envia os dados de venda para o equipamento SAT. 
     <DllImport("\DLL_IMPRESSORAS_FISCAIS\SAT_NITERE\dllsat.dll", EntryPoint:="EnviarDadosVenda")>
