@@ -217,6 +217,7 @@ Public Class aberturaFechamentoOperador
     End Function
 
     Public Function integraAB(ab As aberturaFechamentoOperador, idOrganizacao As Integer, idFilial As Integer) As Integer
+        Dim operadorWs As ServiceReferenceOperadores.operadoresSoapClient = Nothing
         Try
             Dim config As configuracoesPDV = New configuracoesPDV().listaConfiguracoesPDV
             Dim xmlOut As New StringWriter()
@@ -225,7 +226,7 @@ Public Class aberturaFechamentoOperador
             Dim sWriter As XmlSerializer = New XmlSerializer(ab.GetType)
             sWriter.Serialize(xmlOut, ab)
 
-            Dim operadorWs As New ServiceReferenceOperadores.operadoresSoapClient
+
             ' The address comes from the PDV settings and replaces the one in the application
             ' configuration for the "operadoresSoap" endpoint.
             operadorWs = New ServiceReferenceOperadores.operadoresSoapClient("operadoresSoap", config.EndPointOperador)
@@ -237,9 +238,11 @@ Public Class aberturaFechamentoOperador
                 Dim deleta = bd.deletaFechamentoLocal(ab.IdAberturaFechamento)
 
             End If
+            operadorWs.Close()
         Catch ex As Exception
             ' Any failure, including serialization or the call itself, returns -1, which also
             ' stops the loop in integraAberturaFechamento.
+            If operadorWs IsNot Nothing Then operadorWs.Abort()
             integraAB = -1
         End Try
     End Function
