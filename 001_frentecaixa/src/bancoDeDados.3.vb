@@ -137,7 +137,7 @@ Partial Public Class BancoDeDados
                     deletaTodosProdutosPdvLocal = command.ExecuteNonQuery
                 Catch ex As Exception
                     deletaTodosProdutosPdvLocal = -1
-                    configuracoesPDV.gravaLogLocal("Erro ao excluir produto local pra carga, ERRO: " & deletaTodosProdutosPdvLocal)
+                    configuracoesPDV.gravaLogLocal("Erro ao excluir produto local pra carga, ERRO: " & ex.ToString)
                 Finally
                     conn.Close()
                     conn.Dispose()
