@@ -334,13 +334,14 @@ Partial Public Class BancoDeDados
     Public Function buscaClienteFidelidade(nomeCliente As String, cpfCnpj As String, idCliente As Integer, valorPagoFidelidade As Double) As List(Of clientePDV)
         Dim listaClientes As New List(Of clientePDV)
         Try
-            Dim cliente As New ServiceReferenceClientes.clientesSoapClient
+            Dim cliente As ServiceReferenceClientes.clientesSoapClient
             Dim cfg As New configuracoesPDV
 
             Dim config As configuracoesPDV = cfg.listaConfiguracoesPDV
             cliente = New ServiceReferenceClientes.clientesSoapClient("clientesSoap", config.EndPointCliente)
 
             Dim strClientes As String = cliente.listaClientesPDV(config.IdOrganizacao, config.IdFilial, config.NumeroCaixa, config.UserWS, config.PassWS, nomeCliente, cpfCnpj, idCliente, valorPagoFidelidade, 1)
+            cliente.Close()
 
             ' The service reports errors as text starting with "ERRO-". That text is shown to the
             ' user without the prefix, and an empty list is returned.
@@ -387,7 +388,7 @@ Partial Public Class BancoDeDados
             End If
 
             If pParametro <> "" Then
-                cmdText &= "And nome_produto Like @nomeProduto "
+                cmdText &= "And (nome_produto Like @nomeProduto "
                 Dim numberPart As String
                 Dim stringPart As String
 
@@ -405,6 +406,7 @@ Partial Public Class BancoDeDados
                         cmdText &= "OR codigo_produto LIKE '%" & Convert.ToInt64(pParametro) & "%' "
                     End If
                 End If
+                cmdText &= ") "
 
             End If
 
