@@ -96,7 +96,7 @@ Public Class carneCrediarioFidelidade
             texto = texto & vbNewLine
 
             texto = texto & "CARNE_TEXTO_PARCELAS-" & "_______________________" & vbNewLine
-            texto = texto & "CARNE_TEXTO_PARCELAS-" & "CARNE_TEXTO_PARCELAS-" & "Autenticação Loja" & vbNewLine
+            texto = texto & "CARNE_TEXTO_PARCELAS-" & "Autenticação Loja" & vbNewLine
             texto = texto & "CARNE_TEXTO_PARCELAS-" & "Data de pagamento:" & vbNewLine
             texto = texto & "CARNE_TEXTO_PARCELAS-" & "_____/_____/_____" & vbNewLine
             texto = texto & vbNewLine
