@@ -100,7 +100,7 @@ Public Class configSistema
         Dim strSemAcento As String = "SOZsozYYuAAAAAAACEEEEIIIIDNOOOOOOUUUUYsaaaaaaaceeeeiiiionoooooouuuuyy"
 
         For contador As Integer = 0 To strAcentos.Length - 1
-            texto = Replace(texto, strAcentos.Chars(contador), strSemAcento.Chars(contador), 1, , CompareMethod.Text)
+            texto = Replace(texto, strAcentos.Chars(contador), strSemAcento.Chars(contador), 1, , CompareMethod.Binary)
         Next
 
         Return texto
