@@ -1082,26 +1082,31 @@ Public Class configuracoesPDV
     ''' </summary>
     Private Function atualizaXmlPrivate(configPDV As frente_caixa.configuracoesPDV) As Integer
         Dim sucess As Integer = 0
-        ' Opening the writer truncates the existing file before serialization starts. If Serialize
-        ' throws, the file is left empty or partial, and the next read logs a parse error and
-        ' returns zero ids.
-        Dim file As New System.IO.StreamWriter(caminhoXmlConfiguracoes)
+        ' The XML is written to a temporary file first and copied over the existing file only
+        ' after serialization succeeds. If Serialize throws, the existing file is kept as it was.
+        Dim caminhoDestino As String = caminhoXmlConfiguracoes
+        Dim caminhoTemp As String = caminhoDestino & ".tmp"
+        Dim caminhoOriginal As String = configPDV.caminhoXmlConfiguracoes
+        Dim file As New System.IO.StreamWriter(caminhoTemp)
         Dim doc As System.Xml.XmlDocument = New System.Xml.XmlDocument
         Try
             ' caminhoXmlConfiguracoes is a public field, and XmlSerializer does not honour
             ' NonSerialized, so without this line the path would be written to the file. A field
-            ' left as Nothing is omitted. The object passed in keeps Nothing afterwards. If that
-            ' same object later calls atualizaXml or listaConfiguracoesPDV, it has no path.
+            ' left as Nothing is omitted. The path of the object passed in is restored afterwards.
             configPDV.caminhoXmlConfiguracoes = Nothing
             Dim x As XmlSerializer = New XmlSerializer(configPDV.GetType)
             x.Serialize(file, configPDV)
+            file.Close()
+            System.IO.File.Copy(caminhoTemp, caminhoDestino, True)
             sucess = 1
         Catch ex As Exception
             sucess = -1
             gravaLogLocal("ERRO AO GRAVAR AS CONFIGURAÇÕES DO PDV" & vbNewLine & ex.ToString)
         Finally
+            configPDV.caminhoXmlConfiguracoes = caminhoOriginal
             file.Close()
             file.Dispose()
+            System.IO.File.Delete(caminhoTemp)
         End Try
         Return sucess
     End Function
@@ -1112,10 +1117,9 @@ Public Class configuracoesPDV
         Dim IPAdd As String = ""
         Try
             Dim localIPs() As IPAddress = Dns.GetHostEntry(Dns.GetHostName).AddressList
-            ' The filter drops only IPv6 link-local, multicast and site-local addresses. Whatever
-            ' other address DNS lists first is returned, whether IPv4 or not. If no address is
-            ' left, First throws and "" is returned.
-            IPAdd = localIPs.Where(Function(a) Not a.IsIPv6LinkLocal AndAlso Not a.IsIPv6Multicast AndAlso Not a.IsIPv6SiteLocal).First().ToString()
+            ' The filter keeps only IPv4 addresses. The first one DNS lists is returned. If no
+            ' address is left, First throws and "" is returned.
+            IPAdd = localIPs.Where(Function(a) a.AddressFamily = AddressFamily.InterNetwork AndAlso Not a.IsIPv6LinkLocal AndAlso Not a.IsIPv6Multicast AndAlso Not a.IsIPv6SiteLocal).First().ToString()
         Catch ex As Exception
             IPAdd = ""
         End Try
@@ -1201,16 +1205,16 @@ Public Class configuracoesPDV
             truncaDecimal = False
         End If
         If truncaDecimal Then
-            ' Truncation relies on the current culture writing a comma as decimal separator. Under
-            ' a dot culture no comma is found and the value is rounded instead. The sign is
-            ' dropped here but kept by FormatNumber. With a comma culture, 12.3456 gives "12,34"
-            ' truncated and "12,35" rounded, and -5.678 gives "5,67". A single decimal stays
+            ' Truncation uses the decimal separator of the current culture. The sign is kept, as
+            ' in FormatNumber. With a comma culture, 12.3456 gives "12,34"
+            ' truncated and "12,35" rounded, and -5.678 gives "-5,67". A single decimal stays
             ' single: 12.5 gives "12,5". No digit grouping is added here, unlike FormatNumber,
             ' which follows the regional settings.
-            Dim pvTot As Decimal = Math.Abs(v)
-            If Not pvTot.ToString.LastIndexOf(",") < 0 Then
-                Dim a() = pvTot.ToString.Split(",")
-                Dim retorno = a(0) & "," & Mid(a(1).ToString, 1, 2)
+            Dim pvTot As Decimal = v
+            Dim sep As String = System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+            If Not pvTot.ToString.LastIndexOf(sep) < 0 Then
+                Dim a() = pvTot.ToString.Split(New String() {sep}, StringSplitOptions.None)
+                Dim retorno = a(0) & sep & Mid(a(1).ToString, 1, 2)
                 Return retorno
             Else
                 Return FormatNumber(v, 2)
@@ -1222,8 +1226,8 @@ Public Class configuracoesPDV
     End Function
     ''' <summary>
     ''' Writes one file per day, appended to on each call. A failure is appended to the
-    ''' logIntegracaoERP text of the "principal" form. If that form is not open, the Catch itself
-    ''' throws.
+    ''' logIntegracaoERP text of the "principal" form. If that form is not open, the failure is
+    ''' dropped.
     ''' </summary>
     Public Shared Sub gravaLogLocal(msg As String)
         msg &= vbNewLine & "========================================================="
@@ -1245,7 +1249,10 @@ Public Class configuracoesPDV
             write.Close()
             write.Dispose()
         Catch ex As Exception
-            CType(Application.OpenForms("principal"), frente_caixa.principal).logIntegracaoERP &= "ERRO AO GRAVAR LOG:" & vbNewLine & ex.ToString
+            Dim frmLog = CType(Application.OpenForms("principal"), frente_caixa.principal)
+            If frmLog IsNot Nothing Then
+                frmLog.logIntegracaoERP &= "ERRO AO GRAVAR LOG:" & vbNewLine & ex.ToString
+            End If
         End Try
     End Sub
     Public Shared Sub gravaLogRetornoSATREDE(nomeArquivo As String, msg As String)
@@ -1480,13 +1487,13 @@ Public Class configuracoesPDV
             Dim resposta As String = ci.downloadUltimoConfigCaixa(macAddress)
             ' An empty reply leaves the current file and the loaded settings untouched.
             If resposta <> "" Then
-                ' The old file is deleted before the reply is parsed. If LoadXml throws, the
-                ' terminal is left with no settings file.
+                ' The reply is parsed before the old file is deleted. If LoadXml throws, the
+                ' current settings file is kept.
+                Dim doc As New System.Xml.XmlDocument()
+                doc.LoadXml(resposta)
                 If System.IO.File.Exists(caminhoXmlConfiguracoes) Then
                     System.IO.File.Delete(caminhoXmlConfiguracoes)
                 End If
-                Dim doc As New System.Xml.XmlDocument()
-                doc.LoadXml(resposta)
                 doc.Save(caminhoXmlConfiguracoes)
                 ' Reloads through listaConfiguracoesPDV so the defaults and value mapping apply.
                 ' Needs the "principal" form to be open.
