@@ -96,6 +96,7 @@ Public Class cupomFiscal
         TipoCupom = cc.TipoCupom
         NCM = cc.NCM
         SatFiscal = cc.SatFiscal
+        SatFiscalAtualizacaoNumeroCupom = cc.SatFiscalAtualizacaoNumeroCupom
         NomeCupomTicket = cc.NomeCupomTicket
         DataCadastroItem = cc.DataCadastroItem
         SequenciaUnidadeQTD = cc.SequenciaUnidadeQTD
