@@ -52,7 +52,7 @@ Public Class carneCrediarioFidelidade
         End Set
     End Property
 
-    Public Function imprimeCarne(cc As carneCrediarioFidelidade, numeroCupom As Integer) As UInteger
+    Public Function imprimeCarne(cc As carneCrediarioFidelidade, numeroCupom As Integer) As Integer
         Return imprimeCarnePrivate(cc, numeroCupom)
     End Function
 
@@ -60,7 +60,7 @@ Public Class carneCrediarioFidelidade
     ''' Builds the whole booklet as one text and sends it to the non-fiscal printer named in the
     ''' till configuration. The printer call's result is returned.
     ''' </summary>
-    Private Function imprimeCarnePrivate(cc As carneCrediarioFidelidade, numeroCupom As Integer) As UInteger
+    Private Function imprimeCarnePrivate(cc As carneCrediarioFidelidade, numeroCupom As Integer) As Integer
 
         Dim conf As New configuracoesPDV
         conf = conf.listaConfiguracoesPDV()

@@ -64,8 +64,8 @@ Public Class cupomNaoFiscalImpressoraGenerica
         Rodape = objC.Rodape
     End Sub
     ''' <summary>
-    ''' Returns 1 when Print ran, and -1 when nomeImpressora is empty or an exception reached either
-    ''' Catch. texto holds CRLF-separated lines, each optionally starting with a style tag that
+    ''' Returns 1 when Print ran, and -1 when nomeImpressora is empty or not a valid printer, or an
+    ''' exception reached either Catch. texto holds CRLF-separated lines, each optionally starting with a style tag that
     ''' pd_PrintPage recognises.
     ''' </summary>
     Public Function ImprimeCupomGenerico(ByVal texto As String, ByVal nomeImpressora As String) As Integer
@@ -102,7 +102,8 @@ Public Class cupomNaoFiscalImpressoraGenerica
                     ' https://docs.microsoft.com/pt-br/dotnet/api/system.drawing.printing.printdocument?view=netframework-4.8#System_Drawing_Printing_PrintDocument_Print
                     If pd.PrinterSettings.IsValid Then
                         pd.Print()
-
+                    Else
+                        retorno = -1
                     End If
 
                 Catch ex As Exception
@@ -114,6 +115,7 @@ Public Class cupomNaoFiscalImpressoraGenerica
                     pd.Dispose()
                     streamToPrint.Dispose()
                     streamToPrint.Close()
+                    If printFont IsNot Nothing Then printFont.Dispose()
                 End Try
             Else
                 retorno = -1
@@ -128,6 +130,7 @@ Public Class cupomNaoFiscalImpressoraGenerica
     Private Sub pd_PrintPage(ByVal sender As Object, ByVal ev As System.Drawing.Printing.PrintPageEventArgs)
         Try
             'Aproveitando o Construtor para setar o tamanho da fonte utilizada para impressao
+            If printFont IsNot Nothing Then printFont.Dispose()
             printFont = New Font("Courier New", 8, FontStyle.Bold)
             ' linesPerPage counts lines at the 8 pt font set above, whatever font each line later
             ' uses. For example, a margin height of 900 and a font height of 12.5 allow 72 lines
@@ -148,6 +151,7 @@ Public Class cupomNaoFiscalImpressoraGenerica
                 ' Reset on every line so that an indent set by a CARNE_ tag applies to that one
                 ' line only.
                 leftMargin = 1
+                printFont.Dispose()
                 line = streamToPrint.ReadLine()
                 'se não houver mais linhas, sairemos do loop
                 If line Is Nothing Then
@@ -170,8 +174,8 @@ Public Class cupomNaoFiscalImpressoraGenerica
                     Dim format As StringFormat = New StringFormat(StringFormatFlags.NoClip)
                     format.LineAlignment = StringAlignment.Near
                     format.Alignment = StringAlignment.Center
-                    Dim pen As Pen = New Pen(Color.Black)
-                    Dim brush As SolidBrush = New SolidBrush(Color.Black)
+                    Dim pen As Pen = Pens.Black
+                    Dim brush As Brush = Brushes.Black
                     ev.Graphics.DrawRectangle(pen, ur)
                     ehLinhaComFormatacao = True
                     'Ajuste do espacoamento da fonte com o texto efetivamente impresso
@@ -182,7 +186,7 @@ Public Class cupomNaoFiscalImpressoraGenerica
                     printFont = New Font("Courier New", 10, FontStyle.Bold)
                     ' A white pen leaves no mark on white paper; ur serves as the box the text is
                     ' centred in.
-                    Dim pen As Pen = New Pen(Color.White)
+                    Dim pen As Pen = Pens.White
                     ur = New Rectangle(New Point(2, yPos), New System.Drawing.Size(283, 10))
                     ev.Graphics.DrawRectangle(pen, ur)
                     ehLinhaComFormatacao = True
@@ -191,7 +195,7 @@ Public Class cupomNaoFiscalImpressoraGenerica
                 ElseIf line.IndexOf("FORMAT_CCF_RODAPE-") >= 0 Then
                     line = line.Replace("FORMAT_CCF_RODAPE-", "")
                     printFont = New Font("Courier New", 10, FontStyle.Bold)
-                    Dim pen As Pen = New Pen(Color.White)
+                    Dim pen As Pen = Pens.White
                     ur = New Rectangle(New Point(2, yPos), New System.Drawing.Size(283, 10))
                     ev.Graphics.DrawRectangle(pen, ur)
                     ehLinhaComFormatacao = True
@@ -200,7 +204,7 @@ Public Class cupomNaoFiscalImpressoraGenerica
                 ElseIf line.IndexOf("FORMAT_CCF_NUMEROCCF-") >= 0 Then
                     line = line.Replace("FORMAT_CCF_NUMEROCCF-", "")
                     printFont = New Font("Courier New", 11, FontStyle.Bold)
-                    Dim pen As Pen = New Pen(Color.White)
+                    Dim pen As Pen = Pens.White
                     ur = New Rectangle(New Point(2, yPos), New System.Drawing.Size(283, 15))
                     ev.Graphics.DrawRectangle(pen, ur)
                     ehLinhaComFormatacao = True
@@ -217,7 +221,7 @@ Public Class cupomNaoFiscalImpressoraGenerica
                 ElseIf line.IndexOf("CARNE_TITULO-") >= 0 Then
                     line = line.Replace("CARNE_TITULO-", "")
                     printFont = New Font("Courier New", 13, FontStyle.Bold)
-                    Dim pen As Pen = New Pen(Color.White)
+                    Dim pen As Pen = Pens.White
                     ur = New Rectangle(New Point(2, yPos), New System.Drawing.Size(283, 15))
                     ev.Graphics.DrawRectangle(pen, ur)
                     ehLinhaComFormatacao = True
@@ -250,8 +254,8 @@ Public Class cupomNaoFiscalImpressoraGenerica
                     Dim format As StringFormat = New StringFormat(StringFormatFlags.NoClip)
                     format.LineAlignment = StringAlignment.Near
                     format.Alignment = StringAlignment.Center
-                    Dim pen As Pen = New Pen(Color.Black)
-                    Dim brush As SolidBrush = New SolidBrush(Color.Black)
+                    Dim pen As Pen = Pens.Black
+                    Dim brush As Brush = Brushes.Black
                     ev.Graphics.DrawRectangle(pen, ur)
                     ehLinhaComFormatacao = True
                     'Ajuste do espacoamento da fonte com o texto efetivamente impresso
@@ -264,8 +268,8 @@ Public Class cupomNaoFiscalImpressoraGenerica
                     Dim format As StringFormat = New StringFormat(StringFormatFlags.NoClip)
                     format.LineAlignment = StringAlignment.Near
                     format.Alignment = StringAlignment.Center
-                    Dim pen As Pen = New Pen(Color.Black)
-                    Dim brush As SolidBrush = New SolidBrush(Color.Black)
+                    Dim pen As Pen = Pens.Black
+                    Dim brush As Brush = Brushes.Black
                     ev.Graphics.DrawRectangle(pen, ur)
                     ehLinhaComFormatacao = True
                     'Ajuste do espacoamento da fonte com o texto efetivamente impresso
@@ -274,7 +278,7 @@ Public Class cupomNaoFiscalImpressoraGenerica
                 ElseIf line.IndexOf("TITULO_COMPROVANTE_PAGTO_FIDELIDADE-") >= 0 Then
                     line = line.Replace("TITULO_COMPROVANTE_PAGTO_FIDELIDADE-", "")
                     printFont = New Font("Courier New", 12, FontStyle.Bold)
-                    Dim pen As Pen = New Pen(Color.White)
+                    Dim pen As Pen = Pens.White
                     ur = New Rectangle(New Point(2, yPos), New System.Drawing.Size(283, 15))
                     ev.Graphics.DrawRectangle(pen, ur)
                     ehLinhaComFormatacao = True
@@ -284,7 +288,7 @@ Public Class cupomNaoFiscalImpressoraGenerica
                 ElseIf line.IndexOf("TITULOSANGRIA-") >= 0 Then
                     line = line.Replace("TITULOSANGRIA-", "")
                     printFont = New Font("Courier New", 12, FontStyle.Bold)
-                    Dim pen As Pen = New Pen(Color.White)
+                    Dim pen As Pen = Pens.White
                     ur = New Rectangle(New Point(2, yPos), New System.Drawing.Size(283, 15))
                     ev.Graphics.DrawRectangle(pen, ur)
                     ehLinhaComFormatacao = True
@@ -298,8 +302,8 @@ Public Class cupomNaoFiscalImpressoraGenerica
                     Dim format As StringFormat = New StringFormat(StringFormatFlags.NoClip)
                     format.LineAlignment = StringAlignment.Near
                     format.Alignment = StringAlignment.Center
-                    Dim pen As Pen = New Pen(Color.Black)
-                    Dim brush As SolidBrush = New SolidBrush(Color.Black)
+                    Dim pen As Pen = Pens.Black
+                    Dim brush As Brush = Brushes.Black
                     ev.Graphics.DrawRectangle(pen, ur)
                     ehLinhaComFormatacao = True
                     'Ajuste do espacoamento da fonte com o texto efetivamente impresso
@@ -308,7 +312,7 @@ Public Class cupomNaoFiscalImpressoraGenerica
                 ElseIf line.IndexOf("TITULO_COMPROVANTE_PAGTO-") >= 0 Then
                     line = line.Replace("TITULO_COMPROVANTE_PAGTO-", "")
                     printFont = New Font("Courier New", 12, FontStyle.Bold)
-                    Dim pen As Pen = New Pen(Color.White)
+                    Dim pen As Pen = Pens.White
                     ur = New Rectangle(New Point(2, yPos), New System.Drawing.Size(283, 15))
                     ev.Graphics.DrawRectangle(pen, ur)
                     ehLinhaComFormatacao = True
@@ -318,7 +322,7 @@ Public Class cupomNaoFiscalImpressoraGenerica
                 ElseIf line.IndexOf("TITULO_GERAIS_BOLD_CENTRALIZA_SEM_BORDA-") >= 0 Then
                     line = line.Replace("TITULO_GERAIS_BOLD_CENTRALIZA_SEM_BORDA-", "")
                     printFont = New Font("Courier New", 10, FontStyle.Bold)
-                    Dim pen As Pen = New Pen(Color.White)
+                    Dim pen As Pen = Pens.White
                     ur = New Rectangle(New Point(2, yPos), New System.Drawing.Size(283, 10))
                     ev.Graphics.DrawRectangle(pen, ur)
                     ehLinhaComFormatacao = True
@@ -327,7 +331,7 @@ Public Class cupomNaoFiscalImpressoraGenerica
                 ElseIf line.IndexOf("TITULO_GERAIS_BOLD_CENTRALIZA_SEM_BORDA_TAMANHO_12-") >= 0 Then
                     line = line.Replace("TITULO_GERAIS_BOLD_CENTRALIZA_SEM_BORDA_TAMANHO_12-", "")
                     printFont = New Font("Courier New", 12, FontStyle.Bold)
-                    Dim pen As Pen = New Pen(Color.White)
+                    Dim pen As Pen = Pens.White
                     ur = New Rectangle(New Point(2, yPos), New System.Drawing.Size(283, 10))
                     ev.Graphics.DrawRectangle(pen, ur)
                     ehLinhaComFormatacao = True
@@ -336,7 +340,7 @@ Public Class cupomNaoFiscalImpressoraGenerica
                 ElseIf line.IndexOf("TEXTO_GERAIS_CENTRALIZA_SEM_BORDA_TAMANHO_8-") >= 0 Then
                     line = line.Replace("TEXTO_GERAIS_CENTRALIZA_SEM_BORDA_TAMANHO_8-", "")
                     printFont = New Font("Courier New", 8, FontStyle.Bold)
-                    Dim pen As Pen = New Pen(Color.White)
+                    Dim pen As Pen = Pens.White
                     ur = New Rectangle(New Point(2, yPos), New System.Drawing.Size(283, 10))
                     ev.Graphics.DrawRectangle(pen, ur)
                     ehLinhaComFormatacao = True
@@ -345,7 +349,7 @@ Public Class cupomNaoFiscalImpressoraGenerica
                 ElseIf line.IndexOf("TEXTO_GERAIS_CENTRALIZA_SEM_BORDA_TAMANHO_6-") >= 0 Then
                     line = line.Replace("TEXTO_GERAIS_CENTRALIZA_SEM_BORDA_TAMANHO_6-", "")
                     printFont = New Font("Courier New", 6, FontStyle.Bold)
-                    Dim pen As Pen = New Pen(Color.White)
+                    Dim pen As Pen = Pens.White
                     ur = New Rectangle(New Point(2, yPos), New System.Drawing.Size(283, 10))
                     ev.Graphics.DrawRectangle(pen, ur)
                     ehLinhaComFormatacao = True
@@ -372,7 +376,7 @@ Public Class cupomNaoFiscalImpressoraGenerica
                     Dim format As StringFormat = New StringFormat(StringFormatFlags.NoClip)
                     format.LineAlignment = StringAlignment.Near
                     format.Alignment = StringAlignment.Center
-                    Dim brush As SolidBrush = New SolidBrush(Color.Black)
+                    Dim brush As Brush = Brushes.Black
                     ev.Graphics.DrawString(line, printFont, brush, ur, format)
                 Else
                     Dim format As StringFormat = New StringFormat()
@@ -416,7 +420,7 @@ Public Class cupomNaoFiscalImpressoraGenerica
 
                 Dim vias As String = config.QtdViasImpressaoCupom
                 ' Zero or fewer configured copies prints nothing and returns 1.
-                If vias > 0 Then
+                If Not IsNumeric(vias) OrElse vias > 0 Then
                     If Not IsNumeric(vias) Then
                         vias = 1
                     End If
@@ -427,7 +431,8 @@ Public Class cupomNaoFiscalImpressoraGenerica
                     ' Each copy rebuilds the text and prints as its own job. Only the last copy's
                     ' result is kept for the check below.
                     For i As Integer = 1 To vezes
-                        retorno = ImprimeCupomGenerico(montaCupomNaoFiscal(cupom, numeroCupom, troco, formaPagamento, codigoOperador, nomeClienteFidelidade, codigoClienteFidelide, valorDesconto, nomeOperador, dataPagamento, idCliente, numeroOrcamento, cx, reimpressao, obs, dadosClienteEntrega, dadosClienteCadastro, 0), config.NomeImpressoraNAOFiscal)
+                        Dim textoCupom As String = montaCupomNaoFiscal(cupom, numeroCupom, troco, formaPagamento, codigoOperador, nomeClienteFidelidade, codigoClienteFidelide, valorDesconto, nomeOperador, dataPagamento, idCliente, numeroOrcamento, cx, reimpressao, obs, dadosClienteEntrega, dadosClienteCadastro, 0)
+                        retorno = If(textoCupom <> "", ImprimeCupomGenerico(textoCupom, config.NomeImpressoraNAOFiscal), -1)
                     Next
 
                     If retorno <= 0 Then
@@ -692,8 +697,8 @@ Public Class cupomNaoFiscalImpressoraGenerica
             End If
 
         Catch ex As Exception
-            ' Any exception yields "", which montaCupomFiscalTermicaPrivate still passes to
-            ' ImprimeCupomGenerico.
+            ' Any exception yields "", which montaCupomFiscalTermicaPrivate treats as a print
+            ' error.
             retorno = ""
             configuracoesPDV.gravaLogLocal("ERRO AO MONTAR CUPOM" & vbCrLf & ex.ToString)
         End Try
@@ -847,6 +852,7 @@ Public Class cupomNaoFiscalImpressoraGenerica
         Catch ex As Exception
             ' An exception stops the remaining slips. Those already sent stay printed, and 0 is
             ' returned.
+            configuracoesPDV.gravaLogLocal("ERRO AO MONTAR FICHA DE RETIRADA: " & ex.ToString)
             retorno = 0
         End Try
 
@@ -862,7 +868,7 @@ Public Class cupomNaoFiscalImpressoraGenerica
         tamTexto = Len(texto)
 
         For i = 1 To tamTexto
-            r = InStr(1, "ÀÁÂÃÄÅÇÈÉÊËÌÍÎÏÒÓÔÕÖÙÚÛÜàáâãäåçèéêëìíîïòóôõöùúûü", Mid$(texto, i, 1), CompareMethod.Text)
+            r = InStr(1, "ÀÁÂÃÄÅÇÈÉÊËÌÍÎÏÒÓÔÕÖÙÚÛÜàáâãäåçèéêëìíîïòóôõöùúûü", Mid$(texto, i, 1), CompareMethod.Binary)
             ' A character's position in the first string picks the replacement at the same
             ' position in the second. Both hold 48 characters in matching order and must stay that
             ' way.
