@@ -36,6 +36,7 @@ Public Class formasPagamentoCupom
         ValorPago = ff.ValorPago
         TipoCupom = ff.TipoCupom
         SatFiscal = ff.SatFiscal
+        SatFiscalAtualizacaoNumeroCupom = ff.SatFiscalAtualizacaoNumeroCupom
     End Sub
 
     Private _idCupom As Integer
