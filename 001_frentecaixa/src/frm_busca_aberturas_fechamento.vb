@@ -40,7 +40,14 @@ Public Class frm_busca_aberturas_fechamento
             Dim wOperadores As New ServiceReferenceOperadores.operadoresSoapClient
             ' The same date is passed as both start and end, so one search covers a single day.
             ' The calendar allows only one selected day.
-            Dim resultJSon As String = wOperadores.listaAberturasFechamentos(principalAp.configPDV.IdOrganizacao, principalAp.configPDV.IdFilial, dataSelecao.SelectionRange.Start.ToString("dd/MM/yyyy"), dataSelecao.SelectionRange.Start.ToString("dd/MM/yyyy"), principalAp.configPDV.UserWS, principalAp.configPDV.PassWS)
+            Dim resultJSon As String = Nothing
+            Try
+                resultJSon = wOperadores.listaAberturasFechamentos(principalAp.configPDV.IdOrganizacao, principalAp.configPDV.IdFilial, dataSelecao.SelectionRange.Start.ToString("dd/MM/yyyy"), dataSelecao.SelectionRange.Start.ToString("dd/MM/yyyy"), principalAp.configPDV.UserWS, principalAp.configPDV.PassWS)
+                wOperadores.Close()
+            Catch
+                wOperadores.Abort()
+                Throw
+            End Try
             Dim lista As DataTable = JsonConvert.DeserializeObject(Of DataTable)(resultJSon) ' a table, whose columns Mono's grid binding sees
 
             ' Set before DataSource so the grid shows only the designer columns, bound through
@@ -72,7 +79,14 @@ Public Class frm_busca_aberturas_fechamento
                     Dim principalAp As principal = CType(Application.OpenForms.Item("principal"), principal)
 
                     Dim wOperadores As New ServiceReferenceOperadores.operadoresSoapClient
-                    Dim resultJSon As String = wOperadores.listaInfoDaAberturaFechamento(principalAp.configPDV.IdOrganizacao, IdAberturaFechamento, principalAp.configPDV.UserWS, principalAp.configPDV.PassWS)
+                    Dim resultJSon As String = Nothing
+                    Try
+                        resultJSon = wOperadores.listaInfoDaAberturaFechamento(principalAp.configPDV.IdOrganizacao, IdAberturaFechamento, principalAp.configPDV.UserWS, principalAp.configPDV.PassWS)
+                        wOperadores.Close()
+                    Catch
+                        wOperadores.Abort()
+                        Throw
+                    End Try
                     ' Late bound. info(0) needs a non-empty array, and any missing key throws. The
                     ' Catch then reports it and nothing is printed.
                     Dim info As Object = JsonConvert.DeserializeObject(Of Object)(resultJSon)
