@@ -3,6 +3,7 @@ Imports System.IO
 Imports System.Xml
 
 Public Class frm_busca_comanda
+    Private Shared serializadorComanda As Serialization.XmlSerializer
     Public Sub New()
         ' Chamada necessária pelo designer.
         InitializeComponent()
@@ -33,7 +34,14 @@ Public Class frm_busca_comanda
                 Me.Enabled = False
                 Dim config As configuracoesPDV = New configuracoesPDV().listaConfiguracoesPDV
                 Dim webServc As New ServiceReferenceComanda.comanda_pre_vendaSoapClient
-                Dim resposta As String = webServc.listaComanda(config.IdOrganizacao, config.IdFilial, config.UserWS, config.PassWS, numero)
+                Dim resposta As String
+                Try
+                    resposta = webServc.listaComanda(config.IdOrganizacao, config.IdFilial, config.UserWS, config.PassWS, numero)
+                    webServc.Close()
+                Catch
+                    webServc.Abort()
+                    Throw
+                End Try
                 ' The service marks a message reply with "-MSG". The text before its last
                 ' occurrence is shown instead of loading anything.
                 If resposta.LastIndexOf("-MSG") = -1 Then
@@ -41,7 +49,10 @@ Public Class frm_busca_comanda
                     Dim r As StringReader = New StringReader(resposta)
                     ' The root name must match the element the service sends, or the list is not
                     ' read.
-                    Dim x As Serialization.XmlSerializer = New Serialization.XmlSerializer(GetType(List(Of VendaComanda.VendasComandaPDV)), New Xml.Serialization.XmlRootAttribute("VendasComandaPDV"))
+                    If serializadorComanda Is Nothing Then
+                        serializadorComanda = New Serialization.XmlSerializer(GetType(List(Of VendaComanda.VendasComandaPDV)), New Xml.Serialization.XmlRootAttribute("VendasComandaPDV"))
+                    End If
+                    Dim x As Serialization.XmlSerializer = serializadorComanda
                     Dim v As New List(Of VendaComanda.VendasComandaPDV)
                     v = x.Deserialize(r)
                     ' Only a reply with exactly one ticket goes on. Any other count ends without a
@@ -107,8 +118,8 @@ Public Class frm_busca_comanda
                                     End If
 
                                     ' Both the all-special-order and the mixed case reach here.
-                                    ' Either way the ticket is closed on the server and
-                                    ' confirmaFluxoComanda ends False, so no item is loaded.
+                                    ' Either way the ticket is closed on the server. Only in the
+                                    ' mixed case do the ordinary items go on to be loaded.
                                     If mostraMsg Then
                                         Dim servComd As New ServiceReferenceComanda.comanda_pre_vendaSoapClient
                                         Dim retBaixaCmd As String = servComd.confirmaBaixaComanda(v.Item(0).IdVendaComanda, Date.Now, False, 0, If(lp.imprimeNaoFiscal = 1, "NF", "FF"), lp.objOperador.IdOperador, lp.configPDV.NumeroCaixa)
@@ -118,7 +129,7 @@ Public Class frm_busca_comanda
                                             confirmaFluxoComanda = False
                                             MsgBox("ATENÇÃO" & vbCrLf & "OCORREU UM ERRO AO BAIXAR A COMANDA, AVISE O SUPORTE TÉCNICO URGENTE!" & vbCrLf & vbCrLf & retBaixaCmd, vbCritical)
                                         Else
-                                            confirmaFluxoComanda = False
+                                            confirmaFluxoComanda = (v.Item(0).ItensVenda.FindAll(Function(o) (o.ParaEncomenda = "True")).Count < v.Item(0).ItensVenda.Count)
                                             MsgBox(retBaixaCmd.Remove(retBaixaCmd.LastIndexOf("-MSG")), vbInformation)
                                         End If
                                     End If

@@ -195,7 +195,8 @@ Public Class RetaguardaTests
 
     ''' <summary>
     ''' A pre-paid comanda fills the sale and, paid with F5, gives its discount to the payment and is closed in the
-    ''' back office; a missing one is reported; a POSPAGA one with encomenda items is closed in the back office.
+    ''' back office; a missing one is reported; a POSPAGA one with encomenda items is closed in the back office and
+    ''' its other items go into the sale.
     ''' </summary>
     <Fact>
     Public Sub ComandaPreVendaCarregaItensEPagaEFechada()
@@ -206,7 +207,10 @@ Public Class RetaguardaTests
         Assert.Equal({"Comanda 99 não encontrada ou já fechada"}, Diz(Sub() Clica(f, "btBuscar")))
         f.textNumeroComanda.Text = "11"
         Assert.Equal({"Comanda 11 baixada"}, Diz(Sub() Clica(f, "btBuscar")))
-        Assert.Equal(0, Ambiente.NaUI(Function() Ambiente.Principal.CupomFiscal.Count))
+        Assert.Equal({"7891000300305"}, Ambiente.NaUI(Function() Ambiente.Principal.CupomFiscal.Select(Function(i) i.ItemCodigoEAN).ToArray()))
+        CancelaVenda()
+        CaixaAberto()
+        f = Abre(Function() New frm_busca_comanda())
         f.textNumeroComanda.Text = "10"
         Assert.Empty(Diz(Sub() Clica(f, "btBuscar")))
         Assert.True(f.IsDisposed)
