@@ -58,7 +58,16 @@ Public Class frm_busca_itens_ticket_resgatar
                 ' then throws, and the Catch reports it.
                 formPapelCupom = Application.OpenForms().Item("principal")
                 Dim ws_cupom As New ServiceReferenceCupom.cupomSoapClient
-                Dim itensCupom As String = ws_cupom.listaItensCupom(formPapelCupom.configPDV.IdOrganizacao, formPapelCupom.configPDV.IdFilial, CInt(textNumeroCupom.Text), formPapelCupom.configPDV.NumeroCaixa, "NF", formPapelCupom.configPDV.UserWS, formPapelCupom.configPDV.PassWS, "")
+                Dim itensCupom As String = ""
+                Try
+                    itensCupom = ws_cupom.listaItensCupom(formPapelCupom.configPDV.IdOrganizacao, formPapelCupom.configPDV.IdFilial, CInt(textNumeroCupom.Text), formPapelCupom.configPDV.NumeroCaixa, "NF", formPapelCupom.configPDV.UserWS, formPapelCupom.configPDV.PassWS, "")
+                Finally
+                    If ws_cupom.State = System.ServiceModel.CommunicationState.Faulted Then
+                        ws_cupom.Abort()
+                    Else
+                        ws_cupom.Close()
+                    End If
+                End Try
 
                 Dim cuponsItens As List(Of cupomFiscalItensPDV)
                 cuponsItens = New List(Of cupomFiscalItensPDV)
@@ -83,10 +92,10 @@ Public Class frm_busca_itens_ticket_resgatar
                             ' in front of it.
                             Dim qtdErrosIniciaLinha As Integer = 0
                             For Each cc In cuponsItens
-                                ' Because And is used, this branch is taken only when id, price
-                                ' and quantity are all zero or less. CDbl is still evaluated for
+                                ' Because Or is used, this branch is taken when id, price or
+                                ' quantity is zero or less. CDbl is still evaluated for
                                 ' every item, so a non-numeric Preco throws.
-                                If (cc.IdProduto <= 0 And CDbl(cc.Preco) <= 0 And cc.QTD <= 0) Then
+                                If (cc.IdProduto <= 0 Or CDbl(cc.Preco) <= 0 Or cc.QTD <= 0) Then
                                     If (qtdErrosIniciaLinha = 1) Then msg += "; "
                                     msg += "Falta código, preço ou qtd no => SKU: " & cc.IdProduto.ToString
                                     podeGerarVenda = False
