@@ -5,6 +5,8 @@ Imports System.Xml.Serialization
 
 Public Class frm_busca_os
 
+    Private Shared ReadOnly serializerOSPDV As XmlSerializer = New XmlSerializer(GetType(List(Of OSPDV)), New XmlRootAttribute("OSPDV"))
+
     Private Sub frm_busca_os_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         lblCountRegistros.Text = ""
 
@@ -31,12 +33,19 @@ Public Class frm_busca_os
             Dim xDataInicial As String = Me.dataSelecao.SelectionRange.Start.ToString("dd/MM/yyyy")
             Dim xDataFinal As String = Me.dataSelecao.SelectionRange.Start.ToString("dd/MM/yyyy")
 
-            Dim xStringOSs As String = ServiceReferenceOS.listaProdutosOS(principal.configPDV.IdOrganizacao, principal.configPDV.IdFilial, xDataInicial, xDataFinal, principal.configPDV.UserWS, principal.configPDV.PassWS)
+            Dim xStringOSs As String
+            Try
+                xStringOSs = ServiceReferenceOS.listaProdutosOS(principal.configPDV.IdOrganizacao, principal.configPDV.IdFilial, xDataInicial, xDataFinal, principal.configPDV.UserWS, principal.configPDV.PassWS)
+                ServiceReferenceOS.Close()
+            Catch
+                ServiceReferenceOS.Abort()
+                Throw
+            End Try
 
             Dim reader As StringReader = New StringReader(xStringOSs)
             ' The list's root element is named "OSPDV" rather than the serializer's default for a
             ' list.
-            Dim serializer As XmlSerializer = New XmlSerializer(GetType(List(Of OSPDV)), New XmlRootAttribute("OSPDV"))
+            Dim serializer As XmlSerializer = serializerOSPDV
 
             ' The service reports failure in-band as text containing "ERRO-", which is not list
             ' XML, so it must be tested before deserializing.
