@@ -13,12 +13,13 @@ Public Class frm_busca_pedidos_erp
 
     Private Sub busca()
         lblCountRegistros.Text = ""
+        Dim ws As ServiceReferencePedidosERP.pedidos_erpSoapClient = Nothing
         Try
             ' The form is disabled during the web call and re-enabled in Finally on every path.
             Me.Enabled = False
 
             'ws
-            Dim ws = New ServiceReferencePedidosERP.pedidos_erpSoapClient
+            ws = New ServiceReferencePedidosERP.pedidos_erpSoapClient
             Dim listaPedidos As New List(Of PedidoERP)
 
             ' Requires the "principal" form to be open. Otherwise frm is Nothing, the call throws,
@@ -53,6 +54,13 @@ Public Class frm_busca_pedidos_erp
             Call configuracoesPDV.gravaLogLocal("ERRO AO CARREGAR OS NA BUSCA DE OS" + vbCrLf + ex.ToString)
             MsgBox(ex.Message.ToCharArray, MsgBoxStyle.Critical, "")
         Finally
+            If ws IsNot Nothing Then
+                Try
+                    ws.Close()
+                Catch
+                    ws.Abort()
+                End Try
+            End If
             Me.Enabled = True
             btBuscar.Focus()
         End Try
@@ -354,6 +362,7 @@ Public Class frm_busca_pedidos_erp
                         ' A new session number is requested on every call, so the resend does not
                         ' reuse the first one.
                         retornoSat = satFiscal.EnviaVendaSAT(frmPrin.configPDV.geraNumeroSessaoSatFiscal(), frmPrin.configPDV.SatFiscalCodigoAtivacao, xmlVenda, 0, 0, "", envio, 0, frmPrin.configPDV.NumeroCaixa, "", "", 0, gdvPedidos.CurrentRow.Cells("IdPedido").Value, gdvPedidos.CurrentRow.Cells("IdPedidoFilial").Value, 0, "", "") 'dados obrigatorios pra venda
+                        Dim reenviado As Boolean = False
                         If retornoSat <> "OK" Then
 
                             'se preciso fazer reenvio
@@ -362,6 +371,7 @@ Public Class frm_busca_pedidos_erp
 
                                     If retornoSat.Split("|")(2) = "1460" Then
                                         'ultimo xml do sat
+                                        reenviado = True
                                         xmlVenda = satFiscal.geraXml(0, False, listaCupom, listaCupomPagto, infoAdicional, frmPrin.configPDV.NumeroCaixa)
                                         'ENVIA O XML GERADO
                                         retornoSat = satFiscal.EnviaVendaSAT(frmPrin.configPDV.geraNumeroSessaoSatFiscal(), frmPrin.configPDV.SatFiscalCodigoAtivacao, xmlVenda, 0, 0, "", envio, 0, frmPrin.configPDV.NumeroCaixa, "", "", 0, gdvPedidos.CurrentRow.Cells("IdPedido").Value, gdvPedidos.CurrentRow.Cells("IdPedidoFilial").Value, 0, "", "") 'dados obrigatorios pra venda
@@ -385,7 +395,7 @@ Public Class frm_busca_pedidos_erp
                             MsgBox("SEM RETORNO DO SAT FISCAL", MsgBoxStyle.Critical, "")
                         Else
                             retEnvioVenda = False
-                            MsgBox("ERRO:" & vbCrLf & retornoSat, MsgBoxStyle.Critical, "")
+                            If reenviado Then MsgBox("ERRO:" & vbCrLf & retornoSat, MsgBoxStyle.Critical, "")
                         End If
                     End If
 
