@@ -93,7 +93,7 @@ Public Class frm_cadastra_cliente
                     'se o cpf é valido pesquisa
                     If cpfValido Then
 
-                        Dim objCliente As New ServiceReferenceClientes.clientesSoapClient
+                        Dim objCliente As ServiceReferenceClientes.clientesSoapClient
                         Dim objConfigPDV As New configuracoesPDV
                         Dim configPDV As configuracoesPDV
                         configPDV = objConfigPDV.listaConfiguracoesPDV
@@ -101,7 +101,13 @@ Public Class frm_cadastra_cliente
                         Dim respostaWS As String
                         ' The document is sent with its mask punctuation, or empty when the mask
                         ' is incomplete so the service matches on idCliente alone.
-                        respostaWS = objCliente.listaClientesPDV(configPDV.IdOrganizacao, configPDV.IdFilial, configPDV.NumeroCaixa, configPDV.UserWS, configPDV.PassWS, "", IIf(Me.textCPF.MaskCompleted, Me.textCPF.Text, ""), idCliente, 0, 0)
+                        Try
+                            respostaWS = objCliente.listaClientesPDV(configPDV.IdOrganizacao, configPDV.IdFilial, configPDV.NumeroCaixa, configPDV.UserWS, configPDV.PassWS, "", IIf(Me.textCPF.MaskCompleted, Me.textCPF.Text, ""), idCliente, 0, 0)
+                            objCliente.Close()
+                        Catch
+                            objCliente.Abort()
+                            Throw
+                        End Try
 
                         ' The response is treated as an error if it contains "ERRO-" anywhere or
                         ' is empty. The prefix is stripped before the message is shown.
@@ -139,7 +145,10 @@ Public Class frm_cadastra_cliente
                                 If listaClientes(0).SaldoEmValorPontosCliente >= listaClientes(0).SaldoMinimoResgatePontuacaoCliente Then
                                     Me.saldoClientePontos = listaClientes(0).SaldoEmPontosCliente
                                     Me.saldoClienteValor = listaClientes(0).SaldoEmValorPontosCliente
+                                    Me.saldoSemAtingirMinimoParaResgate = 0
                                 Else
+                                    Me.saldoClientePontos = 0
+                                    Me.saldoClienteValor = 0
                                     Me.saldoSemAtingirMinimoParaResgate = listaClientes(0).SaldoEmValorPontosCliente
                                 End If
                                 Me.textDataNascimento.Text = listaClientes(0).DataNascimento
@@ -158,6 +167,7 @@ Public Class frm_cadastra_cliente
                                         Exit For
                                     End If
                                 Next item
+                                If Me.dropCidade.Items(count).IdCidade <> listaClientes(0).IdCidadeIBGE Then count = 0
                                 Me.dropCidade.SelectedIndex = count
 
                             Else
@@ -246,25 +256,23 @@ Public Class frm_cadastra_cliente
             Dim bancoDeDados As New BancoDeDados
             Dim erroCadastro As String = ""
 
-            ' A non-empty e-mail is the only field checked here; the name, CEP, city and CPF
-            ' checks below run only when the e-mail is blank.
+            ' The e-mail is checked only when filled in; the name, CEP, city and CPF checks
+            ' below run after it when no error was found.
             If Not Me.textEmail.Text.Trim = "" Then
                 If bancoDeDados.validaEnderecoEmail(Me.textEmail.Text) = False Then
                     erroCadastro = "E-mail inválido!"
                     Me.textEmail.Focus()
                 End If
-            Else
+            End If
+            If erroCadastro = "" Then
                 ' Checks run in order and stop at the first failure, so only one message is shown.
-                ' A complete CEP takes the CEP branch, and the city and CPF checks are then not
-                ' reached.
+                ' A complete CEP must have been validated by a lookup.
                 If Me.textNome.Text.Trim = "" Then
                     erroCadastro = "Nome inválido!"
                     Me.textNome.Focus()
-                ElseIf Me.textCEP.MaskCompleted = True Then
-                    If Not validaCEP Then
-                        erroCadastro = "CEP inválido!"
-                        Me.textCEP.Focus()
-                    End If
+                ElseIf Me.textCEP.MaskCompleted = True And Not validaCEP Then
+                    erroCadastro = "CEP inválido!"
+                    Me.textCEP.Focus()
                 ElseIf Me.dropCidade.SelectedValue = 0 Then
                     erroCadastro = "Selecione a Cidade!"
                     Me.dropCidade.Focus()

@@ -360,6 +360,10 @@ Public Class RetaguardaTests
         Assert.Equal(500D, New BancoDeDados().buscaClienteFidelidade("", "", 1, 100).Single().LimiteCredito)
         f.textCPF.Text = "39053344705"
         Assert.Equal({"Cliente não encontrado"}, Diz(Sub() Clica(f, "btBuscarCliente")))
+        ' A filled e-mail does not spare the other fields' checks.
+        f.textNome.Text = ""
+        f.textEmail.Text = "ana@exemplo.com.br"
+        Assert.Equal({"Nome inválido!"}, Diz(Sub() Clica(f, "btSalvar")))
         Ambiente.NaUI(Sub()
                           f.textNome.Text = "Ana Nova"
                           f.textCEP.Text = "20040002"
