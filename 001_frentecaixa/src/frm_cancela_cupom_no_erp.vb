@@ -33,24 +33,33 @@ Public Class frm_cancela_cupom_no_erp
             Me.Enabled = False
             If textMotivoCancelamento.Text.Trim = "" Then
                 MsgBox("Informe o motivo do cancelamento!", 16)
+                Me.Enabled = True
                 textMotivoCancelamento.Focus()
 
             Else
                 Dim serviceRef As New ServiceReferenceCupom.cupomSoapClient
-                ' Settings come from the open form named principal; if it is closed the lookup
-                ' yields Nothing and the Catch reports the error.
-                Dim principal As principal = Application.OpenForms.Item("principal")
-                Dim retorno As String = serviceRef.cancelaCupomRetaguarda(numeroCupom, dataVendaMesDiaAno, principal.configPDV.IdOrganizacao, numeroCx, principal.configPDV.UserWS, principal.configPDV.PassWS, principal.configPDV.IdFilial, tipoCupom, System.Environment.MachineName, principal.configPDV.GetIPv4Address, principal.configPDV.GetMacAddress, idOperador, textMotivoCancelamento.Text.Trim, 0)
-                ' Only the reply "1" means success; any other text is the service's error and is
-                ' shown to the cashier.
-                If retorno = "1" Then
-                    btOk.Enabled = True
-                    MsgBox("Cupom Cancelado com Sucesso!", 64)
+                Try
+                    ' Settings come from the open form named principal; if it is closed the lookup
+                    ' yields Nothing and the Catch reports the error.
+                    Dim principal As principal = Application.OpenForms.Item("principal")
+                    Dim retorno As String = serviceRef.cancelaCupomRetaguarda(numeroCupom, dataVendaMesDiaAno, principal.configPDV.IdOrganizacao, numeroCx, principal.configPDV.UserWS, principal.configPDV.PassWS, principal.configPDV.IdFilial, tipoCupom, System.Environment.MachineName, principal.configPDV.GetIPv4Address, principal.configPDV.GetMacAddress, idOperador, textMotivoCancelamento.Text.Trim, 0)
+                    ' Only the reply "1" means success; any other text is the service's error and is
+                    ' shown to the cashier.
+                    If retorno = "1" Then
+                        btOk.Enabled = False
+                        MsgBox("Cupom Cancelado com Sucesso!", 64)
 
-                Else
-                    MsgBox("Erro ao cancelar cupom!" & vbNewLine & retorno, 16)
+                    Else
+                        MsgBox("Erro ao cancelar cupom!" & vbNewLine & retorno, 16)
 
-                End If
+                    End If
+                Finally
+                    If serviceRef.State = System.ServiceModel.CommunicationState.Faulted Then
+                        serviceRef.Abort()
+                    Else
+                        serviceRef.Close()
+                    End If
+                End Try
             End If
         Catch ex As Exception
             MsgBox("ERRO " & ex.Message, 16)
@@ -69,7 +78,7 @@ Public Class frm_cancela_cupom_no_erp
 
     Private Sub frm_cancela_cupom_no_erp_KeyUp(sender As Object, e As KeyEventArgs) Handles Me.KeyUp
 
-        If e.KeyCode = Keys.F5 Then
+        If e.KeyCode = Keys.F5 AndAlso btOk.Enabled Then
             cancelaCupom()
 
         ElseIf e.KeyCode = Keys.F4 Then
