@@ -101,9 +101,11 @@ Public Class frm_cartao_fidelidade
     End Sub
     Private Sub frm_cartao_fidelidade_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         textDocCPFCNPJ.Focus()
-        tipoBuscaDocCliente = "PF"
-        btTipoCliente.Text = "BUSCA POR CPF ATIVADA"
-        textDocCPFCNPJ.Mask = "999,999,999-99"
+        If tipoBuscaDocCliente = "" Then
+            tipoBuscaDocCliente = "PF"
+            btTipoCliente.Text = "BUSCA POR CPF ATIVADA"
+            textDocCPFCNPJ.Mask = "999,999,999-99"
+        End If
         textDocCPFCNPJ.Focus()
         ' The cheque button column is unbound, so its caption has to be written into each row.
         For Each dr As DataGridViewRow In gdvParcelamento.Rows
@@ -305,6 +307,7 @@ Public Class frm_cartao_fidelidade
     ''' </summary>
     Private Sub frm_cartao_fidelidade_KeyUp(sender As Object, e As KeyEventArgs) Handles MyBase.KeyUp
         If e.KeyCode = Keys.F2 Then
+            e.Handled = True
             selectCliente()
         End If
         If e.KeyCode = Keys.F4 Then
@@ -335,7 +338,7 @@ Public Class frm_cartao_fidelidade
 
         If frmPagamento.validaValoresFidelidade(valorDigitadoDetalhado) Then
             'seleciona cliente 
-            If dropParcelamento.SelectedValue > 0 Then
+            If configPdv.MaximoParcelamentoCartaoFidelidade <= 0 OrElse dropParcelamento.SelectedValue > 0 Then
                 selectClientePrivate()
             Else
                 MsgBox("SELECIONE A QUANTIDADE DE PARCELAS!", vbInformation, "")
@@ -548,10 +551,16 @@ Public Class frm_cartao_fidelidade
         End If
     End Sub
     Private Sub dataGridClientes_KeyUp(sender As Object, e As KeyEventArgs) Handles dataGridClientes.KeyUp
-        If e.KeyCode = Keys.Enter Then
+        If e.KeyCode = Keys.F2 Then
             selectCliente()
         End If
-        If e.KeyCode = Keys.F2 Then
+    End Sub
+
+    ''' <summary>
+    ''' PreviewKeyDown runs before the grid's own Enter handling, which would move to the next row.
+    ''' </summary>
+    Private Sub dataGridClientes_PreviewKeyDown(sender As Object, e As PreviewKeyDownEventArgs) Handles dataGridClientes.PreviewKeyDown
+        If e.KeyCode = Keys.Enter Then
             selectCliente()
         End If
     End Sub
