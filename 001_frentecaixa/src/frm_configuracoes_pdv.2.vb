@@ -115,14 +115,16 @@ Partial Class frm_configuracoes_pdv
                 listaCidades()
 
                 If pdar.IdCidadePadraoCadastroCliente > 0 Then
-                    ' The index starts at -1 and the loop adds one before each test. If no city
-                    ' matches, the loop runs to the end and the last city is selected. With an
-                    ' empty list the index stays -1, which means no selection.
+                    ' The index starts at -1 and takes the position of the matching city. If no
+                    ' city matches, or the list is empty, the index stays -1, which means no
+                    ' selection.
                     Dim idxCidadePadrao As Integer = -1
+                    Dim idxAtual As Integer = -1
 
                     For Each Item As Object In dropCidadePadraoCadastroCliente.Items
-                        idxCidadePadrao += 1
+                        idxAtual += 1
                         If Item.IdCidade = pdar.IdCidadePadraoCadastroCliente Then
+                            idxCidadePadrao = idxAtual
                             Exit For
                         End If
                     Next
