@@ -39,8 +39,9 @@ Partial Public Class frm_configuracoes_pdv
                 ' application folder. This replaces any earlier logo.
                 If tipologo = "SAT" Then
                     Dim sFilePath As String = System.AppDomain.CurrentDomain.BaseDirectory + "logo_cupom_sat.jpg"
-                    Dim bmp As Bitmap = New Bitmap(path)
-                    bmp.Save(sFilePath)
+                    Using bmp As Bitmap = New Bitmap(path)
+                        bmp.Save(sFilePath)
+                    End Using
                 End If
 
                 'chamo novamente o carregamento da imagem e ele mesmo se preocupa em como carrega ele busca no local absoluto
