@@ -81,7 +81,7 @@ Public Class frm_consulta_produtos
             selecionaProduto()
         End If
         If e.KeyCode = Keys.Up Then
-            If gdvProdutos.CurrentRow.Index = 0 Then
+            If gdvProdutos.CurrentRow IsNot Nothing AndAlso gdvProdutos.CurrentRow.Index = 0 Then
                 textNomeProduto.Focus()
             End If
         End If
@@ -166,11 +166,13 @@ Public Class frm_consulta_produtos
     End Sub
 
     Private Sub textNomeProduto_TextChanged(sender As Object, e As EventArgs) Handles textNomeProduto.TextChanged
+        textPaginaIR.Text = 1
         If IsNumeric(textPaginaIR.Text) Then
             'não é preciso fazer verificação se é NOTHING é o inicio do processo (Tamanho da string = 0)
             If textPaginaIR.Text > paginaMaxima Then
                 textPaginaIR.Text = paginaMaxima
-            ElseIf textPaginaIR.Text <= 0 Then
+            End If
+            If textPaginaIR.Text <= 0 Then
                 textPaginaIR.Text = 1
             End If
         Else
