@@ -13,6 +13,8 @@ Public Class frm_consultar_cliente
     Public documentoSelecionado As String
     Public nomeClienteSelecionado As String
 
+    Private Shared serializadorClientesPDV As XmlSerializer
+
     Public Sub New()
 
         InitializeComponent()
@@ -33,16 +35,18 @@ Public Class frm_consultar_cliente
         If Trim(textNomeClienteBuscar.Text) <> "" Then
 
             Dim Clientes As New List(Of clientePDV)
+            Dim servicoClientes As ServiceReferenceClientes.clientesSoapClient = Nothing
 
             Try
 
                 Me.Enabled = False
 
-                Dim servicoClientes As New ServiceReferenceClientes.clientesSoapClient
+                servicoClientes = New ServiceReferenceClientes.clientesSoapClient
 
                 Dim configPDV As New configuracoesPDV
                 configPDV = configPDV.listaConfiguracoesPDV()
 
+                servicoClientes.Close()
                 servicoClientes = New ServiceReferenceClientes.clientesSoapClient("clientesSoap", configPDV.EndPointCliente)
 
                 Dim Retorno As String = servicoClientes.listaClientesPDV(configPDV.IdOrganizacao, configPDV.IdFilial, configPDV.NumeroCaixa, configPDV.UserWS, configPDV.PassWS, textNomeClienteBuscar.Text, "", 0, 0, 0)
@@ -54,7 +58,10 @@ Public Class frm_consultar_cliente
                     Dim Leitura As StringReader = New StringReader(Retorno)
                     ' The reply's root element must be clientesPDV. Otherwise Deserialize throws
                     ' and the Catch below reports it.
-                    Dim Serializador As XmlSerializer = New XmlSerializer(GetType(List(Of clientePDV)), New XmlRootAttribute("clientesPDV"))
+                    If serializadorClientesPDV Is Nothing Then
+                        serializadorClientesPDV = New XmlSerializer(GetType(List(Of clientePDV)), New XmlRootAttribute("clientesPDV"))
+                    End If
+                    Dim Serializador As XmlSerializer = serializadorClientesPDV
                     Clientes = Serializador.Deserialize(Leitura)
 
                     ' Only the designer columns are shown, each bound by its DataPropertyName.
@@ -76,6 +83,18 @@ Public Class frm_consultar_cliente
 
                 ' The form is re-enabled on success and on failure alike.
                 Me.Enabled = True
+
+                If servicoClientes IsNot Nothing Then
+                    Try
+                        If servicoClientes.State = System.ServiceModel.CommunicationState.Faulted Then
+                            servicoClientes.Abort()
+                        Else
+                            servicoClientes.Close()
+                        End If
+                    Catch
+                        servicoClientes.Abort()
+                    End Try
+                End If
 
             End Try
 
