@@ -161,7 +161,7 @@ Public Class frm_desconto
                 End If
 
             End If
-        ElseIf (limiteDescontoMaximo = 0) Then
+        Else
             textValorDesconto.Text = ""
             MsgBox("Desconto inválido!", MsgBoxStyle.Exclamation, "Frente de Caixa")
         End If
