@@ -81,7 +81,7 @@ Public Class frm_encomenda_buscar_para_entrega
                 confirma = JsonConvert.SerializeObject(encProdItens)
                 Dim principal As principal = Application.OpenForms("principal")
                 Dim wsEncomenda As New frente_caixa.ServiceReferenceEncomenda.encomendaSoapClient
-                Dim retorno As String = wsEncomenda.confirmaRetiradaIntes(principal.configPDV.IdOrganizacao, confirma, principal.objOperador.IdOperador, principal.configPDV.UserWS, principal.configPDV.UserWS, principal.configPDV.IdFilial)
+                Dim retorno As String = wsEncomenda.confirmaRetiradaIntes(principal.configPDV.IdOrganizacao, confirma, principal.objOperador.IdOperador, principal.configPDV.UserWS, principal.configPDV.PassWS, principal.configPDV.IdFilial)
                 ' Only the exact reply "OK" counts as success. Any other text is shown to the user
                 ' as the error. The receipt is printed only after success.
                 If retorno = "OK" Then
