@@ -12,6 +12,7 @@ Public Class frm_encomenda_historico_entrega
         Dim returnStr As String = ""
         Dim itensHistorico As New List(Of HistoricoRetiradasItensEncomendas)
         returnStr = api.listaHistoricoEntregasEncomenda(princ.configPDV.IdOrganizacao, idEncomenda, princ.configPDV.UserWS, princ.configPDV.PassWS)
+        api.Close()
         itensHistorico = Newtonsoft.Json.JsonConvert.DeserializeObject(Of List(Of HistoricoRetiradasItensEncomendas))(returnStr)
         ' Only the designer columns are shown, matched to these properties through
         ' DataPropertyName; Selecionar has none, so ticks live only in the grid.
