@@ -141,7 +141,16 @@ Public Class frm_envia_cfe_email
 
             'integração com WS FCX CLOUD EVVIVO
             Dim enviarEmail As New ServiceReferenceEnviaEmail.enviar_emailSoapClient
-            Dim resultAux As String = enviarEmail.enviarEmailFcxCloud("Frente de Caixa EvviVo", emailsPara, "", assunto, mensagem, anexos)
+            Dim resultAux As String
+            Try
+                resultAux = enviarEmail.enviarEmailFcxCloud("Frente de Caixa EvviVo", emailsPara, "", assunto, mensagem, anexos)
+            Finally
+                Try
+                    enviarEmail.Close()
+                Catch
+                    enviarEmail.Abort()
+                End Try
+            End Try
             ' Option Compare Text makes this comparison ignore case, so any casing of "OK" counts
             ' as success; every other reply returns -1.
             If resultAux = "OK" Then
@@ -212,6 +221,7 @@ Public Class frm_envia_cfe_email
             Dim imagemPrimeira As New Bitmap(imagens(i))
             pagina.Width = imagemPrimeira.Size.Width
             pagina.Height = imagemPrimeira.Size.Height
+            imagemPrimeira.Dispose()
             pagina.TrimMargins.Top = 5
             pagina.TrimMargins.Right = 5
             pagina.TrimMargins.Bottom = 5
