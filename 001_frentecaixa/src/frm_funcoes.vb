@@ -383,8 +383,8 @@ Public Class frm_funcoes
                 Dim webClientBalanca As New System.Net.WebClient()
                 Dim stringArquivoBalanca As String = webClientBalanca.DownloadString(urlArquivoBalanca)
                 If stringArquivoBalanca <> "" Then
-                    If Not File.Exists(nomeArquivoBalancaSemExtensao) Then
-                        File.CreateText(nomeArquivoBalancaSemExtensao).Dispose()
+                    If Not File.Exists(objConfigPDV.DiretorioBalanca & "/" & nomeArquivoBalancaSemExtensao) Then
+                        File.CreateText(objConfigPDV.DiretorioBalanca & "/" & nomeArquivoBalancaSemExtensao).Dispose()
                     End If
                     ' WriteAllText without an encoding writes UTF-8 without a byte order mark.
                     File.WriteAllText(objConfigPDV.DiretorioBalanca & "/" & nomeArquivoBalancaSemExtensao, stringArquivoBalanca)
@@ -547,6 +547,7 @@ Public Class frm_funcoes
         If obj = MsgBoxResult.Yes Then
             Dim fullMsg As String = ""
             desativaPaineis()
+            Try
             Dim clientesObj As New ServiceReferenceClientes.clientesSoapClient
             'Atualiza UFs
             Dim configPDV As New configuracoesPDV
@@ -613,7 +614,9 @@ Public Class frm_funcoes
 
 
             MsgBox("Processo concluído! Verifque se os UFs e Cidades foram carregados!" & vbCrLf & fullMsg, MsgBoxStyle.Information, "")
-            ativaPaineis()
+            Finally
+                ativaPaineis()
+            End Try
         End If
 
     End Sub
@@ -715,7 +718,8 @@ Public Class frm_funcoes
     Private Sub btAtualizarSistema_Click(sender As Object, e As EventArgs) Handles btAtualizarSistema.Click
         ' AutoUpdater.NET offers an update only when the version in the XML is higher than
         ' InstalledVersion.
-        AutoUpdater.InstalledVersion = New Version("4.4.4.4")
+        Dim objPrincipal As principal = Application.OpenForms("principal")
+        AutoUpdater.InstalledVersion = New Version(objPrincipal.lblVersao.Text)
         AutoUpdater.Start("https://atualizacoes.example/updatefx.xml")
     End Sub
 
