@@ -90,7 +90,14 @@ Public Class frm_importa_itens_os
                 Dim objFormulario As principal = Application.OpenForms.Item("principal")
 
                 Dim wsSyrirex As New ServiceReferenceCupom.cupomSoapClient
-                Dim Orcamento As String = wsSyrirex.listaItensOsCupom(objFormulario.configPDV.IdOrganizacao, CInt(textNumeroOS.Text), objFormulario.configPDV.UserWS, objFormulario.configPDV.PassWS)
+                Dim Orcamento As String = ""
+                Try
+                    Orcamento = wsSyrirex.listaItensOsCupom(objFormulario.configPDV.IdOrganizacao, CInt(textNumeroOS.Text), objFormulario.configPDV.UserWS, objFormulario.configPDV.PassWS)
+                    wsSyrirex.Close()
+                Catch
+                    wsSyrirex.Abort()
+                    Throw
+                End Try
 
                 Dim cupomFiscalItens As New List(Of cupomFiscalItensPDV)
 
@@ -121,14 +128,14 @@ Public Class frm_importa_itens_os
 
                                 'Verifica se o que esta faltando é código ou preço...
                                 Dim msgAltertas As String = ""
-                                ' Set to 1 once any item has been checked, so later messages get a
+                                ' Set to 1 once any message has been added, so later messages get a
                                 ' "; " separator.
                                 Dim contaItensMsg As Integer = 0
                                 For Each itenscupom In cupomFiscalItens
-                                    ' An item is rejected here only when code, price and quantity
-                                    ' are all zero or less. Otherwise it goes to the product
+                                    ' An item is rejected here when code, price or quantity
+                                    ' is zero or less. Otherwise it goes to the product
                                     ' lookup.
-                                    If itenscupom.IdProduto <= 0 And itenscupom.Preco <= 0 And itenscupom.QTD <= 0 Then
+                                    If itenscupom.IdProduto <= 0 Or itenscupom.Preco <= 0 Or itenscupom.QTD <= 0 Then
 
                                         If contaItensMsg = 1 Then
                                             msgAltertas = msgAltertas & "; "
@@ -147,9 +154,9 @@ Public Class frm_importa_itens_os
                                             End If
                                             msgAltertas = msgAltertas & "SKU não encontrado => SKU: " & itenscupom.IdProduto.ToString()
                                             condGoFim = False
+                                            contaItensMsg = 1
                                         End If
 
-                                        contaItensMsg = 1
                                     End If
                                 Next
 
@@ -175,6 +182,8 @@ Public Class frm_importa_itens_os
                                     End If
 
                                     objFormulario.preparaFormVenda(0, 1, 0, 0, 0, 0)
+
+                                    Dim falhouRegistro As Boolean = False
 
                                     For Each item In cupomFiscalItens
 
@@ -202,6 +211,7 @@ Public Class frm_importa_itens_os
                                             ' A result of zero or less stops the loop, and items
                                             ' already registered stay on the receipt.
                                             If Not registraVenda > 0 Then
+                                                falhouRegistro = True
                                                 Exit For
                                             End If
 
@@ -210,8 +220,9 @@ Public Class frm_importa_itens_os
                                     Next
 
                                     ' The OS number is recorded and the form closes only when the
-                                    ' receipt is open and holds at least one item.
-                                    If objFormulario.CupomFiscal.Count > 0 And objFormulario.cupomAberto = True Then
+                                    ' receipt is open, holds at least one item and every
+                                    ' registration succeeded.
+                                    If objFormulario.CupomFiscal.Count > 0 And objFormulario.cupomAberto = True And Not falhouRegistro Then
                                         objFormulario.importaIdOS = CInt(textNumeroOS.Text)
 
                                         If objFormulario.textCaixaEntrada.Visible = True Then
