@@ -3,6 +3,8 @@ Imports System.Xml.Serialization
 Imports System.IO
 
 Public Class frm_manutencao_tickets
+    Private Shared ReadOnly serializerListaCupons As XmlSerializer = New XmlSerializer(GetType(List(Of CupomReimpressaoCaixa)), New XmlRootAttribute("ListaDeCupons"))
+
     Private Sub frm_manutencao_tickets_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         lblCountRegistros.Text = ""
         Label6.Text = ""
@@ -270,11 +272,12 @@ Public Class frm_manutencao_tickets
             dadosCliente = gdvCupons.Rows(indiceColuna).Cells("Cliente").Value.ToString().Split(New String() {"Fone"}, StringSplitOptions.None)(0).Trim
             ' Assumes the client text holds "CPF". The part before it is cleaned by
             ' limpaStringTotalAcentosEspacos, and the part after it is trimmed and appended right
-            ' after "CPF" with no space. If "CPF" is absent, index 1 does not exist and an
-            ' IndexOutOfRangeException ends the send.
-            Dim dadosClienteSemCPF = configuracoesPDV.limpaStringTotalAcentosEspacos(dadosCliente.Split(New String() {"CPF"}, StringSplitOptions.None)(0).Trim)
-            Dim cpfCliente = dadosCliente.Split(New String() {"CPF"}, StringSplitOptions.None)(1).Trim
-            infoAdicionalCupom &= " Cliente: " & dadosClienteSemCPF & " CPF" & cpfCliente
+            ' after "CPF" with no space. If "CPF" is absent, only the cleaned client text is
+            ' appended.
+            Dim partesCliente = dadosCliente.Split(New String() {"CPF"}, StringSplitOptions.None)
+            Dim dadosClienteSemCPF = configuracoesPDV.limpaStringTotalAcentosEspacos(partesCliente(0).Trim)
+            Dim cpfCliente = If(partesCliente.Length > 1, " CPF" & partesCliente(1).Trim, "")
+            infoAdicionalCupom &= " Cliente: " & dadosClienteSemCPF & cpfCliente
         End If
         Dim xmlCFE As String = satfiscal.geraXml(0, True, listaItens, listaFormasPagamentoCupom, infoAdicionalCupom, gdvCupons.Rows(indiceColuna).Cells("NumeroCaixa").Value)
         Dim principal As principal = Application.OpenForms("principal")
@@ -389,7 +392,7 @@ Public Class frm_manutencao_tickets
             Dim dataFim As String = dataSelecao.SelectionRange.Start.ToString("dd/MM/yyyy")
             Dim ret As String = ws.listaCupomParaReimpressoes(principal.configPDV.IdOrganizacao, principal.configPDV.IdFilial, IIf(IsNumeric(textNumeroCaixa.Text), textNumeroCaixa.Text, 0), IIf(IsNumeric(textNumeroTicket.Text), textNumeroTicket.Text, 0), textCPFCNPJ.Text, dataInicio, dataFim, principal.configPDV.UserWS, principal.configPDV.PassWS, IIf(IsNumeric(textCodigoCliente.Text), textCodigoCliente.Text, 0), IIf(dropTipoCupom.SelectedItem = "TODOS", "", dropTipoCupom.SelectedItem))
             Dim reader As TextReader = New StringReader(ret)
-            Dim Serializer As XmlSerializer = New XmlSerializer(GetType(List(Of CupomReimpressaoCaixa)), New XmlRootAttribute("ListaDeCupons"))
+            Dim Serializer As XmlSerializer = serializerListaCupons
             ' The service reports failures inside the returned text. Any reply containing "ERRO-"
             ' clears the grid and shows the message without the prefix; the state of
             ' btGerarCupomFiscal is left as it was.
@@ -682,15 +685,16 @@ Public Class frm_manutencao_tickets
         For Each f As finalizadorasFrenteCaixa In gdvCupons.Rows(indiceColuna).Cells("Finalizadoras").Value
             ' For DINHEIRO and PIX the change is added to ValorPago before sending. Example:
             ' ValorPago 42.50 with Troco 7.50 is sent as 50.00. ValorPago is text, so the sum is
-            ' computed as a number and stored back as text. This writes into the payment object
-            ' held by the grid row, so the new ValorPago stays on that row until the next search.
+            ' computed as a number and stored back as text. The sum goes into a local copy, so the
+            ' payment object held by the grid row keeps its original ValorPago.
+            Dim valorPagoEnvio As String = f.ValorPago
             If f.Troco > 0 Then
                 If f.FormaPagamento = "DINHEIRO" Or f.FormaPagamento = "PIX" Then
-                    f.ValorPago += f.Troco
+                    valorPagoEnvio += f.Troco
                 End If
             End If
             Dim pg As New IntegracaoApiErp.FormasPagamentosNFCeInput With {.FormaPagamento = f.FormaPagamento,
-                                                                           .Valor = f.ValorPago}
+                                                                           .Valor = valorPagoEnvio}
             ' Overwritten on each payment, so TotalDesconto carries the Desconto of the last
             ' payment only. With no payments it stays 0.
             desconto = f.Desconto

@@ -429,7 +429,11 @@ Public Class RetaguardaTests
                                                  Ambiente.Chama(campo, "WndProc", Message.Create(campo.Handle, msg, New IntPtr(13), IntPtr.Zero))
                                              Next
                                          End Sub)
+        ' The change goes into the NFC-e's cash payment, not into the ticket's row.
+        Dim dinheiro = CType(t.gdvCupons.Rows(0).Cells("Finalizadoras").Value, List(Of frm_manutencao_tickets.finalizadorasFrenteCaixa)).Single(Function(fp) fp.FormaPagamento = "DINHEIRO")
+        Dim pagoAntes As String = dinheiro.ValorPago
         Assert.Equal("NFCe Emitida com SUCESSO!", Diz(Sub() ClicaCelula(t.gdvCupons, 13, 0))(1))
+        Assert.Equal(pagoAntes, dinheiro.ValorPago)
         Dim nfce = Abre(Function() New frm_manutencao_nfce())
         Ambiente.NaUI(Sub() Clica(nfce, "btBuscar"))
         Assert.Contains(55.43D, nfce.gdvNFCe.Rows.Cast(Of DataGridViewRow).Select(Function(l) CDec(l.Cells("ValorTotal").Value)))
