@@ -65,6 +65,7 @@ Public Class frm_orcamento_imprime_laser
 
         Catch ex As Exception
             Me.Enabled = True
+            MessageBox.Show("Erro ao gerar o relatório: " & ex.Message, "Orçamento", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
 
 
