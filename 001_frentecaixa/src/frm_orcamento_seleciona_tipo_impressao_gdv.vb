@@ -22,8 +22,9 @@ Public Class frm_orcamento_seleciona_tipo_impressao_gdv
     ''' The chooser stays open behind the modal preview and closes only after it returns.
     ''' </summary>
     Private Sub btImprimePedidoLaser_Click(sender As Object, e As EventArgs) Handles btImprimePedidoLaser.Click
-        Dim form_laser As New frm_orcamento_imprime_laser(idOrcamento, status)
-        form_laser.ShowDialog()
+        Using form_laser As New frm_orcamento_imprime_laser(idOrcamento, status)
+            form_laser.ShowDialog()
+        End Using
         Me.Close()
     End Sub
     Private Sub btImprimePedidoTermica_Click(sender As Object, e As EventArgs) Handles btImprimePedidoTermica.Click
