@@ -25,7 +25,8 @@ Public Class frm_vendedor
 
         If IsNumeric(textCodigoVendedor.Text) Then
             Dim bd As New BancoDeDados
-            Dim vendedores As List(Of vendedores) = bd.listaVendedores(CInt(textCodigoVendedor.Text), "")
+            Dim codigoDigitado As Integer
+            Dim vendedores As List(Of vendedores) = If(Integer.TryParse(textCodigoVendedor.Text, codigoDigitado), bd.listaVendedores(codigoDigitado, ""), New List(Of vendedores))
             If vendedores.Count = 1 Then
                 lblNomeVendedor.Text = vendedores(0).NomeVendedor
                 nomeVendedor = vendedores(0).NomeVendedor
