@@ -427,7 +427,7 @@ Public Class frm_visualiza_conta_receber
                         MensagemVarioRecibo += " PARCELA " + row.Cells("NumeroParcela").Value.ToString
                     End If
                     MensagemVarioRecibo += vbNewLine
-                    MensagemVarioRecibo += "Vencida em: " + FormatDateTime(row.Cells("DataVencimento").Value, DateFormat.ShortDate)
+                    MensagemVarioRecibo += "Vencida em: " + If(IsDate(row.Cells("DataVencimento").Value), FormatDateTime(row.Cells("DataVencimento").Value, DateFormat.ShortDate), "")
                     If IsDate(row.Cells("DataPagamento").Value) Then
                         MensagemVarioRecibo += vbNewLine
                         MensagemVarioRecibo += "Paga em: " + FormatDateTime(row.Cells("DataPagamento").Value, DateFormat.ShortDate)
