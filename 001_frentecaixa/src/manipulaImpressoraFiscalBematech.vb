@@ -816,7 +816,7 @@ Public Class manipulaImpressoraFiscalBematech
 
     ''' <summary>
     ''' Closes the open receipt in this order: start closing with a whole-receipt discount, send
-    ''' each payment, end closing with msgImpostoTabelaIBTP as the footer text, and then, when
+    ''' each payment, end closing with the configured message and msgImpostoTabelaIBTP as the footer text, and then, when
     ''' asked, print the loyalty voucher as a management report. A step whose return or status read
     ''' is checked shows its message and returns False on rejection. True means the receipt was
     ''' closed.
@@ -867,7 +867,16 @@ Public Class manipulaImpressoraFiscalBematech
                     ' payment goes through the plain branch below with no description line and no
                     ' voucher.
                     If vpc.NomeFormaPagamento = "FIDELIDADE" And imprimeComprovanteFidelidade = True Then
-                        Bematech_FI_EfetuaFormaPagamentoDescricaoForma(vpc.NomeFormaPagamento, vpc.Valor, "Codigo Cliente Fidelidade: " & vpc.IdClienteFidelidade & " Nome: " & vpc.NomeClienteFidelidade & " Valor Pago no FIDELIDADE R$ " & vpc.Valor)
+                        Dim retornoPagamento As Integer = Bematech_FI_EfetuaFormaPagamentoDescricaoForma(vpc.NomeFormaPagamento, vpc.Valor, "Codigo Cliente Fidelidade: " & vpc.IdClienteFidelidade & " Nome: " & vpc.NomeClienteFidelidade & " Valor Pago no FIDELIDADE R$ " & vpc.Valor)
+                        If retornoPagamento <> 1 Then
+                            exibeErroRetornoFuncaoBematech(retornoPagamento)
+                            Return False
+                        End If
+                        Dim descErroPagamento As String = ComandoExecutadoBematech()
+                        If descErroPagamento <> "" Then
+                            MsgBox(descErroPagamento, MsgBoxStyle.Critical, "")
+                            Return False
+                        End If
                         ' The voucher text is reassigned, not appended. With several FIDELIDADE
                         ' payments in the list, only the last one's voucher is printed.
                         comprovanteFidelidade = "Cliente N.º " & vpc.IdClienteFidelidade
@@ -894,7 +903,16 @@ Public Class manipulaImpressoraFiscalBematech
                         ' This is a different form from the bare-centavos string sent for the
                         ' discount.
                         Dim valorFormatado As String = FormatNumber(vpc.Valor, 2)
-                        Bematech_FI_EfetuaFormaPagamento(vpc.NomeFormaPagamento, valorFormatado)
+                        Dim retornoPagamento As Integer = Bematech_FI_EfetuaFormaPagamento(vpc.NomeFormaPagamento, valorFormatado)
+                        If retornoPagamento <> 1 Then
+                            exibeErroRetornoFuncaoBematech(retornoPagamento)
+                            Return False
+                        End If
+                        Dim descErroPagamento As String = ComandoExecutadoBematech()
+                        If descErroPagamento <> "" Then
+                            MsgBox(descErroPagamento, MsgBoxStyle.Critical, "")
+                            Return False
+                        End If
                     End If
 
                 Next
@@ -906,8 +924,8 @@ Public Class manipulaImpressoraFiscalBematech
             End If
 
             ' Must come after every payment call, because it ends the receipt. The footer text
-            ' passed here is msgImpostoTabelaIBTP.
-            Dim retornoBematech As Integer = Bematech_FI_TerminaFechamentoCupom(msgImpostoTabelaIBTP)
+            ' passed here is msgRodapeCupomFiscal.
+            Dim retornoBematech As Integer = Bematech_FI_TerminaFechamentoCupom(msgRodapeCupomFiscal)
             ' The status is read before retornoBematech is tested. The footer notice is therefore
             ' cleared or updated even when the DLL call itself failed.
             Dim descErroBematechAposComando As String = ComandoExecutadoBematech()
@@ -1061,14 +1079,12 @@ Public Class manipulaImpressoraFiscalBematech
         Dim conta As Integer = 0
         ' The loop only acts on its third pass, when i equals Length - 2. The first i digits
         ' become reais and the last two become centavos. For example, "000000000000012345" gives
-        ' reais 123 and centavos 45, so the text becomes "123,45". Convert.ToInt32 drops the
+        ' reais 123 and centavos 45, so the text becomes "123,45". Convert.ToInt64 drops the
         ' leading zeros, and ToString("00") keeps a centavos value of 5 as "05".
         For i As Integer = GTret.Length To 1 Step -1
             If conta = 2 Then
-                ' Convert.ToInt32 throws OverflowException once the integer part passes
-                ' 2147483647, which is any total above 21.474.836,47. The 18-character buffer can
-                ' carry more digits than that.
-                reais = Convert.ToInt32(Mid(GTret, 1, i))
+                ' Convert.ToInt64 holds every integer part the 18-character buffer can carry.
+                reais = Convert.ToInt64(Mid(GTret, 1, i))
                 centavos = Convert.ToInt32(Mid(GTret, i + 1, 2)).ToString("00")
             End If
             conta = conta + 1
@@ -1104,11 +1120,11 @@ Public Class manipulaImpressoraFiscalBematech
         Dim reais As String = ""
         Dim centavos As String = ""
         Dim conta As Integer = 0
-        ' Same split as retornaGT: the last two digits become centavos and the rest reais. The
-        ' same Int32 limit applies, and CDec below needs a comma-decimal culture.
+        ' Same split as retornaGT: the last two digits become centavos and the rest reais. CDec
+        ' below needs a comma-decimal culture.
         For i As Integer = GTCancelamentosRet.Length To 1 Step -1
             If conta = 2 Then
-                reais = Convert.ToInt32(Mid(GTCancelamentosRet, 1, i))
+                reais = Convert.ToInt64(Mid(GTCancelamentosRet, 1, i))
                 centavos = Convert.ToInt32(Mid(GTCancelamentosRet, i + 1, 2)).ToString("00")
             End If
             conta = conta + 1
@@ -1146,7 +1162,7 @@ Public Class manipulaImpressoraFiscalBematech
         ' Same split as retornaGT: for example, "000000000000098765" becomes "987,65".
         For i As Integer = VendaBrutaDiariaRet.Length To 1 Step -1
             If conta = 2 Then
-                reais = Convert.ToInt32(Mid(VendaBrutaDiariaRet, 1, i))
+                reais = Convert.ToInt64(Mid(VendaBrutaDiariaRet, 1, i))
                 centavos = Convert.ToInt32(Mid(VendaBrutaDiariaRet, i + 1, 2)).ToString("00")
             End If
             conta = conta + 1
@@ -2055,11 +2071,11 @@ Public Class manipulaImpressoraFiscalBematech
                 ComandoExecutadoBematech = "Comando não executado"
             End If
         Else
-            ' Only -1 has its own text. Every other return besides 1 gets the generic message.
-            If erro = -1 Then ' código de erro para "-8"
+            ' Only -8 has its own text. Every other return besides 1 gets the generic message.
+            If erro = -8 Then ' código de erro para "-8"
                 ComandoExecutadoBematech = "8: Erro ao gravar o arquivo STATUS.TXT"
             Else
-                ComandoExecutadoBematech = "Erro no retorno da função para verificar o comando executado não definido" 'erro diferente de erroRetornoImpressoraFisc&=1 ou -1
+                ComandoExecutadoBematech = "Erro no retorno da função para verificar o comando executado não definido" 'erro diferente de erroRetornoImpressoraFisc&=1 ou -8
             End If
         End If
 
