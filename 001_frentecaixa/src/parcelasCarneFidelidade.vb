@@ -240,7 +240,7 @@ Public Class parcelasCarneFidelidade
             Dim xml = New XmlSerializer(rp.GetType())
             xml.Serialize(stringwriter, rp)
 
-            Dim ws As New ServiceReferenceCupom.cupomSoapClient
+            Dim ws As ServiceReferenceCupom.cupomSoapClient
 
             Try
                 ' If the client cannot be built, the run stops, and this and all later instalments
@@ -258,8 +258,9 @@ Public Class parcelasCarneFidelidade
                 ' instalment, not read from the current machine.
                 retorno = ws.insereParcelasPagamentoFidelidadeV2(stringwriter.ToString(), c.IdOrganizacao, 0, p.NomeMaquinaRegistro, p.IP, p.MacAddress, p.NumeroCaixa)
             End If
+            ws.Close()
 
-            If retorno > 0 Then
+            If retorno > 0 OrElse listaExcluir.Contains(p.IdParcelaLocal) Then
                 ' The ID is recorded before the local delete, so this instance does not resend it
                 ' even if the delete fails.
                 listaExcluir.Add(p.IdParcelaLocal)
