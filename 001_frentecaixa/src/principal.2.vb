@@ -363,6 +363,8 @@ Partial Public Class principal
 
                 ' SatServer 1 owns the device and sends from ENVIAR. SatServer 0 is a client and
                 ' reads from RETORNO. Any other value creates no folders and starts no timer.
+                ' With no network folder set, no folders are created and only the warning below runs.
+                If configPDV.SatServerCaminhoRede <> "" Then
                 If configPDV.SatServer = 1 Then
 
                     If Not System.IO.Directory.Exists(diretorioSatServerRede) Then
@@ -413,6 +415,7 @@ Partial Public Class principal
                     clisitef.trataRetornoCancelamentoSATRede()
                     TimerMonitoraSAT.Enabled = True
 
+                End If
                 End If
 
                 If configPDV.SatServer = 0 And configPDV.SatEmRede = 1 Then
