@@ -98,6 +98,7 @@ Partial Public Class principal
                             tecladoFuncao = True
                             Call abreFormPagamento(frmClientesEntregaCadastroEdicao.retornoCliente)
                         End If
+                        frmClientesEntregaCadastroEdicao.Dispose()
 
                     Else
 
@@ -287,6 +288,7 @@ Partial Public Class principal
             If configPDV.AtivaOrcamento = "1" Then
                 Dim novoOA As New frm_orcamento_novo_alterar
                 novoOA.ShowDialog()
+                novoOA.Dispose()
 
             End If
         End If
@@ -326,6 +328,7 @@ Partial Public Class principal
                     consultaDeProduto.Close()
                 End If
             End If
+            consultaDeProduto.Dispose()
 
         End If
 
@@ -340,7 +343,9 @@ Partial Public Class principal
                     Dim frmConfigPDV As New frm_configuracoes_pdv
 
                     frmConfigPDV.ShowDialog()
+                    frmConfigPDV.Dispose()
                 End If
+                senhaGerencial.Dispose()
 
             Else
 
@@ -357,6 +362,7 @@ Partial Public Class principal
             ' box gets the focus back if it is visible.
             Dim frmImporta As New frm_importa_itens_os
             frmImporta.ShowDialog()
+            frmImporta.Dispose()
             Dim frmPrincipal As principal
             frmPrincipal = Application.OpenForms("principal")
             If frmPrincipal.textCaixaEntrada.Visible = True Then
@@ -688,9 +694,9 @@ Partial Public Class principal
     End Sub
 
     Private Sub textCodigoProduto_KeyPress(sender As Object, e As KeyPressEventArgs) Handles textCodigoProduto.KeyPress
-        ' Only digits reach the box. Enter is marked handled as well, which keeps it out of the
+        ' Only digits and Backspace reach the box. Enter is marked handled as well, which keeps it out of the
         ' text, but it still starts the item.
-        e.Handled = Not Char.IsNumber(e.KeyChar)
+        e.Handled = Not Char.IsNumber(e.KeyChar) And e.KeyChar <> ControlChars.Back
         If e.KeyChar = Chr(13) Then
             iniciaVenda()
         End If
