@@ -18,9 +18,10 @@ Partial Public Class principal
             If textCodigoProduto.Text > 0 Then
                 Dim ehEtiquetaBalanca As Boolean = False
                 Dim qtdBalanca As Decimal
-                ' IsNumeric accepts values wider than Int64, and those make this conversion raise
-                ' an OverflowException.
-                Dim codB As String = System.Convert.ToInt64(textCodigoProduto.Text)
+                ' IsNumeric accepts values wider than Int64 or with decimals; those keep the typed
+                ' text for the second lookup, and an unknown code ends in the not-found message below.
+                Dim codigoInt64 As Long
+                Dim codB As String = If(Long.TryParse(textCodigoProduto.Text, codigoInt64), codigoInt64.ToString(), textCodigoProduto.Text)
 
                 objProduto = obj.coletaInformacoesDoItemParaVenda(textCodigoProduto.Text, 0)
 

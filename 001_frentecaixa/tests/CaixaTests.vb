@@ -128,6 +128,11 @@ Public Class CaixaTests
         Assert.Equal(2, P.CupomFiscal.Count)
         Assert.Equal("33,39", P.lblTotalCompra.Text)
         Assert.Equal(2, ItensGravados(numero))
+        ' A code too long for a number is not found, and the sale goes on.
+        Dim antes = Ambiente.Mensagens.Count
+        Digita("textCodigoProduto", "12345678901234567890")
+        Assert.Equal("ITEM NÃO ENCONTRADO!", Ambiente.Mensagens(antes))
+        Assert.Equal(2, P.CupomFiscal.Count)
         Tecla(Keys.Alt Or Keys.F9)
     End Sub
 
