@@ -498,10 +498,11 @@ Partial Public Class principal
     End Sub
 
     Private Sub BackgroundWorker_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker.DoWork
-        ' DoWork only starts this thread and returns, so the BackgroundWorker completes at once
-        ' and IsBusy in Timer_Tick does not show whether SincronizaERP is still running.
+        ' DoWork starts this thread and waits for it, so IsBusy in Timer_Tick stays true while
+        ' SincronizaERP is still running.
         Dim workThread As New System.Threading.Thread(AddressOf SincronizaERP)
         workThread.Start()
+        workThread.Join()
     End Sub
 
     Public Sub SincronizaERP()
@@ -692,7 +693,9 @@ Partial Public Class principal
         Else
             If File.Exists(AppDomain.CurrentDomain.BaseDirectory & "\wallpapper_venda\bg_pdv.png") Then
                 ' Image.FromFile keeps the file open while the image is in use.
+                Dim imagemAnteriorVenda As Image = PictureBoxBackGroud.BackgroundImage
                 PictureBoxBackGroud.BackgroundImage = Image.FromFile(AppDomain.CurrentDomain.BaseDirectory & "\wallpapper_venda\bg_pdv.png")
+                If imagemAnteriorVenda IsNot Nothing Then imagemAnteriorVenda.Dispose()
                 PictureBoxBackGroud.BackgroundImageLayout = ImageLayout.Tile
             End If
             lblCodigoItem.Visible = True
@@ -722,7 +725,9 @@ Partial Public Class principal
             If arquivos.Count > 0 Then
 
                 If arquivos.Count > 0 Then
+                    Dim imagemAnterior As Image = PictureBoxBackGroud.BackgroundImage
                     PictureBoxBackGroud.BackgroundImage = Image.FromFile(AppDomain.CurrentDomain.BaseDirectory & "\wallpapper\" & arquivos(0).Name)
+                    If imagemAnterior IsNot Nothing Then imagemAnterior.Dispose()
                     PictureBoxBackGroud.BackgroundImageLayout = ImageLayout.Tile
                 End If
             End If
