@@ -78,6 +78,7 @@ Public Class produtoPDV
         Me.UndProduto = pObjProdutoPDV.UndProduto
         Me.TipoAliquota = pObjProdutoPDV.TipoAliquota
         Me.ValorAliquota = pObjProdutoPDV.ValorAliquota
+        Me.ProdutoPesado = pObjProdutoPDV.ProdutoPesado
         Me.CodigoProdutoRetaguarda = pObjProdutoPDV.CodigoProdutoRetaguarda
         Me.NCM = pObjProdutoPDV.NCM
         Me.Balanca = pObjProdutoPDV.Balanca
