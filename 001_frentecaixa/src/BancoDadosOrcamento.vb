@@ -471,7 +471,7 @@ Public Class BancoDadosOrcamento
                     totalDeletados = cmd.ExecuteNonQuery()
                 Catch ex As Exception
                     totalDeletados = -1
-                    configuracoesPDV.gravaLogLocal("ERRO DELETAR ITENS DO ORÇAMENTO: " & totalDeletados)
+                    configuracoesPDV.gravaLogLocal("ERRO DELETAR ITENS DO ORÇAMENTO: " & ex.ToString)
                 Finally
                     sqlCon.Close()
                     sqlCon.Dispose()
