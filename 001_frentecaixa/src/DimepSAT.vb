@@ -6,7 +6,7 @@ Imports System.Runtime.InteropServices
 ''' </summary>
 Public Class DimepSAT
 
-    Public Declare Function LoadLibrary Lib "kernel32" Alias "LoadLibraryA" (ByVal lpLibFileName As String) As Long
+    Public Declare Function LoadLibrary Lib "kernel32" Alias "LoadLibraryA" (ByVal lpLibFileName As String) As IntPtr
     '1 Funções de comunicação
     <DllImport("\DLL_IMPRESSORAS_FISCAIS\SAT_DIMEP\dllsat.dll")>
     Public Shared Function EnviarDadosVenda(ByVal numeroSessao As Int32, ByVal codigoDeAtivacao As String, ByVal dadosVenda As String) As IntPtr

@@ -2,7 +2,7 @@ Imports System.Runtime.InteropServices
 
 Public Class ElginSAT
 
-    Public Declare Function LoadLibrary Lib "kernel32" Alias "LoadLibraryA" (ByVal lpLibFileName As String) As Long
+    Public Declare Function LoadLibrary Lib "kernel32" Alias "LoadLibraryA" (ByVal lpLibFileName As String) As IntPtr
 
     ''' <summary>
     ''' The path has no drive letter, so it resolves from the root of the current drive. The DLL is

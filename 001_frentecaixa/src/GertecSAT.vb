@@ -5,7 +5,7 @@ Imports System.Runtime.InteropServices
 ''' of the current drive, and the DLL must be there.
 ''' </summary>
 Public Class GertecSAT
-    Public Declare Function LoadLibrary Lib "kernel32" Alias "LoadLibraryA" (ByVal lpLibFileName As String) As Long
+    Public Declare Function LoadLibrary Lib "kernel32" Alias "LoadLibraryA" (ByVal lpLibFileName As String) As IntPtr
     '1 Funções de comunicação
     <DllImport("\DLL_IMPRESSORAS_FISCAIS\SAT_GERTEC\GERSAT.dll")>
     Public Shared Function EnviarDadosVenda(ByVal numeroSessao As Int32, ByVal codigoDeAtivacao As String, ByVal dadosVenda As String) As IntPtr

@@ -10,7 +10,7 @@ Public Class TancaDLL
     ''' Strings are marshalled as ANSI in the system code page, so characters outside it are
     ''' replaced; results return as IntPtr, which callers convert themselves.
     ''' </summary>
-    Public Declare Ansi Function LoadLibrary Lib "kernel32" Alias "LoadLibraryA" (ByVal lpLibFileName As String) As Long
+    Public Declare Ansi Function LoadLibrary Lib "kernel32" Alias "LoadLibraryA" (ByVal lpLibFileName As String) As IntPtr
 
     'Envia os dados de venda para o equipamento SAT. 
     <DllImport("\DLL_IMPRESSORAS_FISCAIS\SAT_TANCA\SAT.dll", EntryPoint:="EnviarDadosVenda")>

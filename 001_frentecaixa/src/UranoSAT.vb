@@ -11,7 +11,7 @@ Public Class UranoSAT
     ''' Strings are marshalled as ANSI in the system code page, so characters outside it are
     ''' replaced; results come back as IntPtr for callers to convert.
     ''' </summary>
-    Public Declare Ansi Function LoadLibrary Lib "kernel32" Alias "LoadLibraryA" (ByVal lpLibFileName As String) As Long
+    Public Declare Ansi Function LoadLibrary Lib "kernel32" Alias "LoadLibraryA" (ByVal lpLibFileName As String) As IntPtr
 
     'Envia os dados de venda para o equipamento SAT. 
     <DllImport("\DLL_IMPRESSORAS_FISCAIS\SAT_URANO\dllsat.dll", EntryPoint:="EnviarDadosVenda")>

@@ -787,7 +787,7 @@ Public Class manipulaImpressoraFiscalBematech
     'A PARTIR DAQUI DLL PARA VERIFICANDO SE ESTÁ CONECTADA
     '************************** TÉRMICA ************************************
     '***********************************************************************
-    Public Declare Function LoadLibrary Lib "kernel32" Alias "LoadLibraryA" (ByVal lpLibFileName As String) As Long
+    Public Declare Function LoadLibrary Lib "kernel32" Alias "LoadLibraryA" (ByVal lpLibFileName As String) As IntPtr
 
     '***********************************************************************
     '************************** FISCAL *************************************

@@ -8,5 +8,5 @@ Public Class manipulaImpressoraFiscalDaruma
     <DllImport("DarumaFrameWork.dll", EntryPoint:="eDefinirProduto_Daruma")> Public Shared Function eDefinirProduto_Daruma(ByVal Produto As String) As Integer
     End Function
 
-    Public Declare Function LoadLibrary Lib "kernel32" Alias "LoadLibraryA" (ByVal lpLibFileName As String) As Long
+    Public Declare Function LoadLibrary Lib "kernel32" Alias "LoadLibraryA" (ByVal lpLibFileName As String) As IntPtr
 End Class

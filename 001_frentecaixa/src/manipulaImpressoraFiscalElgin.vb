@@ -3,5 +3,5 @@
 ''' </summary>
 Public Class manipulaImpressoraFiscalElgin
 
-    Public Declare Function LoadLibrary Lib "kernel32" Alias "LoadLibraryA" (ByVal lpLibFileName As String) As Long
+    Public Declare Function LoadLibrary Lib "kernel32" Alias "LoadLibraryA" (ByVal lpLibFileName As String) As IntPtr
 End Class
