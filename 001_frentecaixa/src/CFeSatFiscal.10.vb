@@ -329,7 +329,7 @@ Partial Public Class CFeSatFiscal
             Dim principal As principal = CType(Application.OpenForms("principal"), principal)
             Dim dirPath As String = principal.configPDV.SatServerCaminhoRede & "\SAT-SERVER\\ENVIAR\"
 
-            If System.IO.Directory.Exists(dirPath) = False Then
+            If principal.configPDV.SatServerCaminhoRede <> "" AndAlso System.IO.Directory.Exists(dirPath) = False Then
                 System.IO.Directory.CreateDirectory(dirPath)
             End If
 
@@ -638,7 +638,7 @@ Partial Public Class CFeSatFiscal
 
         Dim dirPath As String = principal.configPDV.SatServerCaminhoRede & "\SAT-SERVER\\CANCELAMENTO_ENVIA_RECEBE\" & principal.configPDV.NumeroCaixa & "\"
 
-        If System.IO.Directory.Exists(dirPath) = False Then
+        If principal.configPDV.SatServerCaminhoRede <> "" AndAlso System.IO.Directory.Exists(dirPath) = False Then
             Try
                 System.IO.Directory.CreateDirectory(dirPath)
             Catch ex As Exception
