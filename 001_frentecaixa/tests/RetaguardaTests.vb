@@ -195,7 +195,8 @@ Public Class RetaguardaTests
 
     ''' <summary>
     ''' A pre-paid comanda fills the sale and, paid with F5, gives its discount to the payment and is closed in the
-    ''' back office; a missing one is reported; a POSPAGA one with encomenda items is closed in the back office.
+    ''' back office; a missing one is reported; a POSPAGA one with encomenda items is closed in the back office and
+    ''' its other items go into the sale.
     ''' </summary>
     <Fact>
     Public Sub ComandaPreVendaCarregaItensEPagaEFechada()
@@ -206,7 +207,10 @@ Public Class RetaguardaTests
         Assert.Equal({"Comanda 99 não encontrada ou já fechada"}, Diz(Sub() Clica(f, "btBuscar")))
         f.textNumeroComanda.Text = "11"
         Assert.Equal({"Comanda 11 baixada"}, Diz(Sub() Clica(f, "btBuscar")))
-        Assert.Equal(0, Ambiente.NaUI(Function() Ambiente.Principal.CupomFiscal.Count))
+        Assert.Equal({"7891000300305"}, Ambiente.NaUI(Function() Ambiente.Principal.CupomFiscal.Select(Function(i) i.ItemCodigoEAN).ToArray()))
+        CancelaVenda()
+        CaixaAberto()
+        f = Abre(Function() New frm_busca_comanda())
         f.textNumeroComanda.Text = "10"
         Assert.Empty(Diz(Sub() Clica(f, "btBuscar")))
         Assert.True(f.IsDisposed)
@@ -356,6 +360,10 @@ Public Class RetaguardaTests
         Assert.Equal(500D, New BancoDeDados().buscaClienteFidelidade("", "", 1, 100).Single().LimiteCredito)
         f.textCPF.Text = "39053344705"
         Assert.Equal({"Cliente não encontrado"}, Diz(Sub() Clica(f, "btBuscarCliente")))
+        ' A filled e-mail does not spare the other fields' checks.
+        f.textNome.Text = ""
+        f.textEmail.Text = "ana@exemplo.com.br"
+        Assert.Equal({"Nome inválido!"}, Diz(Sub() Clica(f, "btSalvar")))
         Ambiente.NaUI(Sub()
                           f.textNome.Text = "Ana Nova"
                           f.textCEP.Text = "20040002"
@@ -421,7 +429,11 @@ Public Class RetaguardaTests
                                                  Ambiente.Chama(campo, "WndProc", Message.Create(campo.Handle, msg, New IntPtr(13), IntPtr.Zero))
                                              Next
                                          End Sub)
+        ' The change goes into the NFC-e's cash payment, not into the ticket's row.
+        Dim dinheiro = CType(t.gdvCupons.Rows(0).Cells("Finalizadoras").Value, List(Of frm_manutencao_tickets.finalizadorasFrenteCaixa)).Single(Function(fp) fp.FormaPagamento = "DINHEIRO")
+        Dim pagoAntes As String = dinheiro.ValorPago
         Assert.Equal("NFCe Emitida com SUCESSO!", Diz(Sub() ClicaCelula(t.gdvCupons, 13, 0))(1))
+        Assert.Equal(pagoAntes, dinheiro.ValorPago)
         Dim nfce = Abre(Function() New frm_manutencao_nfce())
         Ambiente.NaUI(Sub() Clica(nfce, "btBuscar"))
         Assert.Contains(55.43D, nfce.gdvNFCe.Rows.Cast(Of DataGridViewRow).Select(Function(l) CDec(l.Cells("ValorTotal").Value)))
