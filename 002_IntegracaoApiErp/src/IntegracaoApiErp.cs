@@ -95,9 +95,7 @@ namespace IntegracaoApiErp
             // Blocks on the task with .Result, so a failing request surfaces wrapped in an
             // AggregateException rather than the original exception type. Unlike cancelarNfce, a
             // nonzero Code is not thrown here and is returned for the caller to inspect.
-            var retornoEmissaoNFCe = apiErp.NFCePOSTAsync(input).Result;
-
-            return retornoEmissaoNFCe;
+            return apiErp.NFCePOSTAsync(input).Result;
         }
 
         /// <summary>

@@ -29,9 +29,9 @@ namespace IntegracaoNFCe
                 mHttpClient.DefaultRequestHeaders.TryAddWithoutValidation("Authorization", token_master_nfce);
 
                 Api_NFCe api = new Api_NFCe(url_base, mHttpClient);
-                // The call blocks on .Result; an exception from it, or a null reply that is not a
-                // RetornoApi, ends in the catch below and leaves RetornoSucesso at 0.
-                RetornoApi retorno = api.ConsultarTokenAsync(cnpj).Result as RetornoApi;
+                // The call blocks on .Result; an exception from it, or a null reply, ends in the
+                // catch below and leaves RetornoSucesso at 0.
+                RetornoApi retorno = api.ConsultarTokenAsync(cnpj).Result;
 
                 if (retorno.Code == 0)
                 {
@@ -50,7 +50,7 @@ namespace IntegracaoNFCe
             catch (Exception erro)
             {
                 RetornoSucesso = 0;
-                RetornoMsg = "Erro ao consultar token de acesso: " + erro.Message.ToString();
+                RetornoMsg = "Erro ao consultar token de acesso: " + erro.Message;
             }
         }
 
@@ -68,8 +68,7 @@ namespace IntegracaoNFCe
             };
 
             // Blocks the calling thread until the service answers; exceptions are not caught here.
-            RetornoApi retorno = api.EmitirNFCeAsync(emitirNFCeInput).Result as RetornoApi;
-            return retorno;
+            return api.EmitirNFCeAsync(emitirNFCeInput).Result;
         }
 
         public RetornoApi BuscarPDFNFCe(Guid chaveUuid)
@@ -79,8 +78,7 @@ namespace IntegracaoNFCe
             {
                 Uuid = chaveUuid
             };
-            RetornoApi retorno = api.ConsultarPDFNfceAsync(consultaPDFNfceInput).Result as RetornoApi;
-            return retorno;
+            return api.ConsultarPDFNfceAsync(consultaPDFNfceInput).Result;
         }
 
         public RetornoApi BuscarNFCes(string idOrganizacao, string idFilial, int? numCaixa,
@@ -100,7 +98,7 @@ namespace IntegracaoNFCe
                 Origem = "FRENTECAIXA"
             };
 
-            RetornoApi retorno = api.ConsultarNFCeAsync(input).Result as RetornoApi;
+            RetornoApi retorno = api.ConsultarNFCeAsync(input).Result;
             // Content comes back as raw JSON and is replaced with a typed list, so callers cast it
             // to List<NfcesApi>; a null retorno or Content throws here.
             retorno.Content = JsonConvert
@@ -117,8 +115,7 @@ namespace IntegracaoNFCe
                 MotivoCancelamento = motivoCancelamento
             };
 
-            RetornoApi retorno = api.CancelarNFCeAsync(cancelarNFCeInput).Result as RetornoApi;
-            return retorno;
+            return api.CancelarNFCeAsync(cancelarNFCeInput).Result;
         }
 
         /// <summary>
@@ -138,7 +135,7 @@ namespace IntegracaoNFCe
                     Uuid = chaveUuid
                 };
 
-                retorno = api.EnviarNFCePorEmailAsync(enviarNFCePorEmailInput).Result as RetornoApi;
+                retorno = api.EnviarNFCePorEmailAsync(enviarNFCePorEmailInput).Result;
             }
             catch (Exception)
             {
@@ -164,7 +161,7 @@ namespace IntegracaoNFCe
                     Uuid = chaveUuid
                 };
 
-                retorno = api.EnviarNfceProWppAsync(enviarNfceProWppInput).Result as RetornoApi;
+                retorno = api.EnviarNfceProWppAsync(enviarNfceProWppInput).Result;
             }
             catch (Exception)
             {
