@@ -424,7 +424,7 @@ Partial Public Class BancoDeDados
 
                     'EXCLUINDO PRODUTOS E DEIXANDO APENAS OS PRODUTOS QUE SERÃO ATUALIZADOS
                     Dim result As Integer = 0
-                    If codigosExcluidos.Add(CStr(item.CodigoBarras)) Then
+                    If codigosExcluidos.Add(item.CodigoBarras) Then
                         result = deletaTodosProdutosPdvLocal(item.CodigoBarras)
                     End If
 

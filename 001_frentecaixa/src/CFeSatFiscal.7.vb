@@ -606,11 +606,10 @@ Partial Public Class CFeSatFiscal
                         deletaCupomSatTransmitidoWS(noitem.IdCupom, resposta)
                     End If
                 Else
-                    Dim principaL3 = CType(Application.OpenForms("principal"), principal)
-                    principaL3.logIntegracaoERP &= vbCrLf & "ERRO AO ENVIAR CUPONS SAT FISCAL: " & vbCrLf & resposta.ToString
+                    principal.logIntegracaoERP &= vbCrLf & "ERRO AO ENVIAR CUPONS SAT FISCAL: " & vbCrLf & resposta
 
 
-                    configuracoesPDV.gravaLogLocal("ERRO AO INTEGRAR SAT FISCAL" & vbCrLf & resposta.ToString)
+                    configuracoesPDV.gravaLogLocal("ERRO AO INTEGRAR SAT FISCAL" & vbCrLf & resposta)
 
                     ' The loop carries on with the next coupons after a non-numeric reply.
                     retorno = -1

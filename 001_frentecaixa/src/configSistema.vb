@@ -57,9 +57,7 @@ Public Class configSistema
 
         Dim valorParaFormatar As String = Double.Parse(valorFormatar, culture)
 
-        Dim valorConvertido As String = FormatNumber(valorParaFormatar, qtdCadasDecimais, TriState.True, TriState.False)
-
-        Return valorConvertido
+        Return FormatNumber(valorParaFormatar, qtdCadasDecimais, TriState.True, TriState.False)
     End Function
 
     Public Shared Sub removePastaInicial()
@@ -88,9 +86,7 @@ Public Class configSistema
     Public Shared Function trataCaracteresRemoveAcentoseEspeciais(str As String)
         ' Special characters become spaces before accents are removed. Trim runs last, so spaces
         ' produced at the ends are dropped: "(Ana)" becomes "Ana".
-        Dim retorno As String = Trim(RemoveAcentos(removeCaracteresEspeciais(str)))
-
-        Return retorno
+        Return Trim(RemoveAcentos(removeCaracteresEspeciais(str)))
     End Function
 
     Private Shared Function RemoveAcentos(ByVal texto As String) As String

@@ -1214,8 +1214,7 @@ Public Class configuracoesPDV
             Dim sep As String = System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
             If Not pvTot.ToString.LastIndexOf(sep) < 0 Then
                 Dim a() = pvTot.ToString.Split(New String() {sep}, StringSplitOptions.None)
-                Dim retorno = a(0) & sep & Mid(a(1).ToString, 1, 2)
-                Return retorno
+                Return a(0) & sep & Mid(a(1).ToString, 1, 2)
             Else
                 Return FormatNumber(v, 2)
             End If

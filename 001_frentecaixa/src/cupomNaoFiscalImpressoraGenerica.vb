@@ -980,7 +980,7 @@ Public Class cupomNaoFiscalImpressoraGenerica
             retorno = "OK"
         Catch ex As Exception
             configuracoesPDV.gravaLogLocal("ERRO AO SALVAR PDF NO DIRETÓRIO: " & ex.ToString)
-            retorno = "ERRO " & ex.Message.ToString
+            retorno = "ERRO " & ex.Message
         End Try
         Return retorno
     End Function
@@ -1051,7 +1051,7 @@ Public Class cupomNaoFiscalImpressoraGenerica
             End If
         Catch ex As Exception
             configuracoesPDV.gravaLogLocal("ERRO NO MÉTODO DE IMPRESSÃO: " & ex.ToString)
-            retorno = "ERRO " & ex.Message.ToString
+            retorno = "ERRO " & ex.Message
         End Try
         Return retorno
     End Function

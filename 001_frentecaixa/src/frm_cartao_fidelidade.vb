@@ -421,10 +421,10 @@ Public Class frm_cartao_fidelidade
                 ' sum equals valorPago.
                 Dim diferencaComValoresParaComparar As Double = valorPago - valoraCompararParcelas
                 If diferencaComValoresParaComparar > 0 Then
-                    listaParcela(0).Valor = FormatNumber(CType(listaParcela(0).Valor + diferencaComValoresParaComparar, Double), 2)
+                    listaParcela(0).Valor = FormatNumber(listaParcela(0).Valor + diferencaComValoresParaComparar, 2)
                 ElseIf diferencaComValoresParaComparar < 0 Then
                     diferencaComValoresParaComparar = diferencaComValoresParaComparar * -1
-                    listaParcela(0).Valor = FormatNumber(CType(listaParcela(0).Valor - diferencaComValoresParaComparar, Double), 2)
+                    listaParcela(0).Valor = FormatNumber(listaParcela(0).Valor - diferencaComValoresParaComparar, 2)
                 End If
 
                 ' Rebinding replaces every row, which drops the values in the unbound cheque

@@ -49,10 +49,10 @@ Partial Public Class frm_configuracoes_pdv
 
             End If
 
-        Catch reace As ArgumentException
+        Catch ex As ArgumentException
             ' A file that is not a valid image makes New Bitmap throw ArgumentException, which
             ' lands here. Other exceptions are not caught.
-            MessageBox.Show(reace.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
 
 

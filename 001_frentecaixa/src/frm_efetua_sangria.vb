@@ -85,7 +85,7 @@ Public Class frm_efetua_sangria
         relat = relat + textObs.Text + vbCrLf & vbCrLf
 
         relat = relat + "VALOR: " + FormatNumber(sang.ValorSangria, 2) + vbCrLf
-        relat = relat + "DATA: " + CType(sang.DataSangria, String) + vbCrLf
+        relat = relat + "DATA: " + sang.DataSangria + vbCrLf
         relat = relat + "CONTROLE ÚNICO ABERTURA: " + CType(sang.IdAberturaFechamento, String) + vbCrLf
         relat = relat + "OPERADOR " & codigoOperador.ToString + " - " & nomeOperador & vbCrLf
 

@@ -392,7 +392,6 @@ Public Class frm_manutencao_tickets
             Dim dataFim As String = dataSelecao.SelectionRange.Start.ToString("dd/MM/yyyy")
             Dim ret As String = ws.listaCupomParaReimpressoes(principal.configPDV.IdOrganizacao, principal.configPDV.IdFilial, IIf(IsNumeric(textNumeroCaixa.Text), textNumeroCaixa.Text, 0), IIf(IsNumeric(textNumeroTicket.Text), textNumeroTicket.Text, 0), textCPFCNPJ.Text, dataInicio, dataFim, principal.configPDV.UserWS, principal.configPDV.PassWS, IIf(IsNumeric(textCodigoCliente.Text), textCodigoCliente.Text, 0), IIf(dropTipoCupom.SelectedItem = "TODOS", "", dropTipoCupom.SelectedItem))
             Dim reader As TextReader = New StringReader(ret)
-            Dim Serializer As XmlSerializer = serializerListaCupons
             ' The service reports failures inside the returned text. Any reply containing "ERRO-"
             ' clears the grid and shows the message without the prefix; the state of
             ' btGerarCupomFiscal is left as it was.
@@ -401,7 +400,7 @@ Public Class frm_manutencao_tickets
                 gdvCupons.DataSource = Nothing
                 MsgBox(ret.Replace("ERRO-", ""), MsgBoxStyle.Information, "")
             Else
-                lista = Serializer.Deserialize(reader)
+                lista = serializerListaCupons.Deserialize(reader)
 
                 gdvCupons.AutoGenerateColumns = False
                 gdvCupons.DataSource = lista

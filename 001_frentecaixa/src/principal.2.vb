@@ -343,7 +343,7 @@ Partial Public Class principal
 
         Catch ex As Exception
             ' Errors are reported, and Load continues with whatever file is present.
-            MsgBox("Erro ao validar arquivo de configuração:" & ex.Message.ToString, MsgBoxStyle.Critical, "Frente de Caixa")
+            MsgBox("Erro ao validar arquivo de configuração:" & ex.Message, MsgBoxStyle.Critical, "Frente de Caixa")
         End Try
 
     End Sub

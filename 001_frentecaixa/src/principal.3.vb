@@ -411,9 +411,7 @@ Partial Public Class principal
     ''' routine produces.
     ''' </summary>
     Public Function registraVenda(objProduto As produtoPDV) As Integer
-        Dim regVenda As Integer = 0
-        regVenda = registraVendaPrivate(objProduto)
-        Return regVenda
+        Return registraVendaPrivate(objProduto)
     End Function
     ''' <summary>
     ''' This registers one sold item. The order is: validate the item total, check the seller, open

@@ -429,7 +429,7 @@ Partial Public Class principal
                             ' The stored name is cut to 200 characters and the label text to 30.
                             nomeClienteCadastro = Mid(fr.textNome.Text.ToUpper, 1, 200)
                             lblClientePontuacao.Text = "Cliente: "
-                            lblClientePontuacao.Text &= Mid(fr.textNome.Text.ToUpper.ToString.Trim, 1, 30)
+                            lblClientePontuacao.Text &= Mid(fr.textNome.Text.ToUpper.Trim, 1, 30)
                             If fr.saldoClientePontos > 0 Then
                                 lblClientePontuacao.Text &= vbNewLine
                                 lblClientePontuacao.Text &= "Tem: " & fr.saldoClientePontos.ToString & " pontos, que são R$ " & FormatNumber(fr.saldoClienteValor, 2) & " em desconto!"
