@@ -40,7 +40,7 @@ Partial Public Class CFeSatFiscal
                     ' Nothing and the next line throws.
                     Dim frmPrincipal As principal = Application.OpenForms.Item("principal")
                     Dim configPDV As configuracoesPDV = frmPrincipal.configPDV
-                    Dim xmlEndereco As System.Xml.XmlElement
+                    Dim xmlElemento As System.Xml.XmlElement
                     'inicio da construção do xml
                     'CFe
                     Dim CFe As System.Xml.XmlElement = xmlDoc.CreateElement("CFe")
@@ -57,46 +57,46 @@ Partial Public Class CFeSatFiscal
                     Dim ide As XmlElement = xmlDoc.CreateElement("ide")
                     infCFe.AppendChild(ide)
                     'CNPJ
-                    xmlEndereco = xmlDoc.CreateElement("CNPJ")
-                    xmlEndereco.InnerText = configSistema.ExtractNumbers(configPDV.SatFiscalCNPJSoftwareHouse)
-                    ide.AppendChild(xmlEndereco)
+                    xmlElemento = xmlDoc.CreateElement("CNPJ")
+                    xmlElemento.InnerText = configSistema.ExtractNumbers(configPDV.SatFiscalCNPJSoftwareHouse)
+                    ide.AppendChild(xmlElemento)
                     'signAC
-                    xmlEndereco = xmlDoc.CreateElement("signAC")
-                    xmlEndereco.InnerText = Trim(configPDV.SatFiscalSignACSoftwareHouse)
-                    ide.AppendChild(xmlEndereco)
+                    xmlElemento = xmlDoc.CreateElement("signAC")
+                    xmlElemento.InnerText = Trim(configPDV.SatFiscalSignACSoftwareHouse)
+                    ide.AppendChild(xmlElemento)
                     'numeroCaixa
-                    xmlEndereco = xmlDoc.CreateElement("numeroCaixa")
+                    xmlElemento = xmlDoc.CreateElement("numeroCaixa")
                     ' Pads to at least three digits: 7 becomes "007". A value of 1234 is written
                     ' "1234" without truncation.
-                    xmlEndereco.InnerText = configPDV.NumeroCaixa.ToString("000")
-                    ide.AppendChild(xmlEndereco)
+                    xmlElemento.InnerText = configPDV.NumeroCaixa.ToString("000")
+                    ide.AppendChild(xmlElemento)
                     'emit
                     Dim emit As XmlElement = xmlDoc.CreateElement("emit")
                     infCFe.AppendChild(emit)
                     'emit CNPJ
-                    xmlEndereco = xmlDoc.CreateElement("CNPJ")
-                    xmlEndereco.InnerText = configPDV.SatFiscalEmitenteCNPJ
-                    emit.AppendChild(xmlEndereco)
+                    xmlElemento = xmlDoc.CreateElement("CNPJ")
+                    xmlElemento.InnerText = configPDV.SatFiscalEmitenteCNPJ
+                    emit.AppendChild(xmlElemento)
                     'emit IE
-                    xmlEndereco = xmlDoc.CreateElement("IE")
-                    xmlEndereco.InnerText = configPDV.SatFiscalEmitenteIE
-                    emit.AppendChild(xmlEndereco)
+                    xmlElemento = xmlDoc.CreateElement("IE")
+                    xmlElemento.InnerText = configPDV.SatFiscalEmitenteIE
+                    emit.AppendChild(xmlElemento)
                     'emit indRatISSQN
-                    xmlEndereco = xmlDoc.CreateElement("indRatISSQN")
-                    xmlEndereco.InnerText = "N"
-                    emit.AppendChild(xmlEndereco)
+                    xmlElemento = xmlDoc.CreateElement("indRatISSQN")
+                    xmlElemento.InnerText = "N"
+                    emit.AppendChild(xmlElemento)
                     'dest
                     Dim dest As XmlElement = xmlDoc.CreateElement("dest")
                     infCFe.AppendChild(dest)
                     'dest CNPJ cpf
                     If configSistema.ExtractNumbers(itens.Item(0).CnpjCpf).Length = 11 Then
-                        xmlEndereco = xmlDoc.CreateElement("CPF")
-                        xmlEndereco.InnerText = configSistema.ExtractNumbers(itens.Item(0).CnpjCpf)
-                        dest.AppendChild(xmlEndereco)
+                        xmlElemento = xmlDoc.CreateElement("CPF")
+                        xmlElemento.InnerText = configSistema.ExtractNumbers(itens.Item(0).CnpjCpf)
+                        dest.AppendChild(xmlElemento)
                     ElseIf configSistema.ExtractNumbers(itens.Item(0).CnpjCpf).Length > 11 Then
-                        xmlEndereco = xmlDoc.CreateElement("CNPJ")
-                        xmlEndereco.InnerText = configSistema.ExtractNumbers(itens.Item(0).CnpjCpf)
-                        dest.AppendChild(xmlEndereco)
+                        xmlElemento = xmlDoc.CreateElement("CNPJ")
+                        xmlElemento.InnerText = configSistema.ExtractNumbers(itens.Item(0).CnpjCpf)
+                        dest.AppendChild(xmlElemento)
                     End If
                     ' Item number for the nItem attribute, starting at 1.
                     Dim MultiPlicador As Integer = 1
@@ -121,9 +121,9 @@ Partial Public Class CFeSatFiscal
                             Dim prod As XmlElement = xmlDoc.CreateElement("prod")
                             det.AppendChild(prod)
                             'cProd
-                            xmlEndereco = xmlDoc.CreateElement("cProd")
-                            xmlEndereco.InnerText = item.CodigoProdutoRetaguarda
-                            prod.AppendChild(xmlEndereco)
+                            xmlElemento = xmlDoc.CreateElement("cProd")
+                            xmlElemento.InnerText = item.CodigoProdutoRetaguarda
+                            prod.AppendChild(xmlElemento)
                             'cEAN 
                             If GTINInvalido Then
                                 Dim eanEnviar As Boolean = True
@@ -140,53 +140,53 @@ Partial Public Class CFeSatFiscal
                                         eanEnviar = False
                                 End Select
                                 If eanEnviar Then
-                                    xmlEndereco = xmlDoc.CreateElement("cEAN")
-                                    xmlEndereco.InnerText = item.ItemCodigoEAN
-                                    prod.AppendChild(xmlEndereco)
+                                    xmlElemento = xmlDoc.CreateElement("cEAN")
+                                    xmlElemento.InnerText = item.ItemCodigoEAN
+                                    prod.AppendChild(xmlElemento)
                                 End If
                             End If
                             'xProd
-                            xmlEndereco = xmlDoc.CreateElement("xProd")
+                            xmlElemento = xmlDoc.CreateElement("xProd")
                             ' Uses NomeCupomTicket when it is not empty, otherwise NomeProduto.
                             ' The cut to 120 characters happens before trimming and cleaning, so
                             ' the result can be shorter than 120.
-                            xmlEndereco.InnerText = configuracoesPDV.limpaStringTotalAcentosEspacos(Trim(Mid(IIf(produtosBanco.Item(0).NomeCupomTicket <> "", produtosBanco.Item(0).NomeCupomTicket, produtosBanco.Item(0).NomeProduto), 1, 120)))
-                            prod.AppendChild(xmlEndereco)
+                            xmlElemento.InnerText = configuracoesPDV.limpaStringTotalAcentosEspacos(Trim(Mid(IIf(produtosBanco.Item(0).NomeCupomTicket <> "", produtosBanco.Item(0).NomeCupomTicket, produtosBanco.Item(0).NomeProduto), 1, 120)))
+                            prod.AppendChild(xmlElemento)
 
                             'ncm
                             If item.NCM <> "" Then
                                 If IsNumeric(item.NCM) Then
                                     If CDbl(item.NCM) > 0 Then
                                         Dim ncm As Integer = CInt(item.NCM)
-                                        xmlEndereco = xmlDoc.CreateElement("NCM")
-                                        xmlEndereco.InnerText = ncm.ToString("00000000")
-                                        prod.AppendChild(xmlEndereco)
+                                        xmlElemento = xmlDoc.CreateElement("NCM")
+                                        xmlElemento.InnerText = ncm.ToString("00000000")
+                                        prod.AppendChild(xmlElemento)
                                     End If
                                 End If
                             End If
                             'CFOP
-                            xmlEndereco = xmlDoc.CreateElement("CFOP")
-                            xmlEndereco.InnerText = produtosBanco.Item(0).ImpostoCodigoCFOP
-                            prod.AppendChild(xmlEndereco)
+                            xmlElemento = xmlDoc.CreateElement("CFOP")
+                            xmlElemento.InnerText = produtosBanco.Item(0).ImpostoCodigoCFOP
+                            prod.AppendChild(xmlElemento)
                             'uCom
-                            xmlEndereco = xmlDoc.CreateElement("uCom")
-                            xmlEndereco.InnerText = produtosBanco.Item(0).UndProduto
-                            prod.AppendChild(xmlEndereco)
+                            xmlElemento = xmlDoc.CreateElement("uCom")
+                            xmlElemento.InnerText = produtosBanco.Item(0).UndProduto
+                            prod.AppendChild(xmlElemento)
                             'qCom 
-                            xmlEndereco = xmlDoc.CreateElement("qCom")
+                            xmlElemento = xmlDoc.CreateElement("qCom")
                             ' The en-us culture forces a dot as decimal separator whatever the
                             ' machine culture is. A quantity of 1.5 is written "1.5000".
-                            xmlEndereco.InnerText = Convert.ToDecimal(item.ItemQtd).ToString("0.0000", CultureInfo.CreateSpecificCulture("en-us"))
-                            prod.AppendChild(xmlEndereco)
+                            xmlElemento.InnerText = Convert.ToDecimal(item.ItemQtd).ToString("0.0000", CultureInfo.CreateSpecificCulture("en-us"))
+                            prod.AppendChild(xmlElemento)
                             'vUnCom
-                            xmlEndereco = xmlDoc.CreateElement("vUnCom")
-                            xmlEndereco.InnerText = Convert.ToDecimal(item.ItemValor).ToString("0.00", CultureInfo.CreateSpecificCulture("en-us")) 'precisa ser com ponto ou erro na conexão SAT
-                            prod.AppendChild(xmlEndereco)
+                            xmlElemento = xmlDoc.CreateElement("vUnCom")
+                            xmlElemento.InnerText = Convert.ToDecimal(item.ItemValor).ToString("0.00", CultureInfo.CreateSpecificCulture("en-us")) 'precisa ser com ponto ou erro na conexão SAT
+                            prod.AppendChild(xmlElemento)
 
                             'indRegra
-                            xmlEndereco = xmlDoc.CreateElement("indRegra")
-                            xmlEndereco.InnerText = configPDV.SatFiscalRegraCalculoValorBrutoDosProdutos
-                            prod.AppendChild(xmlEndereco)
+                            xmlElemento = xmlDoc.CreateElement("indRegra")
+                            xmlElemento.InnerText = configPDV.SatFiscalRegraCalculoValorBrutoDosProdutos
+                            prod.AppendChild(xmlElemento)
 
                             'imposto
                             Dim imposto As XmlElement = xmlDoc.CreateElement("imposto")
@@ -206,9 +206,9 @@ Partial Public Class CFeSatFiscal
                             vlrRateioIBPTFederal = produtosBanco.Item(0).IBPTFederal * item.TotalItem / 100
                             vlrRateioTotalIBPTFederal += vlrRateioIBPTFederal
 
-                            xmlEndereco = xmlDoc.CreateElement("vItem12741")
-                            xmlEndereco.InnerText = Convert.ToDecimal(vlrRateioIBPTEstadual + vlrRateioIBPTFederal).ToString("0.00", CultureInfo.CreateSpecificCulture("en-us"))
-                            imposto.AppendChild(xmlEndereco)
+                            xmlElemento = xmlDoc.CreateElement("vItem12741")
+                            xmlElemento.InnerText = Convert.ToDecimal(vlrRateioIBPTEstadual + vlrRateioIBPTFederal).ToString("0.00", CultureInfo.CreateSpecificCulture("en-us"))
+                            imposto.AppendChild(xmlElemento)
                             'ICMS
                             Dim ICMS As XmlElement = xmlDoc.CreateElement("ICMS")
                             imposto.AppendChild(ICMS)
@@ -223,29 +223,29 @@ Partial Public Class CFeSatFiscal
                                     Dim ICMSSN102 As XmlElement = xmlDoc.CreateElement("ICMSSN102")
                                     ICMS.AppendChild(ICMSSN102)
                                     'ICMSSN102 Orig
-                                    xmlEndereco = xmlDoc.CreateElement("Orig")
-                                    xmlEndereco.InnerText = produtosBanco.Item(0).ImpostoCodigoOrigem
-                                    ICMSSN102.AppendChild(xmlEndereco)
+                                    xmlElemento = xmlDoc.CreateElement("Orig")
+                                    xmlElemento.InnerText = produtosBanco.Item(0).ImpostoCodigoOrigem
+                                    ICMSSN102.AppendChild(xmlElemento)
                                     'ICMSSN102 CSOSN
-                                    xmlEndereco = xmlDoc.CreateElement("CSOSN")
-                                    xmlEndereco.InnerText = produtosBanco.Item(0).ImpostoCodigoCSOSN
-                                    ICMSSN102.AppendChild(xmlEndereco)
+                                    xmlElemento = xmlDoc.CreateElement("CSOSN")
+                                    xmlElemento.InnerText = produtosBanco.Item(0).ImpostoCodigoCSOSN
+                                    ICMSSN102.AppendChild(xmlElemento)
                                 ElseIf produtosBanco.Item(0).ImpostoCodigoCSOSN = "900" Then
                                     'ICMSSN900
                                     Dim ICMSSN900 As XmlElement = xmlDoc.CreateElement("ICMSSN900")
                                     ICMS.AppendChild(ICMSSN900)
                                     'ICMSSN900 Orig
-                                    xmlEndereco = xmlDoc.CreateElement("Orig")
-                                    xmlEndereco.InnerText = produtosBanco.Item(0).ImpostoCodigoOrigem
-                                    ICMSSN900.AppendChild(xmlEndereco)
+                                    xmlElemento = xmlDoc.CreateElement("Orig")
+                                    xmlElemento.InnerText = produtosBanco.Item(0).ImpostoCodigoOrigem
+                                    ICMSSN900.AppendChild(xmlElemento)
                                     'ICMSSN900 CSOSN
-                                    xmlEndereco = xmlDoc.CreateElement("CSOSN")
-                                    xmlEndereco.InnerText = produtosBanco.Item(0).ImpostoCodigoCSOSN
-                                    ICMSSN900.AppendChild(xmlEndereco)
+                                    xmlElemento = xmlDoc.CreateElement("CSOSN")
+                                    xmlElemento.InnerText = produtosBanco.Item(0).ImpostoCodigoCSOSN
+                                    ICMSSN900.AppendChild(xmlElemento)
                                     'ICMSSN900 pICMS
-                                    xmlEndereco = xmlDoc.CreateElement("pICMS")
-                                    xmlEndereco.InnerText = Convert.ToDecimal(produtosBanco.Item(0).ValorAliquota).ToString("0.00", CultureInfo.CreateSpecificCulture("en-us"))
-                                    ICMSSN900.AppendChild(xmlEndereco)
+                                    xmlElemento = xmlDoc.CreateElement("pICMS")
+                                    xmlElemento.InnerText = Convert.ToDecimal(produtosBanco.Item(0).ValorAliquota).ToString("0.00", CultureInfo.CreateSpecificCulture("en-us"))
+                                    ICMSSN900.AppendChild(xmlElemento)
                                 End If
                             Else
                                 If produtosBanco.Item(0).ImpostoCodigoCST = "00" Or produtosBanco.Item(0).ImpostoCodigoCST = "20" Or produtosBanco.Item(0).ImpostoCodigoCST = "90" Then
@@ -253,29 +253,29 @@ Partial Public Class CFeSatFiscal
                                     Dim ICMS00 As XmlElement = xmlDoc.CreateElement("ICMS00")
                                     ICMS.AppendChild(ICMS00)
                                     'ICMS00 Orig
-                                    xmlEndereco = xmlDoc.CreateElement("Orig")
-                                    xmlEndereco.InnerText = produtosBanco.Item(0).ImpostoCodigoOrigem
-                                    ICMS00.AppendChild(xmlEndereco)
+                                    xmlElemento = xmlDoc.CreateElement("Orig")
+                                    xmlElemento.InnerText = produtosBanco.Item(0).ImpostoCodigoOrigem
+                                    ICMS00.AppendChild(xmlElemento)
                                     'ICMS00 CST
-                                    xmlEndereco = xmlDoc.CreateElement("CST")
-                                    xmlEndereco.InnerText = produtosBanco.Item(0).ImpostoCodigoCST
-                                    ICMS00.AppendChild(xmlEndereco)
+                                    xmlElemento = xmlDoc.CreateElement("CST")
+                                    xmlElemento.InnerText = produtosBanco.Item(0).ImpostoCodigoCST
+                                    ICMS00.AppendChild(xmlElemento)
                                     'ICMS00 pICMS
-                                    xmlEndereco = xmlDoc.CreateElement("pICMS")
-                                    xmlEndereco.InnerText = Convert.ToDecimal(produtosBanco.Item(0).ValorAliquota).ToString("0.00", CultureInfo.CreateSpecificCulture("en-us"))
-                                    ICMS00.AppendChild(xmlEndereco)
+                                    xmlElemento = xmlDoc.CreateElement("pICMS")
+                                    xmlElemento.InnerText = Convert.ToDecimal(produtosBanco.Item(0).ValorAliquota).ToString("0.00", CultureInfo.CreateSpecificCulture("en-us"))
+                                    ICMS00.AppendChild(xmlElemento)
                                 ElseIf produtosBanco.Item(0).ImpostoCodigoCST = "40" Or produtosBanco.Item(0).ImpostoCodigoCST = "41" Or produtosBanco.Item(0).ImpostoCodigoCST = "50" Or produtosBanco.Item(0).ImpostoCodigoCST = "60" Then
                                     'ICMS40
                                     Dim ICMS40 As XmlElement = xmlDoc.CreateElement("ICMS40")
                                     ICMS.AppendChild(ICMS40)
                                     'ICMS40 Orig
-                                    xmlEndereco = xmlDoc.CreateElement("Orig")
-                                    xmlEndereco.InnerText = produtosBanco.Item(0).ImpostoCodigoOrigem
-                                    ICMS40.AppendChild(xmlEndereco)
+                                    xmlElemento = xmlDoc.CreateElement("Orig")
+                                    xmlElemento.InnerText = produtosBanco.Item(0).ImpostoCodigoOrigem
+                                    ICMS40.AppendChild(xmlElemento)
                                     'ICMS40 CST
-                                    xmlEndereco = xmlDoc.CreateElement("CST")
-                                    xmlEndereco.InnerText = produtosBanco.Item(0).ImpostoCodigoCST
-                                    ICMS40.AppendChild(xmlEndereco)
+                                    xmlElemento = xmlDoc.CreateElement("CST")
+                                    xmlElemento.InnerText = produtosBanco.Item(0).ImpostoCodigoCST
+                                    ICMS40.AppendChild(xmlElemento)
                                 End If
                             End If
 
@@ -288,9 +288,9 @@ Partial Public Class CFeSatFiscal
                                 Dim PISSN As XmlElement = xmlDoc.CreateElement("PISSN")
                                 PIS.AppendChild(PISSN)
                                 'PISSN CST
-                                xmlEndereco = xmlDoc.CreateElement("CST")
-                                xmlEndereco.InnerText = "49"
-                                PISSN.AppendChild(xmlEndereco)
+                                xmlElemento = xmlDoc.CreateElement("CST")
+                                xmlElemento.InnerText = "49"
+                                PISSN.AppendChild(xmlElemento)
                                 'COFINS
                                 Dim COFINS As XmlElement = xmlDoc.CreateElement("COFINS")
                                 imposto.AppendChild(COFINS)
@@ -298,17 +298,17 @@ Partial Public Class CFeSatFiscal
                                 Dim COFINSSN As XmlElement = xmlDoc.CreateElement("COFINSSN")
                                 COFINS.AppendChild(COFINSSN)
                                 'COFINSSN CST
-                                xmlEndereco = xmlDoc.CreateElement("CST")
-                                xmlEndereco.InnerText = "49"
-                                COFINSSN.AppendChild(xmlEndereco)
+                                xmlElemento = xmlDoc.CreateElement("CST")
+                                xmlElemento.InnerText = "49"
+                                COFINSSN.AppendChild(xmlElemento)
                             ElseIf configPDV.SatFiscalEmpresaOptantePeloSimples = 1 And configPDV.AtivaPIS_COFINS_SimplesNacional = "1" Then
                                 ' The PIS/COFINS base is quantity times unit price, not TotalItem
                                 ' as used for IBPT. For example, 3 × 4.99 gives vBC "14.97". It is
                                 ' computed as Double and converted to Decimal for formatting.
-                                Dim PertenceV As Double
-                                PertenceV = (item.ItemQtd) * (item.ItemValor)
-                                Dim PertenceV2 As Double
-                                PertenceV2 = (item.ItemQtd) * (item.ItemValor)
+                                Dim baseCalculoPIS As Double
+                                baseCalculoPIS = (item.ItemQtd) * (item.ItemValor)
+                                Dim baseCalculoCOFINS As Double
+                                baseCalculoCOFINS = (item.ItemQtd) * (item.ItemValor)
 
                                 'PIS
                                 If produtosBanco.Item(0).ImpostoCodigoPIS = "49" Then
@@ -317,9 +317,9 @@ Partial Public Class CFeSatFiscal
                                     Dim PISSN As XmlElement = xmlDoc.CreateElement("PISSN")
                                     PIS.AppendChild(PISSN)
                                     'PISSN CST
-                                    xmlEndereco = xmlDoc.CreateElement("CST")
-                                    xmlEndereco.InnerText = produtosBanco.Item(0).ImpostoCodigoPIS
-                                    PISSN.AppendChild(xmlEndereco)
+                                    xmlElemento = xmlDoc.CreateElement("CST")
+                                    xmlElemento.InnerText = produtosBanco.Item(0).ImpostoCodigoPIS
+                                    PISSN.AppendChild(xmlElemento)
                                 ElseIf produtosBanco.Item(0).ImpostoCodigoPIS = "01" Or produtosBanco.Item(0).ImpostoCodigoPIS = "02" Or produtosBanco.Item(0).ImpostoCodigoPIS = "05" Then
                                     Dim PIS As XmlElement = xmlDoc.CreateElement("PIS")
                                     imposto.AppendChild(PIS)
@@ -327,29 +327,29 @@ Partial Public Class CFeSatFiscal
                                     Dim PISAliq As XmlElement = xmlDoc.CreateElement("PISAliq")
                                     PIS.AppendChild(PISAliq)
                                     'PISAliq CST
-                                    xmlEndereco = xmlDoc.CreateElement("CST")
-                                    xmlEndereco.InnerText = produtosBanco.Item(0).ImpostoCodigoPIS
-                                    PISAliq.AppendChild(xmlEndereco)
+                                    xmlElemento = xmlDoc.CreateElement("CST")
+                                    xmlElemento.InnerText = produtosBanco.Item(0).ImpostoCodigoPIS
+                                    PISAliq.AppendChild(xmlElemento)
                                     'PISAliq vBC
-                                    xmlEndereco = xmlDoc.CreateElement("vBC")
-                                    xmlEndereco.InnerText = Convert.ToDecimal(PertenceV).ToString("0.00", CultureInfo.CreateSpecificCulture("en-us"))
-                                    PISAliq.AppendChild(xmlEndereco)
+                                    xmlElemento = xmlDoc.CreateElement("vBC")
+                                    xmlElemento.InnerText = Convert.ToDecimal(baseCalculoPIS).ToString("0.00", CultureInfo.CreateSpecificCulture("en-us"))
+                                    PISAliq.AppendChild(xmlElemento)
                                     'PISAliq pPIS
-                                    xmlEndereco = xmlDoc.CreateElement("pPIS")
+                                    xmlElemento = xmlDoc.CreateElement("pPIS")
                                     ' The stored rate is a percentage written as a fraction with
                                     ' four decimals: AliquotaPIS 1.65 becomes "0.0165", and 0.65
                                     ' becomes "0.0065".
-                                    xmlEndereco.InnerText = Convert.ToDecimal(produtosBanco.Item(0).AliquotaPIS / 100).ToString("0.0000", CultureInfo.CreateSpecificCulture("en-us"))
-                                    PISAliq.AppendChild(xmlEndereco)
+                                    xmlElemento.InnerText = Convert.ToDecimal(produtosBanco.Item(0).AliquotaPIS / 100).ToString("0.0000", CultureInfo.CreateSpecificCulture("en-us"))
+                                    PISAliq.AppendChild(xmlElemento)
                                 ElseIf produtosBanco.Item(0).ImpostoCodigoPIS = "04" Then
                                     Dim PIS As XmlElement = xmlDoc.CreateElement("PIS")
                                     imposto.AppendChild(PIS)
                                     Dim PISNT As XmlElement = xmlDoc.CreateElement("PISNT")
                                     PIS.AppendChild(PISNT)
                                     'PISNT CST
-                                    xmlEndereco = xmlDoc.CreateElement("CST")
-                                    xmlEndereco.InnerText = produtosBanco.Item(0).ImpostoCodigoPIS
-                                    PISNT.AppendChild(xmlEndereco)
+                                    xmlElemento = xmlDoc.CreateElement("CST")
+                                    xmlElemento.InnerText = produtosBanco.Item(0).ImpostoCodigoPIS
+                                    PISNT.AppendChild(xmlElemento)
                                 End If
 
 
@@ -360,9 +360,9 @@ Partial Public Class CFeSatFiscal
                                     Dim COFINSSN As XmlElement = xmlDoc.CreateElement("COFINSSN")
                                     COFINS.AppendChild(COFINSSN)
                                     'COFINSSN CST
-                                    xmlEndereco = xmlDoc.CreateElement("CST")
-                                    xmlEndereco.InnerText = produtosBanco.Item(0).ImpostoCodigoCOFINS
-                                    COFINSSN.AppendChild(xmlEndereco)
+                                    xmlElemento = xmlDoc.CreateElement("CST")
+                                    xmlElemento.InnerText = produtosBanco.Item(0).ImpostoCodigoCOFINS
+                                    COFINSSN.AppendChild(xmlElemento)
                                 ElseIf produtosBanco.Item(0).ImpostoCodigoCOFINS = "01" Or produtosBanco.Item(0).ImpostoCodigoCOFINS = "02" Or produtosBanco.Item(0).ImpostoCodigoCOFINS = "05" Then
                                     Dim COFINS As XmlElement = xmlDoc.CreateElement("COFINS")
                                     imposto.AppendChild(COFINS)
@@ -370,33 +370,33 @@ Partial Public Class CFeSatFiscal
                                     Dim COFINSAliq As XmlElement = xmlDoc.CreateElement("COFINSAliq")
                                     COFINS.AppendChild(COFINSAliq)
                                     'COFINSAliq CST
-                                    xmlEndereco = xmlDoc.CreateElement("CST")
-                                    xmlEndereco.InnerText = produtosBanco.Item(0).ImpostoCodigoCOFINS
-                                    COFINSAliq.AppendChild(xmlEndereco)
+                                    xmlElemento = xmlDoc.CreateElement("CST")
+                                    xmlElemento.InnerText = produtosBanco.Item(0).ImpostoCodigoCOFINS
+                                    COFINSAliq.AppendChild(xmlElemento)
                                     'COFINSAliq vBC
-                                    xmlEndereco = xmlDoc.CreateElement("vBC")
-                                    xmlEndereco.InnerText = Convert.ToDecimal(PertenceV2).ToString("0.00", CultureInfo.CreateSpecificCulture("en-us"))
-                                    COFINSAliq.AppendChild(xmlEndereco)
+                                    xmlElemento = xmlDoc.CreateElement("vBC")
+                                    xmlElemento.InnerText = Convert.ToDecimal(baseCalculoCOFINS).ToString("0.00", CultureInfo.CreateSpecificCulture("en-us"))
+                                    COFINSAliq.AppendChild(xmlElemento)
                                     'COFINSAliq pCOFINS
-                                    xmlEndereco = xmlDoc.CreateElement("pCOFINS")
+                                    xmlElemento = xmlDoc.CreateElement("pCOFINS")
                                     ' AliquotaCOFINS 7.6 is written "0.0760".
-                                    xmlEndereco.InnerText = Convert.ToDecimal(produtosBanco.Item(0).AliquotaCOFINS / 100).ToString("0.0000", CultureInfo.CreateSpecificCulture("en-us"))
-                                    COFINSAliq.AppendChild(xmlEndereco)
+                                    xmlElemento.InnerText = Convert.ToDecimal(produtosBanco.Item(0).AliquotaCOFINS / 100).ToString("0.0000", CultureInfo.CreateSpecificCulture("en-us"))
+                                    COFINSAliq.AppendChild(xmlElemento)
                                 ElseIf produtosBanco.Item(0).ImpostoCodigoCOFINS = "04" Then
                                     Dim COFINS As XmlElement = xmlDoc.CreateElement("COFINS")
                                     imposto.AppendChild(COFINS)
                                     Dim COFINSNT As XmlElement = xmlDoc.CreateElement("COFINSNT")
                                     COFINS.AppendChild(COFINSNT)
                                     'COFINSNT CST
-                                    xmlEndereco = xmlDoc.CreateElement("CST")
-                                    xmlEndereco.InnerText = produtosBanco.Item(0).ImpostoCodigoCOFINS
-                                    COFINSNT.AppendChild(xmlEndereco)
+                                    xmlElemento = xmlDoc.CreateElement("CST")
+                                    xmlElemento.InnerText = produtosBanco.Item(0).ImpostoCodigoCOFINS
+                                    COFINSNT.AppendChild(xmlElemento)
                                 End If
 
 
                             Else
-                                Dim PertenceV As Double
-                                PertenceV = (item.ItemQtd) * (item.ItemValor)
+                                Dim baseCalculoPIS As Double
+                                baseCalculoPIS = (item.ItemQtd) * (item.ItemValor)
                                 'PIS
                                 Dim PIS As XmlElement = xmlDoc.CreateElement("PIS")
                                 imposto.AppendChild(PIS)
@@ -404,53 +404,53 @@ Partial Public Class CFeSatFiscal
                                     'PIS AliquotaEspecifica
                                     Dim PISAliq As XmlElement = xmlDoc.CreateElement("PISAliq")
                                     'PISAliq CST
-                                    xmlEndereco = xmlDoc.CreateElement("CST")
-                                    xmlEndereco.InnerText = produtosBanco.Item(0).ImpostoCodigoPIS
-                                    PISAliq.AppendChild(xmlEndereco)
+                                    xmlElemento = xmlDoc.CreateElement("CST")
+                                    xmlElemento.InnerText = produtosBanco.Item(0).ImpostoCodigoPIS
+                                    PISAliq.AppendChild(xmlElemento)
                                     'PISAliq vBC
-                                    xmlEndereco = xmlDoc.CreateElement("vBC")
-                                    xmlEndereco.InnerText = Convert.ToDecimal(PertenceV).ToString("0.00", CultureInfo.CreateSpecificCulture("en-us"))
-                                    PISAliq.AppendChild(xmlEndereco)
+                                    xmlElemento = xmlDoc.CreateElement("vBC")
+                                    xmlElemento.InnerText = Convert.ToDecimal(baseCalculoPIS).ToString("0.00", CultureInfo.CreateSpecificCulture("en-us"))
+                                    PISAliq.AppendChild(xmlElemento)
                                     'PISAliq pPIS
-                                    xmlEndereco = xmlDoc.CreateElement("pPIS")
-                                    xmlEndereco.InnerText = Convert.ToDecimal(produtosBanco.Item(0).AliquotaPIS / 100).ToString("0.0000", CultureInfo.CreateSpecificCulture("en-us"))
-                                    PISAliq.AppendChild(xmlEndereco)
+                                    xmlElemento = xmlDoc.CreateElement("pPIS")
+                                    xmlElemento.InnerText = Convert.ToDecimal(produtosBanco.Item(0).AliquotaPIS / 100).ToString("0.0000", CultureInfo.CreateSpecificCulture("en-us"))
+                                    PISAliq.AppendChild(xmlElemento)
                                     PIS.AppendChild(PISAliq)
                                 ElseIf produtosBanco.Item(0).ImpostoCodigoPIS = "03" Then
                                     ' PISQtde carries only the CST, with no base or rate.
                                     Dim PISQtde As XmlElement = xmlDoc.CreateElement("PISQtde")
                                     'PISQtde CST
-                                    xmlEndereco = xmlDoc.CreateElement("CST")
-                                    xmlEndereco.InnerText = produtosBanco.Item(0).ImpostoCodigoPIS
-                                    PISQtde.AppendChild(xmlEndereco)
+                                    xmlElemento = xmlDoc.CreateElement("CST")
+                                    xmlElemento.InnerText = produtosBanco.Item(0).ImpostoCodigoPIS
+                                    PISQtde.AppendChild(xmlElemento)
                                     PIS.AppendChild(PISQtde)
 
                                 ElseIf produtosBanco.Item(0).ImpostoCodigoPIS = "04" Or produtosBanco.Item(0).ImpostoCodigoPIS = "06" Or produtosBanco.Item(0).ImpostoCodigoPIS = "07" Or produtosBanco.Item(0).ImpostoCodigoPIS = "08" Or produtosBanco.Item(0).ImpostoCodigoPIS = "09" Then
                                     Dim PISNT As XmlElement = xmlDoc.CreateElement("PISNT")
                                     'PISNT Cst
-                                    xmlEndereco = xmlDoc.CreateElement("CST")
-                                    xmlEndereco.InnerText = produtosBanco.Item(0).ImpostoCodigoPIS
-                                    PISNT.AppendChild(xmlEndereco)
+                                    xmlElemento = xmlDoc.CreateElement("CST")
+                                    xmlElemento.InnerText = produtosBanco.Item(0).ImpostoCodigoPIS
+                                    PISNT.AppendChild(xmlElemento)
                                     PIS.AppendChild(PISNT)
                                 ElseIf produtosBanco.Item(0).ImpostoCodigoPIS = "99" Then
                                     Dim PISOutr As XmlElement = xmlDoc.CreateElement("PISOutr")
                                     'PISOutr CST
-                                    xmlEndereco = xmlDoc.CreateElement("CST")
-                                    xmlEndereco.InnerText = produtosBanco.Item(0).ImpostoCodigoPIS
-                                    PISOutr.AppendChild(xmlEndereco)
+                                    xmlElemento = xmlDoc.CreateElement("CST")
+                                    xmlElemento.InnerText = produtosBanco.Item(0).ImpostoCodigoPIS
+                                    PISOutr.AppendChild(xmlElemento)
                                     'PISOutr vBC
-                                    xmlEndereco = xmlDoc.CreateElement("vBC")
-                                    xmlEndereco.InnerText = Convert.ToDecimal(PertenceV).ToString("0.00", CultureInfo.CreateSpecificCulture("en-us"))
-                                    PISOutr.AppendChild(xmlEndereco)
+                                    xmlElemento = xmlDoc.CreateElement("vBC")
+                                    xmlElemento.InnerText = Convert.ToDecimal(baseCalculoPIS).ToString("0.00", CultureInfo.CreateSpecificCulture("en-us"))
+                                    PISOutr.AppendChild(xmlElemento)
                                     'PISOutr pPIS
-                                    xmlEndereco = xmlDoc.CreateElement("pPIS")
-                                    xmlEndereco.InnerText = Convert.ToDecimal(produtosBanco.Item(0).AliquotaPIS / 100).ToString("0.0000", CultureInfo.CreateSpecificCulture("en-us"))
-                                    PISOutr.AppendChild(xmlEndereco)
+                                    xmlElemento = xmlDoc.CreateElement("pPIS")
+                                    xmlElemento.InnerText = Convert.ToDecimal(produtosBanco.Item(0).AliquotaPIS / 100).ToString("0.0000", CultureInfo.CreateSpecificCulture("en-us"))
+                                    PISOutr.AppendChild(xmlElemento)
                                     PIS.AppendChild(PISOutr)
                                 End If
 
-                                Dim PertenceV2 As Double
-                                PertenceV2 = (item.ItemQtd) * (item.ItemValor)
+                                Dim baseCalculoCOFINS As Double
+                                baseCalculoCOFINS = (item.ItemQtd) * (item.ItemValor)
                                 'COFINS
                                 Dim COFINS As XmlElement = xmlDoc.CreateElement("COFINS")
                                 imposto.AppendChild(COFINS)
@@ -458,46 +458,46 @@ Partial Public Class CFeSatFiscal
                                     'COFINS AliquotaEspecifica
                                     Dim COFINSAliq As XmlElement = xmlDoc.CreateElement("COFINSAliq")
                                     'COFINSAliq CST
-                                    xmlEndereco = xmlDoc.CreateElement("CST")
-                                    xmlEndereco.InnerText = produtosBanco.Item(0).ImpostoCodigoCOFINS
-                                    COFINSAliq.AppendChild(xmlEndereco)
+                                    xmlElemento = xmlDoc.CreateElement("CST")
+                                    xmlElemento.InnerText = produtosBanco.Item(0).ImpostoCodigoCOFINS
+                                    COFINSAliq.AppendChild(xmlElemento)
                                     'COFINSAliq vBC
-                                    xmlEndereco = xmlDoc.CreateElement("vBC")
-                                    xmlEndereco.InnerText = Convert.ToDecimal(PertenceV2).ToString("0.00", CultureInfo.CreateSpecificCulture("en-us"))
-                                    COFINSAliq.AppendChild(xmlEndereco)
+                                    xmlElemento = xmlDoc.CreateElement("vBC")
+                                    xmlElemento.InnerText = Convert.ToDecimal(baseCalculoCOFINS).ToString("0.00", CultureInfo.CreateSpecificCulture("en-us"))
+                                    COFINSAliq.AppendChild(xmlElemento)
                                     'COFINSAliq pCOFINS
-                                    xmlEndereco = xmlDoc.CreateElement("pCOFINS")
-                                    xmlEndereco.InnerText = Convert.ToDecimal(produtosBanco.Item(0).AliquotaCOFINS / 100).ToString("0.0000", CultureInfo.CreateSpecificCulture("en-us"))
-                                    COFINSAliq.AppendChild(xmlEndereco)
+                                    xmlElemento = xmlDoc.CreateElement("pCOFINS")
+                                    xmlElemento.InnerText = Convert.ToDecimal(produtosBanco.Item(0).AliquotaCOFINS / 100).ToString("0.0000", CultureInfo.CreateSpecificCulture("en-us"))
+                                    COFINSAliq.AppendChild(xmlElemento)
                                     COFINS.AppendChild(COFINSAliq)
                                 ElseIf produtosBanco.Item(0).ImpostoCodigoCOFINS = "03" Then
                                     Dim COFINSQtde As XmlElement = xmlDoc.CreateElement("COFINSQtde")
                                     'COFINSQtde CST
-                                    xmlEndereco = xmlDoc.CreateElement("CST")
-                                    xmlEndereco.InnerText = produtosBanco.Item(0).ImpostoCodigoCOFINS
-                                    COFINSQtde.AppendChild(xmlEndereco)
+                                    xmlElemento = xmlDoc.CreateElement("CST")
+                                    xmlElemento.InnerText = produtosBanco.Item(0).ImpostoCodigoCOFINS
+                                    COFINSQtde.AppendChild(xmlElemento)
                                     COFINS.AppendChild(COFINSQtde)
                                 ElseIf produtosBanco.Item(0).ImpostoCodigoCOFINS = "04" Or produtosBanco.Item(0).ImpostoCodigoCOFINS = "06" Or produtosBanco.Item(0).ImpostoCodigoCOFINS = "07" Or produtosBanco.Item(0).ImpostoCodigoCOFINS = "08" Or produtosBanco.Item(0).ImpostoCodigoCOFINS = "09" Then
                                     Dim COFINSNT As XmlElement = xmlDoc.CreateElement("COFINSNT")
                                     'COFINSNT CST
-                                    xmlEndereco = xmlDoc.CreateElement("CST")
-                                    xmlEndereco.InnerText = produtosBanco.Item(0).ImpostoCodigoCOFINS
-                                    COFINSNT.AppendChild(xmlEndereco)
+                                    xmlElemento = xmlDoc.CreateElement("CST")
+                                    xmlElemento.InnerText = produtosBanco.Item(0).ImpostoCodigoCOFINS
+                                    COFINSNT.AppendChild(xmlElemento)
                                     COFINS.AppendChild(COFINSNT)
                                 ElseIf produtosBanco.Item(0).ImpostoCodigoCOFINS = "99" Then
                                     Dim COFINSOutr As XmlElement = xmlDoc.CreateElement("COFINSOutr")
                                     'COFINSOutr CST
-                                    xmlEndereco = xmlDoc.CreateElement("CST")
-                                    xmlEndereco.InnerText = produtosBanco.Item(0).ImpostoCodigoCOFINS
-                                    COFINSOutr.AppendChild(xmlEndereco)
+                                    xmlElemento = xmlDoc.CreateElement("CST")
+                                    xmlElemento.InnerText = produtosBanco.Item(0).ImpostoCodigoCOFINS
+                                    COFINSOutr.AppendChild(xmlElemento)
                                     'COFINSOutr vBC
-                                    xmlEndereco = xmlDoc.CreateElement("vBC")
-                                    xmlEndereco.InnerText = Convert.ToDecimal(PertenceV2).ToString("0.00", CultureInfo.CreateSpecificCulture("en-us"))
-                                    COFINSOutr.AppendChild(xmlEndereco)
+                                    xmlElemento = xmlDoc.CreateElement("vBC")
+                                    xmlElemento.InnerText = Convert.ToDecimal(baseCalculoCOFINS).ToString("0.00", CultureInfo.CreateSpecificCulture("en-us"))
+                                    COFINSOutr.AppendChild(xmlElemento)
                                     'COFINSOutr pCOFINS
-                                    xmlEndereco = xmlDoc.CreateElement("pCOFINS")
-                                    xmlEndereco.InnerText = Convert.ToDecimal(produtosBanco.Item(0).AliquotaCOFINS / 100).ToString("0.0000", CultureInfo.CreateSpecificCulture("en-us"))
-                                    COFINSOutr.AppendChild(xmlEndereco)
+                                    xmlElemento = xmlDoc.CreateElement("pCOFINS")
+                                    xmlElemento.InnerText = Convert.ToDecimal(produtosBanco.Item(0).AliquotaCOFINS / 100).ToString("0.0000", CultureInfo.CreateSpecificCulture("en-us"))
+                                    COFINSOutr.AppendChild(xmlElemento)
                                     COFINS.AppendChild(COFINSOutr)
                                 End If
                             End If
@@ -517,17 +517,17 @@ Partial Public Class CFeSatFiscal
                             Dim DescAcrEntr As XmlElement = xmlDoc.CreateElement("DescAcrEntr")
                             total.AppendChild(DescAcrEntr)
                             'vDescSubtot
-                            xmlEndereco = xmlDoc.CreateElement("vDescSubtot")
-                            xmlEndereco.InnerText = Convert.ToDecimal(finalizadores.Item(0).Desconto).ToString("0.00", CultureInfo.CreateSpecificCulture("en-us"))
-                            DescAcrEntr.AppendChild(xmlEndereco)
+                            xmlElemento = xmlDoc.CreateElement("vDescSubtot")
+                            xmlElemento.InnerText = Convert.ToDecimal(finalizadores.Item(0).Desconto).ToString("0.00", CultureInfo.CreateSpecificCulture("en-us"))
+                            DescAcrEntr.AppendChild(xmlElemento)
                         End If
                     End If
                     'vCFeLei12741
-                    xmlEndereco = xmlDoc.CreateElement("vCFeLei12741")
+                    xmlElemento = xmlDoc.CreateElement("vCFeLei12741")
                     ' This is the sum of the unrounded per-item shares, rounded once to two
                     ' decimals.
-                    xmlEndereco.InnerText = Convert.ToDecimal(vlrRateioTotalIBPTFederal + vlrRateioTotalIBPTEstadual).ToString("0.00", CultureInfo.CreateSpecificCulture("en-us"))
-                    total.AppendChild(xmlEndereco)
+                    xmlElemento.InnerText = Convert.ToDecimal(vlrRateioTotalIBPTFederal + vlrRateioTotalIBPTEstadual).ToString("0.00", CultureInfo.CreateSpecificCulture("en-us"))
+                    total.AppendChild(xmlElemento)
 
                     'pgto
                     Dim pgto As XmlElement = xmlDoc.CreateElement("pgto")
@@ -538,95 +538,95 @@ Partial Public Class CFeSatFiscal
                         'MP cMP
                         Select Case pagamento.NomeFormaPagamento
                             Case "DINHEIRO"
-                                xmlEndereco = xmlDoc.CreateElement("cMP")
-                                xmlEndereco.InnerText = "01"
-                                MP.AppendChild(xmlEndereco)
+                                xmlElemento = xmlDoc.CreateElement("cMP")
+                                xmlElemento.InnerText = "01"
+                                MP.AppendChild(xmlElemento)
                             Case "CARTAO CREDITO"
-                                xmlEndereco = xmlDoc.CreateElement("cMP")
-                                xmlEndereco.InnerText = "03"
-                                MP.AppendChild(xmlEndereco)
+                                xmlElemento = xmlDoc.CreateElement("cMP")
+                                xmlElemento.InnerText = "03"
+                                MP.AppendChild(xmlElemento)
                             Case "CARTAO DEBITO"
-                                xmlEndereco = xmlDoc.CreateElement("cMP")
-                                xmlEndereco.InnerText = "04"
-                                MP.AppendChild(xmlEndereco)
+                                xmlElemento = xmlDoc.CreateElement("cMP")
+                                xmlElemento.InnerText = "04"
+                                MP.AppendChild(xmlElemento)
                             Case "FIDELIDADE"
-                                xmlEndereco = xmlDoc.CreateElement("cMP")
-                                xmlEndereco.InnerText = "05"
-                                MP.AppendChild(xmlEndereco)
+                                xmlElemento = xmlDoc.CreateElement("cMP")
+                                xmlElemento.InnerText = "05"
+                                MP.AppendChild(xmlElemento)
                             Case "PIX"
-                                xmlEndereco = xmlDoc.CreateElement("cMP")
-                                xmlEndereco.InnerText = "99"
-                                MP.AppendChild(xmlEndereco)
+                                xmlElemento = xmlDoc.CreateElement("cMP")
+                                xmlElemento.InnerText = "99"
+                                MP.AppendChild(xmlElemento)
                             Case Else
                                 ' A name that contains "CARTAO" but neither "CREDITO" nor "DEBITO"
                                 ' gets "99", as does any other unmatched name.
                                 If pagamento.NomeFormaPagamento.IndexOf("CARTAO") >= 0 Then
                                     If pagamento.NomeFormaPagamento.IndexOf("CREDITO") >= 0 Then
-                                        xmlEndereco = xmlDoc.CreateElement("cMP")
-                                        xmlEndereco.InnerText = "03"
-                                        MP.AppendChild(xmlEndereco)
+                                        xmlElemento = xmlDoc.CreateElement("cMP")
+                                        xmlElemento.InnerText = "03"
+                                        MP.AppendChild(xmlElemento)
                                     ElseIf pagamento.NomeFormaPagamento.IndexOf("DEBITO") >= 0 Then
-                                        xmlEndereco = xmlDoc.CreateElement("cMP")
-                                        xmlEndereco.InnerText = "04"
-                                        MP.AppendChild(xmlEndereco)
+                                        xmlElemento = xmlDoc.CreateElement("cMP")
+                                        xmlElemento.InnerText = "04"
+                                        MP.AppendChild(xmlElemento)
                                     Else
-                                        xmlEndereco = xmlDoc.CreateElement("cMP")
-                                        xmlEndereco.InnerText = "99"
-                                        MP.AppendChild(xmlEndereco)
+                                        xmlElemento = xmlDoc.CreateElement("cMP")
+                                        xmlElemento.InnerText = "99"
+                                        MP.AppendChild(xmlElemento)
                                     End If
                                 Else
-                                    xmlEndereco = xmlDoc.CreateElement("cMP")
-                                    xmlEndereco.InnerText = "99"
-                                    MP.AppendChild(xmlEndereco)
+                                    xmlElemento = xmlDoc.CreateElement("cMP")
+                                    xmlElemento.InnerText = "99"
+                                    MP.AppendChild(xmlElemento)
                                 End If
                         End Select
                         'MP vMP
-                        xmlEndereco = xmlDoc.CreateElement("vMP")
-                        xmlEndereco.InnerText = Convert.ToDecimal(pagamento.ValorPago).ToString("0.00", CultureInfo.CreateSpecificCulture("en-us"))
-                        MP.AppendChild(xmlEndereco)
+                        xmlElemento = xmlDoc.CreateElement("vMP")
+                        xmlElemento.InnerText = Convert.ToDecimal(pagamento.ValorPago).ToString("0.00", CultureInfo.CreateSpecificCulture("en-us"))
+                        MP.AppendChild(xmlElemento)
 
                         'cAdmc apenas para cartão
                         Select Case pagamento.CodigoBandeiraCartao
                             Case "1" 'visa[\cAdmc]               
-                                xmlEndereco = xmlDoc.CreateElement("cAdmC")
-                                xmlEndereco.InnerText = "012" 'visa
-                                MP.AppendChild(xmlEndereco)
+                                xmlElemento = xmlDoc.CreateElement("cAdmC")
+                                xmlElemento.InnerText = "012" 'visa
+                                MP.AppendChild(xmlElemento)
                             Case "2" 'maestro[\cAdmc]
-                                xmlEndereco = xmlDoc.CreateElement("cAdmC")
-                                xmlEndereco.InnerText = "025" 'maestro
-                                MP.AppendChild(xmlEndereco)
+                                xmlElemento = xmlDoc.CreateElement("cAdmC")
+                                xmlElemento.InnerText = "025" 'maestro
+                                MP.AppendChild(xmlElemento)
                             Case "3" 'master[\cAdmc]
-                                xmlEndereco = xmlDoc.CreateElement("cAdmC")
-                                xmlEndereco.InnerText = "025" 'master
-                                MP.AppendChild(xmlEndereco)
+                                xmlElemento = xmlDoc.CreateElement("cAdmC")
+                                xmlElemento.InnerText = "025" 'master
+                                MP.AppendChild(xmlElemento)
                             Case "4" 'american[\cAdmc]
-                                xmlEndereco = xmlDoc.CreateElement("cAdmC")
-                                xmlEndereco.InnerText = "003" 'amex
-                                MP.AppendChild(xmlEndereco)
+                                xmlElemento = xmlDoc.CreateElement("cAdmC")
+                                xmlElemento.InnerText = "003" 'amex
+                                MP.AppendChild(xmlElemento)
                             Case "5" 'elo[\cAdmc]
-                                xmlEndereco = xmlDoc.CreateElement("cAdmC")
-                                xmlEndereco.InnerText = "012" 'VISA
-                                MP.AppendChild(xmlEndereco)
+                                xmlElemento = xmlDoc.CreateElement("cAdmC")
+                                xmlElemento.InnerText = "012" 'VISA
+                                MP.AppendChild(xmlElemento)
                             Case "6" 'hipercard[\cAdmc]
-                                xmlEndereco = xmlDoc.CreateElement("cAdmC")
-                                xmlEndereco.InnerText = "019" 'diners
-                                MP.AppendChild(xmlEndereco)
+                                xmlElemento = xmlDoc.CreateElement("cAdmC")
+                                xmlElemento.InnerText = "019" 'diners
+                                MP.AppendChild(xmlElemento)
                             Case "7" 'redeshop[\cAdmc]
-                                xmlEndereco = xmlDoc.CreateElement("cAdmC")
-                                xmlEndereco.InnerText = "030" 'losango
-                                MP.AppendChild(xmlEndereco)
+                                xmlElemento = xmlDoc.CreateElement("cAdmC")
+                                xmlElemento.InnerText = "030" 'losango
+                                MP.AppendChild(xmlElemento)
                             Case "9" 'cabal[\cAdmc]
-                                xmlEndereco = xmlDoc.CreateElement("cAdmC")
-                                xmlEndereco.InnerText = "011" 'Cabal
-                                MP.AppendChild(xmlEndereco)
+                                xmlElemento = xmlDoc.CreateElement("cAdmC")
+                                xmlElemento.InnerText = "011" 'Cabal
+                                MP.AppendChild(xmlElemento)
                             Case "10" 'banescard[\cAdmc]
-                                xmlEndereco = xmlDoc.CreateElement("cAdmC")
-                                xmlEndereco.InnerText = "999" 'outras[\cAdmc]
-                                MP.AppendChild(xmlEndereco)
+                                xmlElemento = xmlDoc.CreateElement("cAdmC")
+                                xmlElemento.InnerText = "999" 'outras[\cAdmc]
+                                MP.AppendChild(xmlElemento)
                             Case "11" 'sorocred[\cAdmc]
-                                xmlEndereco = xmlDoc.CreateElement("cAdmC")
-                                xmlEndereco.InnerText = "999" 'outras[\cAdmc]
-                                MP.AppendChild(xmlEndereco)
+                                xmlElemento = xmlDoc.CreateElement("cAdmC")
+                                xmlElemento.InnerText = "999" 'outras[\cAdmc]
+                                MP.AppendChild(xmlElemento)
                         End Select
                     Next
                     'infAdic

@@ -481,8 +481,8 @@ Partial Public Class CFeSatFiscal
 
         'carrega dados de entrega
         If idCliente > 0 Then
-            Dim dbClientesEntrgea As BancoDadosClientesEntrega = New BancoDadosClientesEntrega
-            Dim clienteEntrega As List(Of ClienteEntrega) = dbClientesEntrgea.listaClienteEntrega(idCliente, "", "")
+            Dim dbClientesEntrega As BancoDadosClientesEntrega = New BancoDadosClientesEntrega
+            Dim clienteEntrega As List(Of ClienteEntrega) = dbClientesEntrega.listaClienteEntrega(idCliente, "", "")
             ' The delivery block is added only when exactly one delivery record exists.
             If clienteEntrega.Count = 1 Then
                 Dim objcupomNaoFiscalImpressoraGenerica As New cupomNaoFiscalImpressoraGenerica

@@ -511,14 +511,14 @@ Public Class cupomNaoFiscalImpressoraGenerica
             retorno += vbCrLf
             ' dataPagamento must parse as a date. Otherwise FormatDateTime throws and the Catch
             ' turns the whole ticket into an empty string.
-            Dim dataCompleia As String = FormatDateTime(dataPagamento, DateFormat.ShortDate) & " " & FormatDateTime(dataPagamento, DateFormat.ShortTime)
+            Dim dataCompleta As String = FormatDateTime(dataPagamento, DateFormat.ShortDate) & " " & FormatDateTime(dataPagamento, DateFormat.ShortTime)
             Dim principal = CType(Application.OpenForms().Item("principal"), principal)
             If Trim(principal.cpfOUcnpj) <> "" Then
                 ' Alignment widths in String.Format are minimums and never cut text, so a long
                 ' value pushes the rest of the line right.
-                retorno += "DATADOC-" & String.Format("{0,-5} {1,-5} {2,5}", dataCompleia, "CPF/CNPJ:", principal.cpfOUcnpj)
+                retorno += "DATADOC-" & String.Format("{0,-5} {1,-5} {2,5}", dataCompleta, "CPF/CNPJ:", principal.cpfOUcnpj)
             Else
-                retorno += dataCompleia
+                retorno += dataCompleta
             End If
             retorno += vbCrLf
             retorno += "-----------------------------------------"

@@ -330,9 +330,9 @@ Public Class frm_encomenda_buscar_para_entrega
                 If textNumeroEncomenda.Text > 0 Then
                     Dim principal As principal = Application.OpenForms("principal")
                     Dim wsEncomenda As New frente_caixa.ServiceReferenceEncomenda.encomendaSoapClient
-                    Dim cupomEncomenedaSegVia As String = wsEncomenda.imprimiSegundaViaEncomenda(principal.configPDV.IdOrganizacao, textNumeroEncomenda.Text, principal.configPDV.UserWS, principal.configPDV.PassWS)
+                    Dim cupomEncomendaSegVia As String = wsEncomenda.imprimiSegundaViaEncomenda(principal.configPDV.IdOrganizacao, textNumeroEncomenda.Text, principal.configPDV.UserWS, principal.configPDV.PassWS)
                     Dim cupomNaoFiscal As New cupomNaoFiscalImpressoraGenerica
-                    cupomNaoFiscal.ImprimeCupomGenerico(cupomEncomenedaSegVia, principal.configPDV.NomeImpressoraNAOFiscal)
+                    cupomNaoFiscal.ImprimeCupomGenerico(cupomEncomendaSegVia, principal.configPDV.NomeImpressoraNAOFiscal)
                 End If
             End If
         Catch ex As Exception

@@ -396,20 +396,20 @@ Partial Public Class principal
             limpaClienteCadastro()
 
             If configPDV.AtivaPontuacaoCliente = "1" Then
-                Dim vaii As Boolean = False
+                Dim pedeCliente As Boolean = False
                 If configPDV.HabilitaVendedores = 1 Then
                     Dim frm = New frm_vendedor
                     frm.ShowDialog()
                     If codigoVendedor > 0 Then
                         vai = True
-                        vaii = True
+                        pedeCliente = True
                     End If
                 Else
-                    vaii = True
+                    pedeCliente = True
                 End If
 
 
-                If vaii = True Then
+                If pedeCliente = True Then
                     Dim fr As New frm_cadastra_cliente
                     fr.ShowDialog()
                     ' Esc on the customer form cancels the sale start and sends the screen back
@@ -438,7 +438,7 @@ Partial Public Class principal
                                 lblClientePontuacao.Text &= "Sem pontuação para resgate! Saldo é: " & fr.saldoSemAtingirMinimoParaResgate
                             End If
                         Else
-                            If vaii = True Then
+                            If pedeCliente = True Then
                                 lblClientePontuacao.Text = "CLIENTE NÃO INFORMADO"
                             End If
                         End If
