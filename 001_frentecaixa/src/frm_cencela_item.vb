@@ -29,7 +29,7 @@ Public Class frm_cencela_item
     Private Sub frm_cencelaItem_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
 
         ' KeyPreview lets the form see Enter even while the text box has focus.
-        If e.KeyChar = (ChrW(13)) Then
+        If e.KeyChar = (ChrW(Keys.Enter)) Then
             If textNumeroItem.Text <> "" Then
                 If IsNumeric(textNumeroItem.Text) Then
                     ' CInt rounds fractional input, so "2.4" cancels item 2.

@@ -121,7 +121,7 @@ Partial Public Class frm_configuracoes_pdv
         If resp = "OK" Then
             MsgBox("Conexão Bem Sucedida", MsgBoxStyle.OkOnly, "")
         Else
-            MsgBox("ERRO NA CONEXÃO:" + Chr(13) + Chr(10) + resp, MsgBoxStyle.Critical, "")
+            MsgBox("ERRO NA CONEXÃO:" + vbCrLf + resp, MsgBoxStyle.Critical, "")
         End If
 
     End Sub

@@ -120,7 +120,7 @@ Public Class frm_consultar_cliente
 
     Private Sub frm_consultar_cliente_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
 
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = Chr(Keys.Enter) Then
             buscaCliente()
         End If
 

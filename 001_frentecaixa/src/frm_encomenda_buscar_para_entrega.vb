@@ -211,23 +211,23 @@ Public Class frm_encomenda_buscar_para_entrega
         Dim item As Integer = 1
 
         cupom = cupom + "Comprovante de Retirada de Encomenda"
-        cupom = cupom + Chr(13) + Chr(10)
+        cupom = cupom + vbCrLf
 
         cupom = cupom + "Encomenda Número " + textNumeroEncomenda.Text.Trim
-        cupom = cupom + Chr(13) + Chr(10)
+        cupom = cupom + vbCrLf
 
         cupom = cupom + Date.Now.ToString()
-        cupom = cupom + Chr(13) + Chr(10)
+        cupom = cupom + vbCrLf
 
         ' Alignment widths pad but never cut, so "Item" (4 characters) pushes the rest of the
         ' header one column right. Item numbers above 999 do the same on item lines.
         cupom = cupom + String.Format("{0,-3} {1,-10} {2,-20}",
                                             "Item", "SKU",
                                             "Descrição")
-        cupom = cupom + Chr(13) + Chr(10)
+        cupom = cupom + vbCrLf
 
         cupom = cupom + "-------------------------------------"
-        cupom = cupom + Chr(13) + Chr(10)
+        cupom = cupom + vbCrLf
 
         For Each produto As HistoricoRetiradasItensEncomendas In itens
 
@@ -243,7 +243,7 @@ Public Class frm_encomenda_buscar_para_entrega
                     ' line.
                     cupom = cupom + String.Format("{0,-3} {1,-10} {2,-20}",
                                                 item.ToString("000"), produto.IdProduto.ToString(), produto.NomeProduto)
-                    cupom = cupom + Chr(13) + Chr(10)
+                    cupom = cupom + vbCrLf
                 Else
                     Dim partIni As Integer = 1
                     For Z As Integer = 1 To qtdLinhas
@@ -254,7 +254,7 @@ Public Class frm_encomenda_buscar_para_entrega
                             cupom = cupom + String.Format("{0,-3} {1,-10} {2,-20}",
                                                     "", "", Trim(Mid(produto.NomeProduto, partIni, MaxLen)))
                         End If
-                        cupom = cupom + Chr(13) + Chr(10)
+                        cupom = cupom + vbCrLf
 
                         partIni = partIni + MaxLen
 
@@ -262,34 +262,34 @@ Public Class frm_encomenda_buscar_para_entrega
                 End If
 
                 cupom = cupom + "Qtd Retirada: " & produto.Qtd
-                cupom = cupom + Chr(13) + Chr(10)
+                cupom = cupom + vbCrLf
 
                 item += 1
 
         Next
         cupom = cupom + "-------------------------------------"
-        cupom = cupom + Chr(13) + Chr(10)
+        cupom = cupom + vbCrLf
 
-        cupom = cupom + Chr(13) + Chr(10)
+        cupom = cupom + vbCrLf
 
         cupom = cupom + "_____________________________________"
 
-        cupom = cupom + Chr(13) + Chr(10)
+        cupom = cupom + vbCrLf
 
         cupom = cupom + "Nome Completo de Quem está Retirando"
 
-        cupom = cupom + Chr(13) + Chr(10)
+        cupom = cupom + vbCrLf
 
-        cupom = cupom + Chr(13) + Chr(10)
-        cupom = cupom + Chr(13) + Chr(10)
+        cupom = cupom + vbCrLf
+        cupom = cupom + vbCrLf
 
         cupom = cupom + "_____________________________________"
 
-        cupom = cupom + Chr(13) + Chr(10)
+        cupom = cupom + vbCrLf
 
         cupom = cupom + "Assinatura de Quem está Retirando"
 
-        cupom = cupom + Chr(13) + Chr(10)
+        cupom = cupom + vbCrLf
 
         Dim impressoraNaoFiscal As New cupomNaoFiscalImpressoraGenerica
         Dim principal As principal = Application.OpenForms("principal")
@@ -316,7 +316,7 @@ Public Class frm_encomenda_buscar_para_entrega
     ''' Enter in the number box runs the same search as the Buscar button.
     ''' </summary>
     Private Sub textNumeroEncomenda_KeyPress(sender As Object, e As KeyPressEventArgs) Handles textNumeroEncomenda.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = Chr(Keys.Enter) Then
             buscaEncomenda()
         End If
     End Sub

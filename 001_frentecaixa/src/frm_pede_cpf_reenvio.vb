@@ -52,7 +52,7 @@ Public Class frm_pede_cpf_reenvio
     End Function
     Private Sub textCPFCNPJ_KeyPress(sender As Object, e As KeyPressEventArgs) Handles textCPFCNPJ.KeyPress
         ' Enter submits, like the OK button.
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = Chr(Keys.Enter) Then
             preencheCpf()
         End If
     End Sub

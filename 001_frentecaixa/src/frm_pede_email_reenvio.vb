@@ -4,7 +4,7 @@ Public Class frm_pede_email_reenvio
     End Sub
     Private Sub textCPFCNPJ_KeyPress(sender As Object, e As KeyPressEventArgs) Handles textEmail.KeyPress
         ' Enter confirms like OK; the caller reads textEmail after closing.
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = Chr(Keys.Enter) Then
             Me.Close()
         End If
     End Sub

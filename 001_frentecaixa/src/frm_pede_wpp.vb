@@ -18,7 +18,7 @@ Public Class frm_pede_wpp
     End Sub
 
     Private Sub textCPFCNPJ_KeyPress(sender As Object, e As KeyPressEventArgs)
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = Chr(Keys.Enter) Then
             validaFechar()
         End If
     End Sub
@@ -40,7 +40,7 @@ Public Class frm_pede_wpp
     End Sub
 
     Private Sub textWpp_KeyPress(sender As Object, e As KeyPressEventArgs) Handles textWpp.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = Chr(Keys.Enter) Then
             validaFechar()
         End If
     End Sub

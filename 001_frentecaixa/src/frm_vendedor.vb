@@ -52,7 +52,7 @@ Public Class frm_vendedor
 
     Private Sub frm_vendedor_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
 
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = Chr(Keys.Enter) Then
             If IsNumeric(textCodigoVendedor.Text) And nomeVendedor <> "" And codigoVendedor > 0 Then
                 Dim principal As principal = Application.OpenForms.Item("principal")
                 principal.lblNomeVendedor.Text = "Vendedor: " & nomeVendedor

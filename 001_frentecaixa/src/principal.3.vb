@@ -695,7 +695,7 @@ Partial Public Class principal
         ' Only digits and Backspace reach the box. Enter is marked handled as well, which keeps it out of the
         ' text, but it still starts the item.
         e.Handled = Not Char.IsNumber(e.KeyChar) And e.KeyChar <> ControlChars.Back
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = Chr(Keys.Enter) Then
             iniciaVenda()
         End If
     End Sub
@@ -844,7 +844,7 @@ Partial Public Class principal
     End Sub
 
     Private Sub textPrecoUnitario_KeyPress(sender As Object, e As KeyPressEventArgs) Handles textPrecoUnitario.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = Chr(Keys.Enter) Then
             ' The price must be numeric before the focus moves on to the quantity.
             If IsNumeric(textPrecoUnitario.Text) = True Then
                 textQtd.Focus()

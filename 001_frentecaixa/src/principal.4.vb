@@ -156,7 +156,7 @@ Partial Public Class principal
     End Sub
 
     Private Sub textQtd_KeyPress(sender As Object, e As KeyPressEventArgs) Handles textQtd.KeyPress
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
             If Not textQtd.Text = "" Then
                 If IsNumeric(textQtd.Text) Then
 

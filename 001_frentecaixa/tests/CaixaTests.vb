@@ -23,7 +23,7 @@ Public Class CaixaTests
     Private Shared Sub Digita(caixa As String, texto As String)
         Ambiente.NaUI(Sub()
                           P.Controls.Find(caixa, True)(0).Text = texto
-                          Ambiente.Chama(P, caixa & "_KeyPress", P, New KeyPressEventArgs(Chr(13)))
+                          Ambiente.Chama(P, caixa & "_KeyPress", P, New KeyPressEventArgs(Chr(Keys.Enter)))
                       End Sub)
     End Sub
 
@@ -105,7 +105,7 @@ Public Class CaixaTests
         Digita("textCaixaEntrada", "99")
         Assert.True(Disse("OPERADOR INVÁLIDO!"))
         Assert.Equal(StatusCaixa.FECHADO, P.statusCaixa)
-        Ambiente.NaUI(Sub() Ambiente.Chama(P, "textCaixaEntrada_KeyPress", P, New KeyPressEventArgs(Chr(27))))
+        Ambiente.NaUI(Sub() Ambiente.Chama(P, "textCaixaEntrada_KeyPress", P, New KeyPressEventArgs(Chr(Keys.Escape))))
         Assert.False(P.textCaixaEntrada.Visible)
         CaixaAberto()
     End Sub
@@ -195,7 +195,7 @@ Public Class CaixaTests
         Dim numero = Vende("7891000100103", "7891000500501")
         Ambiente.AoAbrir("frm_cencela_item", Sub(f)
                                                  CType(f, frm_cencela_item).textNumeroItem.Text = "1"
-                                                 Ambiente.Chama(f, "frm_cencelaItem_KeyPress", f, New KeyPressEventArgs(Chr(13)))
+                                                 Ambiente.Chama(f, "frm_cencelaItem_KeyPress", f, New KeyPressEventArgs(Chr(Keys.Enter)))
                                              End Sub)
         Tecla(Keys.Alt Or Keys.W)
         Assert.Equal(2, P.CupomFiscal.Single().ItemSquencia)

@@ -129,7 +129,7 @@ Public Class ClientesEntregaOrcamentoTests
                               Ambiente.Chama(p, "principal_KeyUp", p, New KeyEventArgs(Keys.F2 Or Keys.Alt))
                               For Each entrada In {"91", "100"}
                                   p.textCaixaEntrada.Text = entrada
-                                  Ambiente.Chama(p, "textCaixaEntrada_KeyPress", p.textCaixaEntrada, New KeyPressEventArgs(ChrW(13)))
+                                  Ambiente.Chama(p, "textCaixaEntrada_KeyPress", p.textCaixaEntrada, New KeyPressEventArgs(ChrW(Keys.Enter)))
                               Next
                           End If
                           Dim frm As New frm_orcamento_novo_alterar
