@@ -20,7 +20,6 @@ Public Class BancoDadosClientesEntrega
         Dim com As SqlCommand
         Dim sql As String
 
-        Dim tela = CType(Application.OpenForms("principal"), principal)
 
         Using conn As New SqlConnection(stringConSQL)
             ' An IdCliente above zero updates that row; otherwise a row is inserted with an id
@@ -125,7 +124,6 @@ Public Class BancoDadosClientesEntrega
         Dim com As SqlCommand
         Dim sql As String
 
-        Dim tela = CType(Application.OpenForms("principal"), principal)
 
         Using conn As New SqlConnection(stringConSQL)
             sql = "SELECT COUNT(*) FROM clientes_entrega WHERE id_cliente =@idConsultar"
@@ -221,7 +219,6 @@ Public Class BancoDadosClientesEntrega
         ' documento is compared with the masked form.
         Dim busca As String = If(nome, "")
 
-        Dim tela = CType(Application.OpenForms("principal"), principal)
 
         Using conn As New SqlConnection(stringConSQL)
             sql = "SELECT * FROM clientes_entrega WHERE 1=1 "
@@ -308,7 +305,6 @@ Public Class BancoDadosClientesEntrega
         Dim com As SqlCommand
         Dim sql As String
 
-        Dim tela = CType(Application.OpenForms("principal"), principal)
 
         Using conn As New SqlConnection(stringConSQL)
             sql = "DELETE FROM clientes_entrega WHERE id_cliente =@idCliente"

@@ -61,7 +61,6 @@ Public Class BancoDadosOrcamento
     ''' </summary>
     Private Function gravaOrcamentoPrivate(orc As Orcamentos) As Integer
         Dim totalInseridos As Integer
-        Dim frontPDV As principal = Application.OpenForms("principal")
         Dim confPDV As configuracoesPDV = New configuracoesPDV().listaConfiguracoesPDV
         Using sqlCon As New SqlConnection(stringConSQL)
             Dim sql As String = ""
@@ -398,7 +397,6 @@ Public Class BancoDadosOrcamento
         Dim totalInseridos As Integer
         Dim confPDV As configuracoesPDV = New configuracoesPDV().listaConfiguracoesPDV
         If deletaItensOrcamento(idOrcamento) >= 0 Then
-            Dim frontPDV As principal = Application.OpenForms("principal")
             For Each produto In itens
                 Using sqlCon As New SqlConnection(stringConSQL)
                     Dim sql As String = ""
@@ -461,7 +459,6 @@ Public Class BancoDadosOrcamento
     ''' </summary>
     Public Function deletaItensOrcamento(idOrcamento As Integer) As Integer
         Dim totalDeletados As Integer
-        Dim frontPDV As principal = Application.OpenForms("principal")
         Using sqlCon As New SqlConnection(stringConSQL)
             Dim sql As String = "DELETE FROM orcamentos_itens WHERE id_orcamento ='" & idOrcamento & "'"
             Dim cmm As New SqlCommand(sql, sqlCon)
@@ -493,7 +490,6 @@ Public Class BancoDadosOrcamento
     ''' </summary>
     Private Function deletaOrcamentoPrivate(idOrcamento As Integer, idVendedor As Integer) As Integer
         Dim totalAtualizado As Integer
-        Dim frontPDV As principal = Application.OpenForms("principal")
         Using sqlCon As New SqlConnection(stringConSQL)
             Dim sql As String = ""
             sql = "UPDATE orcamentos SET "
@@ -532,7 +528,6 @@ Public Class BancoDadosOrcamento
     ''' </summary>
     Private Function listaItensOrcamentoPrivate(idOrcamento As Integer) As List(Of OrcamentoItens)
         Dim listOfItensPedidoVenda As New List(Of OrcamentoItens)
-        Dim frontPDV As principal = Application.OpenForms("principal")
         Using sqlCon As New SqlConnection(stringConSQL)
             Dim sql As String = "SELECT "
             sql &= "tab3.id_orcamento, "
@@ -616,7 +611,6 @@ Public Class BancoDadosOrcamento
     ''' </summary>
     Private Function finalizaOrcamentoVendaPrivate(idOrcamento As Integer, idOperador As Integer, macAdressConversao As String) As Integer
         Dim totalAtualizado As Integer
-        Dim frontPDV As principal = Application.OpenForms("principal")
         Using sqlCon As New SqlConnection(stringConSQL)
             Dim sql As String = ""
             sql = "UPDATE orcamentos SET "

@@ -83,7 +83,6 @@ Partial Public Class BancoDeDados
                                            sequenciaUnd As Integer, unidadeQtd As Double, ip As String, macAddress As String, nomeMaquinaRegistro As String, idClientePontuacao As Integer, docClientePontuacao As String, nomeClientePontuacao As String, qtdAtacado As Double, precoAtacado As Double, idSha As String) As Integer
 
         Dim retorno As Integer = 0
-        Dim printBanco = CType(System.Windows.Forms.Application.OpenForms("principal"), principal)
 
         Using con As New SqlConnection(stringConSQL)
 
@@ -182,7 +181,6 @@ Partial Public Class BancoDeDados
     ''' </summary>
     Public Function listaOperadores(idOperador As Integer, codigoOperadorESenhaOperador As String) As List(Of operador)
         Dim listaRetorno As New List(Of operador)
-        Dim printBanco = CType(System.Windows.Forms.Application.OpenForms("principal"), principal)
         Using con As New SqlConnection(stringConSQL)
             Dim sql As String = "SELECT * FROM operadores_caixa WHERE 1=1 "
             If idOperador > 0 Then
@@ -232,7 +230,6 @@ Partial Public Class BancoDeDados
     ''' </summary>
     Public Function buscarOperadorAbertoFechado(status As Boolean, numeroCaixa As Integer) As operador
         Dim retorno As New operador()
-        Dim printBanco = CType(System.Windows.Forms.Application.OpenForms("principal"), principal)
         Using con As New SqlConnection(stringConSQL)
             Dim sql As String = "SELECT TOP 1 nome_operador, codigo_operador, id_abertura_fechamento, data_fechamento, data_abertura FROM abertura_fechamento " &
                                 "WHERE fechado = @status AND numero_caixa = @numeroCaixa " &

@@ -17,7 +17,6 @@ Partial Public Class BancoDeDados
     Public Function insereEstoqueItem(sku As Integer, qtd As Double, sequenciaFilho As Integer) As Integer
 
         Dim i As Integer = 0
-        Dim frmPrincipal As principal = CType(Application.OpenForms("principal"), principal)
         ' deletaEstoqueItem returns 0 when no row existed and -1 when the delete failed, so the
         ' insert follows only a delete that ran. The delete and the insert run on
         ' separate connections with no shared transaction.
@@ -52,7 +51,6 @@ Partial Public Class BancoDeDados
     Public Function deletaEstoqueItem(sku As Integer, sequenciaFilho As Integer) As Integer
 
         Dim i As Integer = 0
-        Dim frmPrincipal As principal = CType(Application.OpenForms("principal"), principal)
         Using conntemp As New SqlConnection(stringConSQL)
             Dim cmdtxt As String
             cmdtxt = "DELETE FROM produtos_estoque WHERE id_sku =@sku AND id_sequencia_filho =@sequenciaFilho"
@@ -83,7 +81,6 @@ Partial Public Class BancoDeDados
     Public Function executaSQL(query As String) As String
 
         Dim i As String
-        Dim frmPrincipal As principal = CType(Application.OpenForms("principal"), principal)
         Using conntemp As New SqlConnection(stringConSQL)
             Dim cmdtxt As New SqlCommand(query, conntemp)
             Using cmdConsulta As SqlCommand = cmdtxt
@@ -120,7 +117,6 @@ Partial Public Class BancoDeDados
     Public Function sobeVenda() As Integer
 
         Dim i As Integer = 0
-        Dim frmPrincipal As principal = CType(Application.OpenForms("principal"), principal)
 
         Dim itensPagoDeletar As New List(Of Integer)
 
@@ -253,7 +249,6 @@ Partial Public Class BancoDeDados
     ''' </summary>
     Private Function insereUFPrivate(idUf As Integer, uf As String) As Integer
         Dim i As Integer = 0
-        Dim frmPrincipal As principal = CType(Application.OpenForms("principal"), principal)
         Using conntemp As New SqlConnection(stringConSQL)
             Dim cmdtxt As String
             cmdtxt = "INSERT INTO ufs (id_uf, uf) VALUES(@idUf, @uf)"
@@ -284,7 +279,6 @@ Partial Public Class BancoDeDados
     ''' </summary>
     Private Function insereCidadePrivate(idCidade As Integer, uf As String, cidade As String, codigoIBGE As String) As Integer
         Dim i As Integer = 0
-        Dim frmPrincipal As principal = CType(Application.OpenForms("principal"), principal)
         Using conntemp As New SqlConnection(stringConSQL)
             Dim cmdtxt As String
             cmdtxt = "INSERT INTO cidades (id_cidade, uf, cidade, codigo_ibge) VALUES(@idCidade, @uf, @cidade, @codigoIBGE)"
@@ -314,7 +308,6 @@ Partial Public Class BancoDeDados
     Private Function listaUFPrivate() As List(Of UF)
 
         Dim listaUfs As List(Of UF) = New List(Of UF)
-        Dim frmPrincipal As principal = CType(Application.OpenForms("principal"), principal)
         Using conntemp As New SqlConnection(stringConSQL)
             Dim cmdtxt As String
             cmdtxt = "Select * FROM ufs WHERE 1=1 ORDER BY uf ASC"
@@ -350,7 +343,6 @@ Partial Public Class BancoDeDados
     Private Function listaCidadesPrivate(uf As String, codigoIBGE As String) As List(Of cidadesIBGE)
 
         Dim listaCidadeIBGE As List(Of cidadesIBGE) = New List(Of cidadesIBGE)
-        Dim frmPrincipal As principal = CType(Application.OpenForms("principal"), principal)
         Using conntemp As New SqlConnection(stringConSQL)
             Dim cmdtxt As String
             cmdtxt = "Select * FROM cidades WHERE 1=1 "

@@ -127,7 +127,6 @@ Partial Public Class BancoDeDados
     ''' </summary>
     Public Function listaItensCupom(ByVal numero As Long, tipo As String, ByVal numeroControleCupomSat As Integer, ByVal caixa As Integer) As List(Of cupomFiscal)
         Dim lista As New List(Of cupomFiscal)
-        Dim _principal As principal = CType(Application.OpenForms("principal"), principal)
         Using conn As New SqlClient.SqlConnection(stringConSQL)
 
             Dim cmd As SqlCommand
@@ -216,7 +215,6 @@ Partial Public Class BancoDeDados
     Public Function registraCancelamentoBancoLocalItem(ByVal idCupom As String, ByVal sequencia As Integer, ByVal codProdutoRetaguarda As Integer, ByVal tipoCupom As String, ByVal caixa As Integer, ByVal ip As String,
                                                        ByVal macAddress As String, ByVal nomeMaquinaRegistro As String, ByVal idOperadorCancelamento As Integer, qtd As Double, preco As Double, idOpMovimento As Integer) As Integer
         Dim resultado As Integer
-        Dim _principal As principal = CType(Application.OpenForms("principal"), principal)
         Using conn As New SqlClient.SqlConnection(stringConSQL)
             Dim cmd As SqlCommand
             Dim strSQL As String = "INSERT INTO cupons_itens_cancelados " & _
@@ -256,7 +254,6 @@ Partial Public Class BancoDeDados
     ''' </summary>
     Public Function registraCancelamentoBancoLocalCupom(ByVal idCupom As String, tipoCupom As String, ByVal numeroCaixa As Integer, ByVal ip As String, ByVal macAddress As String, ByVal nomeMaquinaRegistro As String, ByVal idOperador As Integer) As Integer
         Dim resultado As Integer
-        Dim _principal As principal = CType(Application.OpenForms("principal"), principal)
         If IsNumeric(idCupom) = True Then
             Using conn As New SqlClient.SqlConnection(stringConSQL)
                 Dim cmd As SqlCommand
@@ -297,7 +294,6 @@ Partial Public Class BancoDeDados
     End Function
     Private Function listaBancosFinanceirosPrivate()
         Dim lista As New List(Of bancosFinanceiros)
-        Dim _principal As principal = CType(Application.OpenForms("principal"), principal)
         Using conn As New SqlClient.SqlConnection(stringConSQL)
 
             Dim cmd As SqlCommand
@@ -344,7 +340,6 @@ Partial Public Class BancoDeDados
     ''' </summary>
     Private Function deletaFechamentoLocalPrivate(ByVal idAF) As Integer
         Dim resultado As Integer
-        Dim _principal As principal = CType(Application.OpenForms("principal"), principal)
         Using conn As New SqlClient.SqlConnection(stringConSQL)
             Dim cmd As SqlCommand
             Dim strSQL As String = "DELETE FROM abertura_fechamento WHERE id_abertura_fechamento =@idAF"
@@ -370,7 +365,6 @@ Partial Public Class BancoDeDados
     End Function
     Private Function listaListaAberturaParaINTEGRACAOPrivate()
         Dim lista As New List(Of aberturaFechamentoOperador)
-        Dim _principal As principal = CType(Application.OpenForms("principal"), principal)
         Using conn As New SqlClient.SqlConnection(stringConSQL)
             Dim cmd As SqlCommand
             ' Only closed records are read. TOP 100 has no ORDER BY, so when more than 100 are

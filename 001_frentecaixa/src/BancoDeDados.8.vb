@@ -8,7 +8,6 @@ Partial Public Class BancoDeDados : Inherits acessaBancos
 #Region "METODOS VININCULADO CARNE FIDELIDADE"
     Private Function listaParcelasFidelidadePrivate() As List(Of parcelasCarneFidelidade)
         Dim retorno As New List(Of parcelasCarneFidelidade)
-        Dim ObjPrincipal As principal = DirectCast(Application.OpenForms("principal"), principal)
         Using Con As New SqlConnection(Me.stringConSQL)
             Dim SQL As String
             ' Only instalments released for integration are read, at most 100 per call, in
@@ -66,7 +65,6 @@ Partial Public Class BancoDeDados : Inherits acessaBancos
     ''' </summary>
     Private Function deletaParcelaFidelidadeLocalPrivate(idParcelaLocal As Integer)
         Dim Retorno As Integer
-        Dim ObjPrincipal As principal = DirectCast(Application.OpenForms("principal"), principal)
         Using Con As New SqlConnection(Me.stringConSQL)
             Dim SQL As String
             SQL = "DELETE FROM carnes_parcelas WHERE id_registro_parcela =@idP"
@@ -95,7 +93,6 @@ Partial Public Class BancoDeDados : Inherits acessaBancos
 
     Private Function listaPagamentosCupomPrivate(numero As Long, tipo As String, numeroControleSat As Integer, caixa As Integer) As List(Of formasPagamentoCupom)
         Dim retorno As New List(Of formasPagamentoCupom)
-        Dim ObjPrincipal As principal = DirectCast(Application.OpenForms("principal"), principal)
         Using Con As New SqlConnection(Me.stringConSQL)
             Dim SQL As String = ""
             SQL = "SELECT * FROM cupom_formas_pagamento WHERE 1=1 "
@@ -188,7 +185,6 @@ Partial Public Class BancoDeDados : Inherits acessaBancos
     Private Function insereSangriaPrivate(sang As sangria, caixa As Integer, pdv As Integer, ip As String, macAddress As String, nomeMaquinaRegistro As String) As Integer
         Dim retorno As Integer
 
-        Dim ObjPrincipal As principal = DirectCast(Application.OpenForms("principal"), principal)
         Using Con As New SqlConnection(Me.stringConSQL)
             Dim SQL As String
             ' data_sangria is taken from the database server's clock through GETDATE(), not from
@@ -236,7 +232,6 @@ Partial Public Class BancoDeDados : Inherits acessaBancos
                 Try
                     Con.Open()
                     Using Dr = Cmd.ExecuteReader()
-                        Dim ObjPrincipai As principal = DirectCast(Application.OpenForms("principal"), principal)
                         Dim config = New configuracoesPDV().listaConfiguracoesPDV
                         SOAP = New ServiceReferenceOperadores.operadoresSoapClient
                         While Dr.Read()
@@ -323,7 +318,6 @@ Partial Public Class BancoDeDados : Inherits acessaBancos
     Private Function deletaSangria(IdSangriaLocal As Integer) As Integer
         Dim retorno As Integer
 
-        Dim ObjPrincipal As principal = DirectCast(Application.OpenForms("principal"), principal)
         Using Con As New SqlConnection(Me.stringConSQL)
             Dim SQL As String
             SQL = "DELETE FROM sangrias WHERE id_sangria =@id"
@@ -388,7 +382,6 @@ Partial Public Class BancoDeDados : Inherits acessaBancos
 
     Private Function listaVendedoresPrivate(codigoVendedor As Integer, senhaVendedor As String) As List(Of vendedores)
         Dim retorno As New List(Of vendedores)
-        Dim ObjPrincipal As principal = DirectCast(Application.OpenForms("principal"), principal)
         Using Con As New SqlConnection(Me.stringConSQL)
             Dim SQL As String
             SQL = "SELECT * FROM vendedores WHERE 1=1 "

@@ -29,7 +29,6 @@ Partial Public Class BancoDeDados
     Public Function coletaInformacoesDoItemParaVenda(ByVal codProduto As String, ByVal sku As Integer) As produtoPDV
         Dim strSQL As String = ""
         Dim produto As New produtoPDV
-        Dim principal = CType(Application.OpenForms("principal"), principal)
         Using conn As New SqlConnection(stringConSQL)
             ' With neither a code nor an sku, no query text is built, and the caller gets Nothing.
             If (codProduto <> "" And codProduto <> "0") Or sku > 0 Then
@@ -159,7 +158,6 @@ Partial Public Class BancoDeDados
 
     Private Function listaEstoqueLocal(idSku As Integer, idProdutoFilho As Integer) As List(Of IntegraEstoqueItensPdv)
         Dim _listaRetorno As New List(Of IntegraEstoqueItensPdv)
-        Dim principal = CType(Application.OpenForms("principal"), principal)
         Using conn As New SqlConnection(stringConSQL)
             Dim strSQL As String = "SELECT * FROM produtos_estoque WHERE id_sku =@idSKU AND id_sequencia_filho =@idProdutoFilho"
             Dim cmd As New SqlCommand(strSQL, conn)
@@ -191,7 +189,6 @@ Partial Public Class BancoDeDados
     End Function
 
     Public Sub baixaEstoqueLocal(idSku As Integer, idSequenciaFilho As Integer, qtd As Double)
-        Dim principal = CType(Application.OpenForms("principal"), principal)
         ' The current count is read and then written on separate connections.
         Dim _listaEstoque As List(Of IntegraEstoqueItensPdv) = listaEstoqueLocal(idSku, idSequenciaFilho)
         If _listaEstoque.Count > 0 Then
@@ -225,7 +222,6 @@ Partial Public Class BancoDeDados
 
     Private Function insertClienteCadastroPrivate(strJsonDados As Object) As Integer
         Dim retorno As Integer = 0
-        Dim principal = CType(Application.OpenForms("principal"), principal)
         Using conn As New SqlConnection(stringConSQL)
             Dim strSQL As String = "INSERT INTO cadastro_clientes (dados_cliente) VALUES(@strJsonDados)"
             Dim cmd As New SqlCommand(strSQL, conn)
@@ -384,7 +380,6 @@ Partial Public Class BancoDeDados
 
     Private Function deletaCadastroCliente(id As Integer) As Integer
         Dim retorno As Integer = 0
-        Dim principal = CType(Application.OpenForms("principal"), principal)
         Using conn As New SqlConnection(stringConSQL)
             Dim strSQL As String = "DELETE cadastro_clientes WHERE id =@id"
             Dim cmd As New SqlCommand(strSQL, conn)
@@ -409,7 +404,6 @@ Partial Public Class BancoDeDados
 
     Private Function deletaPontuacaoCliente(id As Integer) As Integer
         Dim retorno As Integer = 0
-        Dim principal = CType(Application.OpenForms("principal"), principal)
         Using conn As New SqlConnection(stringConSQL)
             Dim strSQL As String = "DELETE cliente_pontuacao WHERE id =@id"
             Dim cmd As New SqlCommand(strSQL, conn)
@@ -433,7 +427,6 @@ Partial Public Class BancoDeDados
     End Function
 
     Private Function listaCadastroOrcamentoParaIntegracao() As List(Of Orcamentos)
-        Dim principal = CType(Application.OpenForms("principal"), principal)
         Dim _listaOrcamentos As List(Of Orcamentos)
 
         Try
@@ -451,7 +444,6 @@ Partial Public Class BancoDeDados
 
     Private Function listaCadastroClientesParaIntegracao() As List(Of String)
         Dim _listaRetorno As New List(Of String)
-        Dim principal = CType(Application.OpenForms("principal"), principal)
 
         Using conn As New SqlConnection(stringConSQL)
             ' At most 100 records are sent per run, lowest id first, so a large backlog drains
@@ -481,7 +473,6 @@ Partial Public Class BancoDeDados
 
     Private Function listaPontuacaoClientesParaIntegracao() As List(Of String)
         Dim _listaRetorno As New List(Of String)
-        Dim principal = CType(Application.OpenForms("principal"), principal)
 
         Using conn As New SqlConnection(stringConSQL)
             ' At most 100 rows are sent per run. With no ORDER BY, the server decides the order
@@ -524,7 +515,6 @@ Partial Public Class BancoDeDados
 
     Private Function updateEstoqueLocal(idSku As Integer, idSequenciaFilho As Integer, qtd As Double) As Integer
         Dim retorno As Integer = 0
-        Dim principal = CType(Application.OpenForms("principal"), principal)
         Using conn As New SqlConnection(stringConSQL)
             Dim strSQL As String = "UPDATE produtos_estoque SET qtd_estoque =@qtd WHERE id_sku =@idSku AND id_sequencia_filho =@idSequenciaFilho"
             Dim cmd As New SqlCommand(strSQL, conn)
@@ -551,7 +541,6 @@ Partial Public Class BancoDeDados
 
     Private Function insertEstoqueLocal(idSku As Integer, idSequenciaFilho As Integer, qtd As Double) As Integer
         Dim retorno As Integer = 0
-        Dim principal = CType(Application.OpenForms("principal"), principal)
         Using conn As New SqlConnection(stringConSQL)
             Dim strSQL As String = "INSERT INTO produtos_estoque (qtd_estoque, id_sku, id_sequencia_filho) VALUES(@qtd, @idSku, @idSequenciaFilho)"
             Dim cmd As New SqlCommand(strSQL, conn)

@@ -28,7 +28,6 @@ Partial Public Class CFeSatFiscal
     ''' </summary>
     Private Function cancelaPagamentoFidelidadeCupomTemporarioSat(ByVal controleAtualizacaoCupomSat As Integer, ByVal caixa As Integer) As Integer
 
-        Dim principal As principal = CType(Application.OpenForms("principal"), principal)
         Using conSQL As New SqlConnection(stringConSQL)
             Dim deleteSQL As String = "DELETE FROM carnes_parcelas WHERE controle_atualizacao_numero_cupom ='" & controleAtualizacaoCupomSat & "' AND liberado_integracao =0 AND numero_caixa ='" & caixa & "'"
             Dim cmdSQL As New SqlClient.SqlCommand(deleteSQL, conSQL)
@@ -62,7 +61,6 @@ Partial Public Class CFeSatFiscal
     Private Function cancelaItemUnicoCupomTemporarioPrivate(ByVal controleAtualizacaoCupomSat As Integer, ByVal sequencia As Integer, ByVal caixa As Integer) As Integer
 
 
-        Dim principal As principal = CType(Application.OpenForms("principal"), principal)
         Using conSQL As New SqlConnection(stringConSQL)
             Dim deleteSQL As String = "DELETE FROM vendas_itens WHERE controle_atualizacao_numero_cupom ='" & controleAtualizacaoCupomSat & "' AND liberado_integracao =0 AND sequencia ='" & sequencia & "' AND numero_caixa = '" & caixa & "'"
             Dim cmdSQL As New SqlClient.SqlCommand(deleteSQL, conSQL)
@@ -123,7 +121,6 @@ Partial Public Class CFeSatFiscal
     ''' </summary>
     Private Function gravaSequenciaNova(ByVal numeroControleAtualizacaoCupom As Integer, ByVal sequenciaAntiga As Integer, ByVal sequenciaNova As Integer, ByVal caixa As Integer) As Integer
 
-        Dim principal As principal = CType(Application.OpenForms("principal"), principal)
         Using conSQL As New SqlConnection(stringConSQL)
             Dim deleteSQL As String = "UPDATE vendas_itens SET sequencia =@sequenciaNova WHERE controle_atualizacao_numero_cupom =@numeroControleAtualizacaoCupom AND sequencia =@sequenciaAntiga AND numero_caixa =@caixa"
             Dim cmdSQL As New SqlClient.SqlCommand(deleteSQL, conSQL)

@@ -137,7 +137,6 @@ Partial Public Class CFeSatFiscal
 
         Dim linhasAfetadas As Integer
 
-        Dim frm_principal As frente_caixa.principal = Application.OpenForms("principal")
 
         Using connection As New SqlConnection(stringConSQL)
             '   muda cupom pra false
@@ -190,7 +189,6 @@ Partial Public Class CFeSatFiscal
 
         Dim linhasAfetadas As Integer
 
-        Dim frm_principal As frente_caixa.principal = Application.OpenForms("principal")
 
         Using connection As New SqlConnection(stringConSQL)
             Dim queryUpdateVENDAS As String = "UPDATE vendas_itens SET cupom_fiscal =@numeroCupom, tipo_cupom ='NF', sat_fiscal =0 "

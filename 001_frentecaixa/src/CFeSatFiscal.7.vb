@@ -444,7 +444,6 @@ Partial Public Class CFeSatFiscal
     Private Function listaCuponsIntegrarERPWEBPrivate()
         Dim lstCuponsEnvio As New List(Of CFeSatFiscal)
 
-        Dim principal = CType(Application.OpenForms("principal"), principal)
 
         Using conn = New SqlConnection(stringConSQL)
 

@@ -152,7 +152,6 @@ Partial Public Class CFeSatFiscal
     End Function
     Private Function deletaCupomSatTransmitidoWS(ByVal idCupom As String, ByVal idRegistroLocal As Integer) As Integer
         Dim resp As Integer
-        Dim app As principal = Application.OpenForms.Item("principal")
         Using conSQL As New SqlClient.SqlConnection(stringConSQL)
             Dim ConsultaSQL As String = "DELETE FROM CuponsSatFiscal " &
                     "WHERE IdRegistro =@idRegistroLocal " &
@@ -182,7 +181,6 @@ Partial Public Class CFeSatFiscal
     End Function
     Private Function atualizaCPFCNPJCupomPrivate(ByVal cpfcnpj As String, ByVal numeroControleSatFiscal As Integer, ByVal caixa As Integer) As Integer
         Dim resp As Integer
-        Dim app As principal = Application.OpenForms.Item("principal")
         Using conSQL As New SqlClient.SqlConnection(stringConSQL)
             ' This has no tipo_cupom or liberado_integracao filter, so every item with this
             ' control number on this till gets the tax ID, including items already released.

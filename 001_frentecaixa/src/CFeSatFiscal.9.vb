@@ -664,8 +664,6 @@ Partial Public Class CFeSatFiscal
     Private Function gravaBDLocalInformacoesCancelamento(idCupom As Integer, chave As String, retorno As String, numeroCaixa As Integer) As String
         Dim returnArray As String
 
-        'PEGA OBJETO PRINCIPAL
-        Dim objPrincipal As principal = Application.OpenForms("principal")
         Using con As New SqlConnection(stringConSQL)
 
             Dim mySqlRetornoParcial As String = "INSERT INTO CuponsSatFiscalCancelamento(IdCupom, Chave, CodigoSefaz, MsgSefaz, CancelamentoCriptografado, DataHoraTimeStamp, AssinaturaQRCode, Retorno, NumeroCaixa) values("
@@ -733,8 +731,6 @@ Partial Public Class CFeSatFiscal
         Dim listaDeletar As New List(Of Integer)
 
 
-        'PEGA OBJETO PRINCIPAL
-        Dim objPrincipal As principal = Application.OpenForms("principal")
 
         Using con As New SqlConnection(stringConSQL)
 
@@ -820,9 +816,7 @@ Partial Public Class CFeSatFiscal
     ''' returns 0 and writes to the integration log, leaving the row to be sent again.
     ''' </summary>
     Private Function excluiCancelamentoSATLocal(idRegistro As Object) As Integer
-        'PEGA OBJETO PRINCIPAL
         Dim returnArray As Integer = 0
-        Dim objPrincipal As principal = Application.OpenForms("principal")
         Using con As New SqlConnection(stringConSQL)
             Dim mySqlStr As String = ""
 
@@ -886,8 +880,6 @@ Partial Public Class CFeSatFiscal
     Private Function cancelaItensCupomTemporarioSat(controleAtualizacaoCupomSat As Integer, caixa As Integer) As Integer
         Dim returnArray As Integer
 
-        'PEGA OBJETO PRINCIPAL
-        Dim objPrincipal As principal = Application.OpenForms("principal")
         Using con As New SqlConnection(stringConSQL)
 
             ' Only rows with liberado_integracao = 0 for this till are removed; rows already
@@ -921,8 +913,6 @@ Partial Public Class CFeSatFiscal
     ''' </summary>
     Public Function cancelaPagamentoCupomTemporarioSat(controleAtualizacaoCupomSat As Integer, caixa As Integer) As Integer
         Dim returnArray As Integer
-        'PEGA OBJETO PRINCIPAL
-        Dim objPrincipal As principal = Application.OpenForms("principal")
         Using con As New SqlConnection(stringConSQL)
             '---------------------------------------------------
             Dim mySqlInsertPagCupomFor As String = "DELETE FROM cupom_formas_pagamento WHERE controle_atualizacao_numero_cupom = @ControleAtualizacao AND liberado_integracao =0 AND numero_caixa = @Caixa"

@@ -89,7 +89,6 @@ Partial Public Class BancoDeDados
     ''' </summary>
     Public Function cargaAutomaticaProdutos(qtdRegistrosImportar As Integer) As String
         Dim retorno As String = ""
-        Dim pdv As principal = Application.OpenForms("principal")
         Dim bd As New BancoDeDados
         Dim idAtt As New BancoDeDados
         Dim dadosArquivo As String = idAtt.consultaArquivosCargaCarregar()
@@ -118,7 +117,6 @@ Partial Public Class BancoDeDados
     ''' rows deleted, or -1 on error.
     ''' </summary>
     Public Function deletaTodosProdutosPdvLocal(ean As Long) As Integer
-        Dim pdv As principal = Application.OpenForms("principal")
         Using conn As New SqlConnection(stringConSQL)
             Dim sqlSentenca = ""
             If ean > 0 Then
@@ -153,7 +151,6 @@ Partial Public Class BancoDeDados
     ''' </summary>
     Public Function carregaNovosItemDaCarga(produtos As List(Of produtoPDV)) As String
         Dim retorno As String = ""
-        Dim pdv As principal = Application.OpenForms("principal")
 
         For Each item As produtoPDV In produtos
             ' Items failing these checks are skipped without logging. A zero price is accepted,
@@ -222,7 +219,6 @@ Partial Public Class BancoDeDados
     ''' </summary>
     Public Function registraAberturaCaixa(idOperador As Integer, suprimento As Decimal, nomeOperador As String, grandeTotal As Decimal, gtCancelamento As Decimal, vendaBrutaDiaria As Decimal) As Integer
         registraAberturaCaixa = 0
-        Dim pdv As principal = Application.OpenForms("principal")
         Using conn As New SqlConnection(stringConSQL)
             Dim sqlSentenca = "INSERT INTO abertura_fechamento(codigo_operador, "
             sqlSentenca += "data_abertura, fechado, suprimento, nome_operador, gt_abertura, cancelamento_abertura, numero_ecf, "
@@ -274,7 +270,6 @@ Partial Public Class BancoDeDados
     ''' </summary>
     Public Function registraSaidaOperador(idOperador As Integer, idAberturaLocal As Integer, grandeTotal As Decimal, grCancelamento As Decimal, vendaBrutaDiaria As Decimal, caixa As Integer) As Integer
         registraSaidaOperador = 0
-        Dim pdv As principal = Application.OpenForms("principal")
         Using conn As New SqlConnection(stringConSQL)
             Dim sqlSentenca = "UPDATE abertura_fechamento SET data_fechamento =GETDATE(), "
             sqlSentenca += "fechado =  'True', gt_fechamento =@grandeTotal, "
@@ -355,7 +350,6 @@ Partial Public Class BancoDeDados
     ''' stored as given, without parsing.
     ''' </summary>
     Public Function insereUtilizacaoPontuacao(dados As String)
-        Dim pdv As principal = Application.OpenForms("principal")
 
         Using conn As New SqlConnection(stringConSQL)
             Dim sqlSentenca = "INSERT INTO cliente_pontuacao (dados_pontuacao) VALUES(@dados)"
@@ -384,7 +378,6 @@ Partial Public Class BancoDeDados
     ''' database.
     ''' </summary>
     Public Function criaTabelas(localOuRede As String, servidor As String, instancia As String, usuario As String, senha As String, porta As String) As Integer
-        Dim pdv As principal = Application.OpenForms("principal")
 
         If localOuRede = "LOCAL" Then
             stringConSQL = stringConSQLLocal
@@ -425,7 +418,6 @@ Partial Public Class BancoDeDados
     ''' Same contract as criaTabelas, including replacing stringConSQL, but runs the update script.
     ''' </summary>
     Public Function atualizaTabelas(localOuRede As String, servidor As String, instancia As String, usuario As String, senha As String, porta As String) As Integer
-        Dim pdv As principal = Application.OpenForms("principal")
 
         If localOuRede = "LOCAL" Then
             stringConSQL = stringConSQLLocal
@@ -461,7 +453,6 @@ Partial Public Class BancoDeDados
     ''' </summary>
     Private Function deletaPontuacaoUtilizacaoCliente(id As Integer) As Integer
         deletaPontuacaoUtilizacaoCliente = 0
-        Dim pdv As principal = Application.OpenForms("principal")
         Using conn As New SqlConnection(stringConSQL)
             Dim sqlSentenca = "DELETE cliente_pontuacao WHERE id =@id"
             Dim command As New SqlCommand(sqlSentenca, conn)
@@ -488,7 +479,6 @@ Partial Public Class BancoDeDados
     ''' </summary>
     Private Function listaUtilizacaoPontuacaoCliente() As List(Of String)
         Dim lista As New List(Of String)
-        Dim pdv As principal = Application.OpenForms("principal")
 
         Using conn As New SqlConnection(stringConSQL)
 

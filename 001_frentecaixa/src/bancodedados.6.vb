@@ -300,7 +300,6 @@ Partial Public Class BancoDeDados
     'OBTEM INFORMAÇÃO SE EXISTE CONTROLE JÁ UTILIZADO PARA SAT FISCAL
     Public Function verificaExistenciaControleSATFISCAL(numeroControle As Integer, caixa As Integer) As Integer
         Dim count As Integer = 0
-        Dim frmPrincipal As principal = Application.OpenForms("principal")
         Using conn As New SqlConnection(stringConSQL)
             Dim cmdText As String = "SELECT COUNT(*) FROM vendas_itens "
             cmdText &= "WHERE controle_atualizacao_numero_cupom ='" & numeroControle & "' AND numero_caixa = '" & caixa & "'"
@@ -546,7 +545,6 @@ Partial Public Class BancoDeDados
 
     Private Function deletaOperadores() As Integer
         Dim retorno As Integer
-        Dim frmPrincipal As principal = Application.OpenForms("principal")
         Using conn As New SqlConnection(stringConSQL)
             Dim cmdText As String = "DELETE FROM operadores_caixa"
             Dim cmd As SqlCommand = New SqlCommand(cmdText, conn)
@@ -571,7 +569,6 @@ Partial Public Class BancoDeDados
     ''' </summary>
     Private Function deletaVendedores() As Integer
         Dim retorno As Integer
-        Dim frmPrincipal As principal = Application.OpenForms("principal")
         Using conn As New SqlConnection(stringConSQL)
             Dim cmdText As String = "DELETE FROM vendedores"
             Dim cmd As SqlCommand = New SqlCommand(cmdText, conn)
@@ -599,7 +596,6 @@ Partial Public Class BancoDeDados
     End Function
     Private Function insereOperadoresPrivate(id As Integer, nome As String, senha As String, permiteExcluirVenda As Integer) As Integer
         Dim retorno As Integer = 0
-        Dim frmPrincipal As principal = Application.OpenForms("principal")
         Using conn As New SqlConnection(stringConSQL)
             Dim cmdText As String = "INSERT INTO operadores_caixa (codigo_operador, nome_operador, codigo_e_senha, permite_exclusao) values(@id, @nome, @codigoesenha, @permiteExcluirVenda)"
             Dim cmd As SqlCommand = New SqlCommand(cmdText, conn)
@@ -631,7 +627,6 @@ Partial Public Class BancoDeDados
     End Function
     Private Function insereVendedoresPrivate(id As Integer, nome As String, senha As String)
         Dim retorno As Integer = 0
-        Dim frmPrincipal As principal = Application.OpenForms("principal")
         Using conn As New SqlConnection(stringConSQL)
             Dim cmdText As String = "INSERT INTO vendedores (codigo_vendedor, nome_vendedor, senha) values(@id, @nome, @senha)"
             Dim cmd As SqlCommand = New SqlCommand(cmdText, conn)

@@ -1337,7 +1337,6 @@ Public Class configuracoesPDV
     Public Function atualizaCriaBD(localBD As String, servidor As String, instancia As String, usuarioServidor As String, senhaServidor As String, portaServidor As String) As String
         Dim retorno As String = ""
         Try
-            Dim frmConfig = CType(Application.OpenForms("principal"), principal)
             Dim s As Integer
             'ini cria banco
             If localBD = "REDE" Then

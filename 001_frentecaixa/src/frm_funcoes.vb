@@ -33,7 +33,6 @@ Public Class frm_funcoes
         Dim objConfigPDV As New configuracoesPDV
         objConfigPDV = objConfigPDV.listaConfiguracoesPDV()
 
-        Dim objPrincipal As principal = Application.OpenForms("principal")
 
         configuracoesPDV.AtivaFocuApp(Me)
 
@@ -728,7 +727,6 @@ Public Class frm_funcoes
         If obj = MsgBoxResult.Yes Then
             desativaPaineis()
             Dim bd As New BancoDeDados()
-            Dim objPrincipal As principal = Application.OpenForms("principal")
             ' Only a positive result counts as success; zero and negative values both show the
             ' error.
             If bd.carregaBancoFebraban() > 0 Then

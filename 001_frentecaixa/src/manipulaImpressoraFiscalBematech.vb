@@ -825,7 +825,6 @@ Public Class manipulaImpressoraFiscalBematech
         Dim configPDV As configuracoesPDV = New configuracoesPDV()
         configPDV = configPDV.listaConfiguracoesPDV()
         Dim aberturaCupom As Boolean = False
-        Dim principal As principal = CType(Application.OpenForms("principal"), principal)
         ' descontoPagamento is parsed in the current culture. Nothing gives 0 and an empty or
         ' non-numeric string throws FormatException. It is then rewritten with exactly two
         ' decimals in en-US, which puts a point before the centavos and never adds a group
@@ -990,7 +989,6 @@ Public Class manipulaImpressoraFiscalBematech
     ''' </summary>
     Public Function efetuaSangria(valor) As Boolean
         Dim sangriaEfetuada As Boolean = False
-        Dim principal As principal = CType(Application.OpenForms("principal"), principal)
 
         ' valor has no declared type. It is converted to String here and reaches the printer in
         ' whatever text form the caller gave it, so the caller controls the amount's format.
