@@ -865,17 +865,9 @@ Public Class manipulaImpressoraFiscalBematech
                     ' also qualifies. When imprimeComprovanteFidelidade is False, a FIDELIDADE
                     ' payment goes through the plain branch below with no description line and no
                     ' voucher.
+                    Dim retornoPagamento As Integer
                     If vpc.NomeFormaPagamento = "FIDELIDADE" And imprimeComprovanteFidelidade = True Then
-                        Dim retornoPagamento As Integer = Bematech_FI_EfetuaFormaPagamentoDescricaoForma(vpc.NomeFormaPagamento, vpc.Valor, "Codigo Cliente Fidelidade: " & vpc.IdClienteFidelidade & " Nome: " & vpc.NomeClienteFidelidade & " Valor Pago no FIDELIDADE R$ " & vpc.Valor)
-                        If retornoPagamento <> 1 Then
-                            exibeErroRetornoFuncaoBematech(retornoPagamento)
-                            Return False
-                        End If
-                        Dim descErroPagamento As String = ComandoExecutadoBematech()
-                        If descErroPagamento <> "" Then
-                            MsgBox(descErroPagamento, MsgBoxStyle.Critical, "")
-                            Return False
-                        End If
+                        retornoPagamento = Bematech_FI_EfetuaFormaPagamentoDescricaoForma(vpc.NomeFormaPagamento, vpc.Valor, "Codigo Cliente Fidelidade: " & vpc.IdClienteFidelidade & " Nome: " & vpc.NomeClienteFidelidade & " Valor Pago no FIDELIDADE R$ " & vpc.Valor)
                         ' The voucher text is reassigned, not appended. With several FIDELIDADE
                         ' payments in the list, only the last one's voucher is printed.
                         comprovanteFidelidade = "Cliente N.º " & vpc.IdClienteFidelidade
@@ -902,16 +894,16 @@ Public Class manipulaImpressoraFiscalBematech
                         ' This is a different form from the bare-centavos string sent for the
                         ' discount.
                         Dim valorFormatado As String = FormatNumber(vpc.Valor, 2)
-                        Dim retornoPagamento As Integer = Bematech_FI_EfetuaFormaPagamento(vpc.NomeFormaPagamento, valorFormatado)
-                        If retornoPagamento <> 1 Then
-                            exibeErroRetornoFuncaoBematech(retornoPagamento)
-                            Return False
-                        End If
-                        Dim descErroPagamento As String = ComandoExecutadoBematech()
-                        If descErroPagamento <> "" Then
-                            MsgBox(descErroPagamento, MsgBoxStyle.Critical, "")
-                            Return False
-                        End If
+                        retornoPagamento = Bematech_FI_EfetuaFormaPagamento(vpc.NomeFormaPagamento, valorFormatado)
+                    End If
+                    If retornoPagamento <> 1 Then
+                        exibeErroRetornoFuncaoBematech(retornoPagamento)
+                        Return False
+                    End If
+                    Dim descErroPagamento As String = ComandoExecutadoBematech()
+                    If descErroPagamento <> "" Then
+                        MsgBox(descErroPagamento, MsgBoxStyle.Critical, "")
+                        Return False
                     End If
 
                 Next
