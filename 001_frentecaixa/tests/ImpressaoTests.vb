@@ -90,7 +90,8 @@ Public Class ImpressaoTests
         Dim tamanho As Match = Nothing
         Assert.NotNull(Impresso(antes, Function(pdf)
                                            tamanho = Regex.Match(If(Executa("pdfinfo", pdf, info), info, ""), "Page size:\s+(\d+)[.\d]* x (\d+)")
-                                           Return tamanho.Success AndAlso tamanho.Groups(1).Value = "198"
+                                           ' Another test's receipt, also 198 wide, may land in the folder meanwhile.
+                                           Return tamanho.Success AndAlso tamanho.Groups(1).Value = "198" AndAlso CInt(tamanho.Groups(2).Value) < 540
                                        End Function))
         Assert.InRange(CInt(tamanho.Groups(2).Value), 490, 494)
     End Sub
