@@ -86,13 +86,14 @@ Public Class frm_paga_conta_receber
                 ' the amount.
                 If pAdicionaParcial > 0 Then
                     textValor.Enabled = True
-                    textValor.Text = 0
                     lblDescricaoConta.Text &= vbNewLine
                     lblDescricaoConta.Text &= "ADICIONAR RECEBIMENTO PARCIAL"
                     textJuros.Text = ""
                     textJuros.Enabled = False
                     textMulta.Text = ""
                     textMulta.Enabled = False
+                    ' After the boxes are cleared, whose TextChanged handlers refill the total.
+                    textValor.Text = 0
                 Else
                     textValor.Enabled = False
                 End If

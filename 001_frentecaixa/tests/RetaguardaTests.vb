@@ -330,6 +330,12 @@ Public Class RetaguardaTests
         v.textCliente.Text = "2"
         Ambiente.NaUI(Sub() Clica(v, "btBuscar"))
         Dim linha = Function(conta As Integer) grade.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells("IdContaReceber").Value) = conta).Index
+        ' A partial receipt opens at zero: confirming it untouched pays nothing.
+        Ambiente.AoAbrir("frm_paga_conta_receber", Sub(p)
+                                                       Clica(p, "btConfirmar")
+                                                       p.Close()
+                                                   End Sub)
+        Assert.Equal({"Informe um valor válido!"}, Diz(Sub() ClicaCelula(grade, 14, linha(902))))
         paga(Sub() ClicaCelula(grade, 13, linha(902)))
         Assert.Equal(0.0, CDbl(grade.Rows(linha(902)).Cells("SaldoReceber").Value))
         ConfirmaPagamento()
